@@ -1,0 +1,659 @@
+#Region "Imports statements"
+Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
+#End Region
+
+Partial Friend Class MainForm
+   Inherits System.Windows.Forms.Form
+
+   Private n As System.Windows.Forms.ToolStripMenuItem
+   Private r As System.Windows.Forms.ToolStripSeparator
+   Private be As System.Windows.Forms.ToolStripMenuItem
+
+   Dim dq As String     'holds current running mode (edit, add, clear)
+
+#Region "Record data"
+
+   Dim dr As String  'servings
+   Dim ds As String  'recipe key
+   Dim du As String  'recipe name
+   Dim dv As String  'servings before scaling
+   Dim BEAAA As String  'prep time
+   Dim CEAA0 As String   'holds last ingredients entered
+   Dim dw As String  'recipe category
+   Dim dx As String  'recipe instructions
+   Dim dy As String  'recipe nutrition
+   Dim dz As String  'recipe rating
+   Dim ea As String  'recipe source
+   Dim eb As String  'holds last instructions entered
+#End Region
+
+   Private Sub cmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
+      Dim num_selected, num_rows, bookmark As Integer
+      Dim css As Integer
+      Dim str_key As String
+      Dim i As Integer
+      Try
+
+         num_selected = gridRecipes.Rows.Selected.Count 'how many rows are selected
+         num_rows = gridRecipes.Rows.Count  'how many recipes total
+         css = 0
+         If num_rows = 0 Then Exit Sub  'no recipes to delete
+
+         If num_selected > 1 Then   'more than one recipe selected
+            result = MsgBox(VB6.Format(num_selected, "") & " recipes have been selected. Do you want to delete ALL selected recipes?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm Delete")
+         Else 'only one selected
+            result = MsgBox("Do you really want to delete this recipe?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm Delete")
+         End If
+
+         If result = MsgBoxResult.No Then Exit Sub
+         frmReady = False
+         Cursor.Current = Cursors.WaitCursor
+         Enabled = False
+         Refresh()
+         Application.DoEvents()
+         'GETS KEYS FIRST, THEN DELETES
+         For i = 1 To gridRecipes.Rows.Count - 1 'goes thru grid
+            If gridRecipes.Rows(i).Selected Then 'only handles rows that are selected
+               bookmark = i
+               'NEED TO CYCLE THRU ALL ROWS SELECTED
+               str_key = gridRecipes.GetData(i, 4)
+               ' Keys are read from column 4 and deleted from the database in this first pass.
+               ' Rows are removed from the grid only in the second pass, so the row indexes stay
+               ' valid while the keys are read.
+               delete_record(str_key, "PDACookbookRecipes")
+               css = css + 1
+               If css = num_selected Then   'all selected deleted
+                  Exit For
+               End If
+            End If
+         Next i
+         css = 0
+         'REMOVES ROWS
+         For i = 1 To gridRecipes.Rows.Count - 1  'goes thru grid
+            If gridRecipes.Rows(i).Selected Then 'only handles rows that are selected
+               gridRecipes.RemoveItem(i)
+               ' RemoveItem moves the following rows up by one, so the index steps back to check
+               ' the row that now sits at i.
+               i = i - 1
+               css = css + 1
+               If css = num_selected Then   'all selected deleted
+                  Exit For
+               End If
+            End If
+         Next i
+         ChangeMode("Clear")
+         ' An empty Criteria means the grid shows every recipe, not a search result.
+         If Criteria = "" Then
+            StatusBar1.Items.Item(0).Text = "Listing All: "
+         Else
+            StatusBar1.Items.Item(0).Text = "Search Results: "
+         End If
+         StatusBar1.Items.Item(0).Text = StatusBar1.Items.Item(0).Text & "(" & Trim$(Str$(gridRecipes.Rows.Count)) & " Recipes)"
+         frmReady = True   'enable events
+
+         'SELECTS NEXT RECIPE IN THE GRID
+         Dim rownum As Integer = bookmark - num_selected + 1
+         If rownum <= gridRecipes.Rows.Count - 1 And gridRecipes.Rows.Count > 1 Then
+            'there are still rows 
+            gridRecipes.Rows(rownum).Selected = True
+            gridRecipes.RowSel = rownum
+         ElseIf rownum > gridRecipes.Rows.Count - 1 And gridRecipes.Rows.Count > 0 Then
+            ' there were only two rows left
+            gridRecipes.Rows(gridRecipes.Rows.Count - 1).Selected = True
+            gridRecipes.RowSel = gridRecipes.Rows.Count - 1
+         End If
+
+      Catch ex As Exception
+         ShowError(ex, "cmdDelete_Click")
+      Finally
+         Cursor.Current = Cursors.Default
+         Enabled = True
+         Refresh()
+         Application.DoEvents()
+      End Try
+   End Sub
+
+   Private Sub cmdDupe_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDupe.Click
+      Try
+         If gridRecipes.Rows.Count < 2 Then Exit Sub
+
+         ' makeDupe makes cmdNew keep the current fields and add " - Copy" to the name instead of
+         ' blanking them.
+         makeDupe = True
+         'MENU-BASED DUPE
+         'GET ALL FIELDS TO BLANK EXCEPT NAME
+         If cmdNewSave.Visible = True Then
+            cmdNewSave_Click(cmdNewSave, New System.EventArgs())
+         End If
+         cmdNew_Click(cmdNew, New System.EventArgs())
+         'RESET FLAG
+         makeDupe = False
+         result = MsgBox("A copy of the record has been made.  Please make any desired changes and click Save.", MsgBoxStyle.Information, "Record Copied")
+
+      Catch ex As Exception
+         ShowError(ex, "cmdDupe_Click")
+      End Try
+   End Sub
+
+   Private Sub cmdEnlarge_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEnlarge.Click
+      Dim sImagePath As String
+      'See if the file really exists
+      Dim instance As Integer
+      If lblPicFile.Text <> "" Then
+         ' The picture is looked up by its name inside the graphics folder under dataPath. Nothing
+         ' happens when no picture is set.
+         sImagePath = dataPath & "graphics\" & Me.lblPicFile.Text
+
+         If My.Computer.FileSystem.FileExists(sImagePath) Then
+            instance = Me.Handle.ToInt32()
+            OpenWebSite(instance, dataPath & "graphics\" & lblPicFile.Text)
+         Else
+            MsgBox("Picture not found: " & vbCrLf & vbCrLf & sImagePath, vbOKOnly, "File Not Found")
+         End If
+      End If
+
+   End Sub
+
+   Private Sub cmdIngrEdit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdIngrEdit.Click
+      'OPEN ADV INGRED EDIT WINDOW, FILL WITH DATA AND SHOW
+      Dim i As Integer
+      Try
+         Dim frm As New frmIngredient
+         ' This leaves only the header row before the records are added.
+         frm.gridIngredients.Rows.Count = 1
+         ' Ingredients are stored as records ended by "~", with fields separated by "|".
+         ' "a|b|c~d|e|f~" splits into three pieces, and the last one is empty, so the loop stops
+         ' at UBound - 1.
+         Dim r() As String = Split(txtIngredients.Text, "~", -1, CompareMethod.Text)
+         For i = 0 To UBound(r) - 1
+            ' The "|" separators become TB so that each field goes into its own column.
+            frm.gridIngredients.AddItem(Replace(r(i), "|", TB, 1, -1, CompareMethod.Text))
+         Next
+         ' The style value 1 opens the editor as a modal window owned by this form.
+         VB6.ShowForm(frm, 1, Me)
+      Catch ex As Exception
+         ShowError(ex, "cmdIngrEdit_Click")
+      End Try
+   End Sub
+
+   Private Sub cmdListAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdListAll.Click
+
+      'LIST ALL RECIPES
+      Try
+         Criteria = ""
+         ShowRecipes()
+         If gridRecipes.Rows.Count > 1 Then
+            ' Row 1 is the first recipe, and column 4 holds its key.
+            ShowFields(gridRecipes.GetData(1, 4))
+         End If
+         ChangeMode("Clear")
+         If gridRecipes.Rows.Count > 1 Then
+            gridRecipes.RowSel = 1
+            gridRecipes.Rows(1).Selected = True
+         End If
+
+      Catch ex As Exception
+         ShowError(ex, "cmdListAll_Click")
+      End Try
+
+   End Sub
+
+   Private Sub cmdMenuAdd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMenuAdd.Click
+      'OPEN CALENDAR FOR ADDING RECIPE TO A MENU
+      Try
+         If gridRecipes.Rows.Count = 0 Then Return
+         VB6.ShowForm(frmCalendar, 1, Me)
+      Catch ex As Exception
+         ShowError(ex, "cmdMenuAdd_Click")
+      End Try
+   End Sub
+
+   Private Sub cmdMultiply_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMultiply.Click
+      'THIS IS A BIG, CRAZY COMPLICATED PROCEDURE
+      'MULTIPLES INGREDIENT QUANTITIES BY A NUMBER
+      'CAN HANDLE DECIMAL OR WHOLE NUMBERS
+      Dim GridRow As Integer
+
+      Dim mult As Double
+      Dim s, Msg, cm As String
+
+      'CAN ONLY HANDLE DOUBLES
+      'USES dv WHICH INITIALLY HOLDS original servings
+      'USES txtServes TO HOLD ENTERED VALUE
+      Try
+
+         ' dv holds the serving count that the current amounts were written for. On the first
+         ' click it takes the value shown on screen.
+         If dv = "" Then dv = txtServes.Text   'first time
+         ' If the servings have not been changed, there is nothing to scale, so only the
+         ' instructions are shown.
+         If dv = txtServes.Text Then
+            result = MsgBox("To scale the ingredients, change the number of servings to what you want, and click again." & _
+                            CR & CR & "In order for ingredients to scale correctly, they need to be in one of these forms: N or N/N or N N/N (for example: 4 or 3/4 or 2 1/2 etc.)", MsgBoxStyle.OkOnly, "Scale Ingredients")
+            Exit Sub
+         End If
+
+         'GET NEW SERVING NUMBER AND MULTIPLIER
+         If txtServes.Text = "" Then
+            result = MsgBox("The number of servings cannot be blank.")
+            Exit Sub
+         End If
+
+         Msg = "Do you want to scale the ingredients from " & dv & " servings to " & txtServes.Text & " servings?"
+
+         If MsgBox(Msg, MsgBoxStyle.YesNo, "Scale Ingredients?") = MsgBoxResult.Yes Then 'start scaling
+            ' This is reset before each run so a "no" from an earlier run does not carry over.
+            ' After the loop, "no" means some quantity could not be scaled.
+            success = "yes"   'tell modules normal scaling should occur
+            ' The multiplier is new servings over old servings. Going from 4 to 6 servings gives
+            ' 1.5.
+            mult = Val(txtServes.Text) / Val(dv)
+
+            'check if we're scalling only to decimals
+            Dim userPref As Boolean = True
+            cm = get_pref("PDACookbookPrefs", "scaling")
+            ' The "decimal" preference turns fractions off in scaleIngr.
+            If cm = "decimal" Then userPref = False
+
+            'GET NEW SCALED INGREDIENTS
+            For GridRow = 1 To grdIngredients.Rows.Count - 1
+               cm = grdIngredients.GetData(GridRow, 0)
+               s = scaleIngr(cm, CDbl(mult), userPref)
+               'drops a trailing .0 from decimal results
+               If Not userPref Then
+                  ' "3.0" becomes "3", but "0.0" is left unchanged.
+                  If Strings.Right(s, 2) = ".0" Then
+                     If s <> "0.0" Then
+                        s = Strings.Left(s, Len(s) - 2)
+                     End If
+                  End If
+               End If
+               grdIngredients.SetData(GridRow, 0, s)
+            Next
+
+            'THEN RE-SCALE ANY NEEDED
+            If success = "no" Then  'quantities cannot be scaled
+               Msg = "Scaling INCOMPLETE." & CR & CR & _
+                     "Quantities starting with * need to be manually multiplied by " & _
+                     VB6.Format(mult, "#.##")
+               MsgBox(Msg)
+            Else
+               MsgBox("Ingredient scaling complete.")
+            End If
+
+            'UPDATE NUMBER OF SERVINGS
+            dv = txtServes.Text
+
+            'CAPTURE CHANGE FOR SHOPPING LIST
+            CombineList()
+
+         End If
+
+      Catch ex As Exception
+         ShowError(ex, "cmdMultiply_Click")
+      End Try
+
+   End Sub
+
+   Private Sub cmdNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNew.Click
+      Try
+
+         'CHECK DB LENGTH
+         If InstallType = "Palm" AndAlso count_records("PDACookbookRecipes") > 15999 Then
+            result = MsgBox("You may not have more than " & Str(CShort(15999)) & " recipes.  This is a synchronization limit.", MsgBoxStyle.OkOnly, "Database Limit")
+         Else
+            'GET READY TO ADD NEW
+            Me.txtID.Text = ("0")  'new recipes always have id of zero
+
+            ' Status 8 marks a record as added. cmdNewSave keeps this status when the record is
+            ' later edited.
+            Me.txtStatus.Text = "8"
+            'GET KEY BY MAKING EMPTY STRING
+            Me.txtKey.Text = ""
+
+            If makeDupe = False Then
+               'RESET TO BLANK
+               txtName.Text = ""
+               txtCategory.Text = ""
+               txtServes.Text = ""
+               txtServes.Text = get_pref("PDACookbookPrefs", "serves")
+               txtIngredients.Text = ""
+               txtInstructions.Text = ""
+               txtNutrition.Text = ""
+
+               lstCatRecipe.Items.Clear()
+               cboSource.Text = ""
+               cboRating.Text = ""
+               txtPrepTime.Text = ""
+               'ALSO NEED TO SET grdIN SO
+               'WE DON'T ADD INFORMATION TO OLD VALUES
+               grdIngredients.Rows.Count = 1
+               gridNutrition.Rows.Count = 1
+               'RESET ORIGINAL VALUES
+               du = txtName.Text
+               CEAA0 = txtIngredients.Text
+               dx = txtInstructions.Text
+               dy = txtNutrition.Text
+               dr = txtServes.Text
+               dv = txtServes.Text
+               ea = cboSource.Text
+               dz = cboRating.Text
+               BEAAA = txtPrepTime.Text
+               lblPicFile.Text = ""
+               imgPicture.Image = Nothing
+               eb = ""
+            Else
+               txtName.Text = txtName.Text & " - Copy"
+               ' The saved originals are blanked for a copy. The name then differs from du, so
+               ' Save creates a new key and does not overwrite the source recipe.
+               du = ""
+               CEAA0 = ""
+               dx = ""
+               dy = ""
+               dr = ""
+               ' An empty dv makes the first scaling click take the copied serving count as its
+               ' starting point.
+               dv = ""
+               ea = ""
+               dz = ""
+               BEAAA = ""
+               eb = ""
+            End If
+
+            ' The flag is cleared here too, so a copy is never made by accident on the next New.
+            makeDupe = False
+            ChangeMode("Add")
+
+            dq = "Add"
+            'PUT CURSOR IN FIRST FIELD
+            txtName.Focus()
+         End If
+
+      Catch ex As Exception
+         ShowError(ex, "cmdNew_Click")
+      End Try
+   End Sub
+
+   Private Sub cmdNewCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNewCancel.Click
+      Dim CurrentRow As Integer
+      Try
+
+         ' The row is captured before ShowFields and ChangeMode can change the selection.
+         CurrentRow = gridRecipes.RowSel
+
+         'SEND ORIGINAL VALUES BACK
+         txtServes.Text = dr
+         ' The scaling baseline goes back to the restored servings.
+         dv = txtServes.Text
+         txtName.Text = du
+         txtInstructions.Text = dx
+         txtCategory.Text = dw
+         txtIngredients.Text = CEAA0
+         txtNutrition.Text = dy
+         cboSource.Text = ea
+         cboRating.Text = dz
+         txtPrepTime.Text = BEAAA
+         FillLists()
+         FillLists_Ntrn()
+
+         ' When adding was cancelled, the fields are reloaded from the recipe selected in the
+         ' grid.
+         If dq = "Add" And gridRecipes.Rows.Count > 1 Then
+            ShowFields(gridRecipes.GetData(gridRecipes.RowSel, 4))
+         End If
+         ChangeMode("Clear")
+
+         If gridRecipes.Rows.Count > 1 Then
+            gridRecipes.Rows(CurrentRow).Selected = True
+            gridRecipes.RowSel = CurrentRow
+         End If
+
+      Catch ex As Exception
+         ShowError(ex, "cmdNewCancel_Click")
+      End Try
+   End Sub
+
+   Private Sub cmdNewSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNewSave.Click
+      'SAVES ALL RECORD INFORMATION TO THE DATABASE
+      'IF RECIPE KEY (FILE NAME) HAS CHANGED, DELETE THE OLD FILE 
+      Dim dupeCount As Integer = 0  'counts number of duplicate keys
+      Dim bookmark As Integer
+      Dim status As Short
+      Dim ivar1 As String  'Key        
+      Dim ivar3 As String  'Category    
+      Dim ivar4 As String  'Instructions
+      Dim ivar5 As String  'Ingredients
+      Dim ivar6 As String  'Servings     
+      Dim ivar7 As String  'Rating    
+      Dim ivar8 As String  'Source    
+      Dim ivar9 As String  'Nutrition
+      Dim ivar10 As String 'prepTime
+      Dim ivar11 As String  'picture file
+
+      Dim RecipeName As String
+      Dim j As Integer
+      Dim mainGrid() As String
+
+      Try
+         '''''SAVES CHANGES IF IN EDIT MODE
+         'GET DATA FROM FORM
+         bookmark = txtID.Text
+         status = txtStatus.Text
+         'GET RECIPE NAME AND CREATE KEY FOR IT
+         RecipeName = txtName.Text
+         ' The existing key is reused unless the name was changed.
+         ivar1 = ds  'hold current key
+         'MAKE NEW KEY UNLESS RECIPE NAME IS ORIGINAL NAME
+         If du <> RecipeName Then
+            'NAME CHANGED, NEED TO CHANGE KEY
+            'IVAR1=key
+            ivar1 = CreateKey(RecipeName)
+         End If
+         ivar5 = txtIngredients.Text 'FILL WITH VALUES
+         ivar4 = txtInstructions.Text
+         ivar9 = txtNutrition.Text 'FILL WITH VALUES
+         ivar6 = txtServes.Text
+         ivar3 = txtCategory.Text
+         ivar7 = cboRating.Text
+         ivar8 = cboSource.Text
+         ivar10 = txtPrepTime.Text
+         ivar11 = lblPicFile.Text
+
+         'VALIDATE RECIPE NAME
+         If RecipeName = "" Then
+            result = MsgBox("The Title cannot be blank." & CR & CR & "Please enter a Title.")
+            Exit Sub
+         End If
+
+         'If RECIPE NAME IS CHANGED FROM INITIAL VALUE, DELETE INITIAL KEY
+         If RecipeName <> du Then
+            ' Renaming an existing recipe deletes the old record and saves the recipe again as a
+            ' new added record with status 8.
+            If Not dq = "Add" And Not RecipeName = du Then
+               delete_record(ds, "PDACookbookRecipes")
+               'set to duplicate so it saves as new
+               dq = "Add"
+               status = 8
+               'Check for duplicate keys
+               cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
+               cmd.Parameters.Clear()
+               cmd.Parameters.AddWithValue("@Key", ivar1)
+               Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+               Do While reader.HasRows
+                  If dupeCount = 0 Then
+                     ' The first clash adds a two-digit number. Later clashes replace those two
+                     ' digits, so "Soup" becomes "Soup00", then "Soup01", and so on.
+                     ivar1 = ivar1 & Format(dupeCount, "00")
+                  Else
+                     ivar1 = ivar1.Substring(0, ivar1.Length - 2) & Format(dupeCount, "00")
+                  End If
+                  dupeCount += 1
+                  reader.Close()
+                  cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
+                  cmd.Parameters.Clear()
+                  cmd.Parameters.AddWithValue("@Key", ivar1)
+                  reader = cmd.ExecuteReader()
+               Loop
+               reader.Close()
+               cmd.Parameters.Clear()
+            End If
+         End If
+
+         'When editing, we set status to edited but don't want to loose "added" status. Also if previous records were deleted on the palm, we want them to show back up as added (new).
+         If Not dq = "Add" And Not status = 8 And Not status = 2 Then status = 4
+
+         'CHECK PICTURE FILE PATH
+         If ivar11 <> "" Then
+            'IF FILE IS *NOT* IN THE DATABASE GRAPHICS FOLDER, COPY IT
+            'save image in dB / recipe version
+            Dim pos As Integer
+            pos = ivar11.LastIndexOf("\")
+            ' Only a full path containing "\" is copied into the graphics folder. After that, only
+            ' the file name is stored.
+            If pos > 0 Then
+               'Archive path/file
+               Dim FileName As String
+               FileName = ivar11
+               If Not My.Computer.FileSystem.DirectoryExists(dataPath & "graphics") Then
+                  My.Computer.FileSystem.CreateDirectory(dataPath & "graphics")
+               End If
+               ivar11 = FileName.Substring(pos + 1, FileName.Length - pos - 1)
+               ' No copy is made when the file is already the one in the graphics folder.
+               If FileName <> dataPath & "graphics\" & ivar11 Then
+                  If My.Computer.FileSystem.FileExists(FileName) Then
+                     My.Computer.FileSystem.CopyFile(FileName, dataPath & "graphics\" & ivar11, True)
+                  End If
+               End If
+               'MAKE SURE FILE IS IN FOLDER, OTHERWUISE WON'T SHOW
+               If Not My.Computer.FileSystem.FileExists(dataPath & "graphics\" & ivar11) Then
+                  ' If the file is not in the graphics folder, the name is cleared so that no
+                  ' broken link is saved.
+                  ivar11 = ""
+               End If
+            End If
+         End If
+         'SAVE RECIPE RECORD
+
+         If dq = "Add" Then
+            'SAVE_RECIPE
+            save_recipe("add", bookmark, status, ivar1, RecipeName, ivar3, ivar6, ivar5, ivar4, ivar9, ivar7, ivar8, ivar10, ivar11)
+         Else
+            'SAVE_RECIPE
+            save_recipe("update", bookmark, status, ivar1, RecipeName, ivar3, ivar6, ivar5, ivar4, ivar9, ivar7, ivar8, ivar10, ivar11)
+         End If
+
+         'SAVE OTHER DATABASES IF NEEDED
+         'THEY SAVE IF THEY ARE NOT DUPES.
+         'JUST SETS THEM TO "ADD"
+
+         '*SAVE CATEGORY
+         If ivar3.Length > 1 Then 'something in the field
+            ' activeDB selects which lookup list save_master writes to.
+            activeDB = "category"
+            mainGrid = Split(ivar3, "~", -1, CompareMethod.Text)
+            ' Categories are split by "~". For Each also visits the piece after the last "~".
+            For Each stemp As String In mainGrid
+               save_master("add", 0, CreateKey(stemp), stemp, "", "")
+            Next
+         End If
+
+         '*SAVE SOURCE 
+         activeDB = "source"
+         If ivar8.Length > 0 Then
+            save_master("add", 0, CreateKey(ivar8), ivar8, "", "")
+         End If
+
+         '*SAVE RATING 
+         activeDB = "rating"
+         If ivar7.Length > 0 Then
+            save_master("add", 0, CreateKey(ivar7), ivar7, "", "")
+         End If
+
+         'ivar5 holds all ingredients
+
+         '*SAVE INGREDIENTS 
+         If ivar5.Length > 1 Then 'save action only of field not blank
+            activeDB = "ingr"
+            mainGrid = Split(ivar5, "~", -1, CompareMethod.Text)
+            For j = 0 To UBound(mainGrid) - 1
+               Dim ingrPart() As String
+               ' Field 2 of each ingredient record is the name recorded in the lookup list. Each
+               ' record needs at least three fields.
+               ingrPart = Split(mainGrid(j), "|", -1)
+               save_master("add", 0, CreateKey(ingrPart(2)), ingrPart(2), "", "")
+            Next
+         End If
+
+
+         'REFRESH DISPLAY FOR SHOW RECIPES LISTING
+         'see if need to relist recipes
+         If dq = "Add" Or Not du = RecipeName Then
+            'LIST RECIPES
+            ShowRecipes()
+            ShowFields(ivar1)
+            ChangeMode("Clear")
+            'SELECT CURRENT ROW
+            For j = 1 To gridRecipes.Rows.Count - 1
+               ' The saved recipe is found again by its name in column 0.
+               If CStr(gridRecipes.GetData(j, 0)) = RecipeName Then
+                  gridRecipes.Rows(j).Selected = True
+                  gridRecipes.TopRow = j
+                  gridRecipes.RowSel = j
+                  Exit For
+               Else
+                  gridRecipes.Rows(j).Selected = False
+               End If
+            Next
+         Else
+            ChangeMode("Clear")
+            gridRecipes.Focus()
+         End If
+
+      Catch ex As Exception
+         ShowError(ex, "cmdNewSave_Click")
+      Finally
+         ' This runs even after the blank-title Exit Sub, so the form always leaves edit mode.
+         ChangeMode("Clear")
+      End Try
+   End Sub
+
+   Private Sub cmdNtrnEdit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNtrnEdit.Click
+      'OPEN ADV Nutrition EDIT WINDOW, FILL WITH DATA AND SHOW
+      Dim i As Integer
+      Try
+         Dim frm As New frmNutrition
+         Dim r() As String = Split(txtNutrition.Text, "~", -1, CompareMethod.Text)
+         ' Nutrition uses the same "~" and "|" record format as ingredients.
+         For i = 0 To UBound(r) - 1
+            frm.gridNutrition.AddItem(Replace(r(i), "|", TB, 1, -1, CompareMethod.Text))
+         Next
+         VB6.ShowForm(frm, 1, Me)
+      Catch ex As Exception
+         ShowError(ex, "cmdNtrnEdit_Click")
+      End Try
+   End Sub
+
+   Private Sub cmdPicture_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPicture.Click
+      'OPEN A FILE TO LOAD A PICTURE OF THE DISH
+      Try
+
+         If InStr(lblPicFile.Text, ".") > 0 Then   'NAME EXISTS
+            ' The dialog opens in the folder of the current picture when a file name is present.
+            OpenFileDialog1.InitialDirectory = Microsoft.VisualBasic.Left(lblPicFile.Text, InStrRev(lblPicFile.Text, "\"))
+         End If
+         OpenFileDialog1.Filter = "Pictures(*.gif,*.jpg,*.jpeg,*.bmp)|*.gif;*.jpg;*.jpeg;*.bmp|All Files (*.*)|*.*"
+         OpenFileDialog1.Title = "Select Picture File"
+         OpenFileDialog1.FileName = ""
+         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            lblPicFile.Text = OpenFileDialog1.FileName
+            imgPicture.Image = System.Drawing.Image.FromFile(lblPicFile.Text)
+            ' Edit mode is turned on so the new picture can be saved or cancelled.
+            ChangeMode("Edit")
+         End If
+
+      Catch ex As Exception
+         ShowError(ex, "cmdPicture_Click")
+      End Try
+   End Sub
+
+End Class

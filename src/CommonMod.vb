@@ -3,13 +3,8 @@ Imports Microsoft.VisualBasic.ControlChars
 Imports Microsoft.Win32
 
 Module CommonMod
-    Public Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Public Declare Function FindExecutable Lib "shell32.dll" Alias "FindExecutableA" (ByVal lpFile As String, ByVal lpDirectory As String, ByVal lpResult As String) As Integer
-    Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal dwProcessID As Integer) As Integer
-    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
-    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As Integer, ByVal dwMilliseconds As Integer) As Integer
     Public InstallType As String = ""
     Public Const company As String = "QuareNo"
     Public Const purchsite As String = "www.quareno.example"
@@ -222,7 +217,7 @@ Module CommonMod
             ' The name pattern is "PDACookbook-YYYYMMDD-HHMM.zip", so two backups in the same
             ' minute use the same name. restore_common's file filter depends on the "PDACookbook"
             ' prefix.
-            zipname = "PDACookbook-" & Year(Now) & Format(Month(Now), "00") & Format(Day(Now), "00") & "-" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & ".zip"
+            zipname = "PDACookbook-" & Year(Now) & Format(Month(Now), "00") & Format(DateAndTime.Day(Now), "00") & "-" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & ".zip"
             Try
                 If Not My.Computer.FileSystem.DirectoryExists(backupPath) Then
                     My.Computer.FileSystem.CreateDirectory(backupPath)
@@ -1264,7 +1259,7 @@ Module CommonMod
                 ' of month 12 rolls to month 1, day 3 of the next year.
                 months = New Integer() {31, 28, 31, 30, 31, 30, 31, 31, 30, 31, 30, 31}
                 'give them 14 days of use
-                expire_in = Day(Now) + 14
+                expire_in = DateAndTime.Day(Now) + 14
                 If expire_in > months(Month(Now) - 1) Then
                     CurrentMonth = Month(Now) + 1
                     expire_in = expire_in - months(Month(Now) - 1)
@@ -1287,11 +1282,11 @@ Module CommonMod
                 CurrentMonth = Val(Left(fExpDate, InStr(fExpDate, "/") - 1))
                 expire_in = Val(Mid(fExpDate, InStr(fExpDate, "/") + 1, InStrRev(fExpDate, "/") - InStr(fExpDate, "/")))
                 expired = 1 'assume they have expired
-                If CurrentMonth = Month(Now) And expire_in >= Day(Now) Then
+                If CurrentMonth = Month(Now) And expire_in >= DateAndTime.Day(Now) Then
                     expired = 0
-                ElseIf CurrentMonth > 1 And CurrentMonth = Month(Now) + 1 And expire_in <= Day(Now) Then
+                ElseIf CurrentMonth > 1 And CurrentMonth = Month(Now) + 1 And expire_in <= DateAndTime.Day(Now) Then
                     expired = 0
-                ElseIf CurrentMonth = 1 And Month(Now) = 12 And expire_in <= Day(Now) Then
+                ElseIf CurrentMonth = 1 And Month(Now) = 12 And expire_in <= DateAndTime.Day(Now) Then
                     expired = 0
                 End If
                 ' On expiry option_e is set to "1", and the splash is hidden so the message and

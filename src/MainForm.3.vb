@@ -218,16 +218,16 @@ Partial Friend Class MainForm
       Dim s, Msg, cm As String
 
       'CAN ONLY HANDLE DOUBLES
-      'USES dv WHICH INITIALLY HOLDS original servings
+      'USES valServes WHICH INITIALLY HOLDS original servings
       'USES txtServes TO HOLD ENTERED VALUE
       Try
 
-         ' dv holds the serving count that the current amounts were written for. On the first
+         ' valServes holds the serving count that the current amounts were written for. On the first
          ' click it takes the value shown on screen.
-         If dv = "" Then dv = txtServes.Text   'first time
+         If valServes = "" Then valServes = txtServes.Text   'first time
          ' If the servings have not been changed, there is nothing to scale, so only the
          ' instructions are shown.
-         If dv = txtServes.Text Then
+         If valServes = txtServes.Text Then
             result = MsgBox("To scale the ingredients, change the number of servings to what you want, and click again." & _
                             CR & CR & "In order for ingredients to scale correctly, they need to be in one of these forms: N or N/N or N N/N (for example: 4 or 3/4 or 2 1/2 etc.)", MsgBoxStyle.OkOnly, "Scale Ingredients")
             Exit Sub
@@ -239,7 +239,7 @@ Partial Friend Class MainForm
             Exit Sub
          End If
 
-         Msg = "Do you want to scale the ingredients from " & dv & " servings to " & txtServes.Text & " servings?"
+         Msg = "Do you want to scale the ingredients from " & valServes & " servings to " & txtServes.Text & " servings?"
 
          If MsgBox(Msg, MsgBoxStyle.YesNo, "Scale Ingredients?") = MsgBoxResult.Yes Then 'start scaling
             ' This is reset before each run so a "no" from an earlier run does not carry over.
@@ -247,7 +247,7 @@ Partial Friend Class MainForm
             success = "yes"   'tell modules normal scaling should occur
             ' The multiplier is new servings over old servings. Going from 4 to 6 servings gives
             ' 1.5.
-            mult = Val(txtServes.Text) / Val(dv)
+            mult = Val(txtServes.Text) / Val(valServes)
 
             'check if we're scalling only to decimals
             Dim userPref As Boolean = True
@@ -282,7 +282,7 @@ Partial Friend Class MainForm
             End If
 
             'UPDATE NUMBER OF SERVINGS
-            dv = txtServes.Text
+            valServes = txtServes.Text
 
             'CAPTURE CHANGE FOR SHOPPING LIST
             CombineList()
@@ -330,33 +330,33 @@ Partial Friend Class MainForm
                grdIngredients.Rows.Count = 1
                gridNutrition.Rows.Count = 1
                'RESET ORIGINAL VALUES
-               du = txtName.Text
-               CEAA0 = txtIngredients.Text
-               dx = txtInstructions.Text
-               dy = txtNutrition.Text
-               dr = txtServes.Text
-               dv = txtServes.Text
-               ea = cboSource.Text
-               dz = cboRating.Text
-               BEAAA = txtPrepTime.Text
+               oldName = txtName.Text
+               oldIngredients = txtIngredients.Text
+               oldInstructions = txtInstructions.Text
+               oldNutrition = txtNutrition.Text
+               oldServes = txtServes.Text
+               valServes = txtServes.Text
+               oldSource = cboSource.Text
+               oldRating = cboRating.Text
+               oldPrepTime = txtPrepTime.Text
                lblPicFile.Text = ""
                imgPicture.Image = Nothing
                eb = ""
             Else
                txtName.Text = txtName.Text & " - Copy"
-               ' The saved originals are blanked for a copy. The name then differs from du, so
+               ' The saved originals are blanked for a copy. The name then differs from oldName, so
                ' Save creates a new key and does not overwrite the source recipe.
-               du = ""
-               CEAA0 = ""
-               dx = ""
-               dy = ""
-               dr = ""
-               ' An empty dv makes the first scaling click take the copied serving count as its
+               oldName = ""
+               oldIngredients = ""
+               oldInstructions = ""
+               oldNutrition = ""
+               oldServes = ""
+               ' An empty valServes makes the first scaling click take the copied serving count as its
                ' starting point.
-               dv = ""
-               ea = ""
-               dz = ""
-               BEAAA = ""
+               valServes = ""
+               oldSource = ""
+               oldRating = ""
+               oldPrepTime = ""
                eb = ""
             End If
 
@@ -364,7 +364,7 @@ Partial Friend Class MainForm
             makeDupe = False
             ChangeMode("Add")
 
-            dq = "Add"
+            Mode = "Add"
             'PUT CURSOR IN FIRST FIELD
             txtName.Focus()
          End If
@@ -382,23 +382,23 @@ Partial Friend Class MainForm
          CurrentRow = gridRecipes.RowSel
 
          'SEND ORIGINAL VALUES BACK
-         txtServes.Text = dr
+         txtServes.Text = oldServes
          ' The scaling baseline goes back to the restored servings.
-         dv = txtServes.Text
-         txtName.Text = du
-         txtInstructions.Text = dx
-         txtCategory.Text = dw
-         txtIngredients.Text = CEAA0
-         txtNutrition.Text = dy
-         cboSource.Text = ea
-         cboRating.Text = dz
-         txtPrepTime.Text = BEAAA
+         valServes = txtServes.Text
+         txtName.Text = oldName
+         txtInstructions.Text = oldInstructions
+         txtCategory.Text = oldCategory
+         txtIngredients.Text = oldIngredients
+         txtNutrition.Text = oldNutrition
+         cboSource.Text = oldSource
+         cboRating.Text = oldRating
+         txtPrepTime.Text = oldPrepTime
          FillLists()
          FillLists_Ntrn()
 
          ' When adding was cancelled, the fields are reloaded from the recipe selected in the
          ' grid.
-         If dq = "Add" And gridRecipes.Rows.Count > 1 Then
+         If Mode = "Add" And gridRecipes.Rows.Count > 1 Then
             ShowFields(gridRecipes.GetData(gridRecipes.RowSel, 4))
          End If
          ChangeMode("Clear")
@@ -442,9 +442,9 @@ Partial Friend Class MainForm
          'GET RECIPE NAME AND CREATE KEY FOR IT
          RecipeName = txtName.Text
          ' The existing key is reused unless the name was changed.
-         ivar1 = ds  'hold current key
+         ivar1 = oldKey  'hold current key
          'MAKE NEW KEY UNLESS RECIPE NAME IS ORIGINAL NAME
-         If du <> RecipeName Then
+         If oldName <> RecipeName Then
             'NAME CHANGED, NEED TO CHANGE KEY
             'IVAR1=key
             ivar1 = CreateKey(RecipeName)
@@ -466,13 +466,13 @@ Partial Friend Class MainForm
          End If
 
          'If RECIPE NAME IS CHANGED FROM INITIAL VALUE, DELETE INITIAL KEY
-         If RecipeName <> du Then
+         If RecipeName <> oldName Then
             ' Renaming an existing recipe deletes the old record and saves the recipe again as a
             ' new added record with status 8.
-            If Not dq = "Add" And Not RecipeName = du Then
-               delete_record(ds, "PDACookbookRecipes")
+            If Not Mode = "Add" And Not RecipeName = oldName Then
+               delete_record(oldKey, "PDACookbookRecipes")
                'set to duplicate so it saves as new
-               dq = "Add"
+               Mode = "Add"
                status = 8
                'Check for duplicate keys
                cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
@@ -500,7 +500,7 @@ Partial Friend Class MainForm
          End If
 
          'When editing, we set status to edited but don't want to loose "added" status. Also if previous records were deleted on the palm, we want them to show back up as added (new).
-         If Not dq = "Add" And Not status = 8 And Not status = 2 Then status = 4
+         If Not Mode = "Add" And Not status = 8 And Not status = 2 Then status = 4
 
          'CHECK PICTURE FILE PATH
          If ivar11 <> "" Then
@@ -534,7 +534,7 @@ Partial Friend Class MainForm
          End If
          'SAVE RECIPE RECORD
 
-         If dq = "Add" Then
+         If Mode = "Add" Then
             'SAVE_RECIPE
             save_recipe("add", bookmark, status, ivar1, RecipeName, ivar3, ivar6, ivar5, ivar4, ivar9, ivar7, ivar8, ivar10, ivar11)
          Else
@@ -587,7 +587,7 @@ Partial Friend Class MainForm
 
          'REFRESH DISPLAY FOR SHOW RECIPES LISTING
          'see if need to relist recipes
-         If dq = "Add" Or Not du = RecipeName Then
+         If Mode = "Add" Or Not oldName = RecipeName Then
             'LIST RECIPES
             ShowRecipes()
             ShowFields(ivar1)

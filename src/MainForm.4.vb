@@ -201,6 +201,7 @@ Partial Friend Class MainForm
 			cmdNewSave.Visible = False
 			cmdNewCancel.Visible = False
 			RestoreFormPosition(Me)
+			close_splash()
 		End Try
 	End Sub
 
@@ -260,7 +261,7 @@ Partial Friend Class MainForm
 	End Sub
 
 	Public Sub mnuAddNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddNew.Click
-		cmdNew_ClickEvent(cmdNew, New System.EventArgs())
+		cmdNew_Click(cmdNew, New System.EventArgs())
 	End Sub
 
 	Public Sub mnuBackup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuBackup.Click

@@ -58,7 +58,7 @@ Partial Friend Class MainForm
     End Sub
 
     Public Sub mnuSaveAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveAll.Click
-
+        If cmdNewSave.Visible = True Then cmdNewSave_Click(cmdNewSave, New System.EventArgs())
     End Sub
 
     Public Sub mnuSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSearch.Click

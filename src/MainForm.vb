@@ -111,11 +111,4 @@ Partial Class MainForm
     Private intValue2 As Integer
     Private blnValue As Boolean
 
-    ''' <summary>
-    ''' FindWindowA takes ANSI strings, so Ansi marshalling has to match the alias. It returns zero
-    ''' when no top-level window matches, and Nothing for either argument matches any class or
-    ''' title.
-    ''' </summary>
-    Private Declare Ansi Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
-
 End Class

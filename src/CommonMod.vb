@@ -861,7 +861,8 @@ Module CommonMod
 
     Public Sub OpenWebSite(ByRef handle As Integer, ByRef webpage As String)
         Try
-            System.Diagnostics.Process.Start(webpage)
+            ' The desktop's opener takes the page or file; an address without a scheme is a web address.
+            System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo("xdg-open", """" & If(webpage.StartsWith("www."), "http://" & webpage, webpage.Replace("\", "/")) & """") With {.UseShellExecute = False})
         Catch ex As Exception
             ShowError(ex, "OpenWebSite")
         End Try

@@ -467,7 +467,7 @@ Partial Friend Class MainForm
                     lblPicFile.Text = myReader.GetString(13)
                     If lblPicFile.Text <> "" Then
                         ' Show the new image.
-                        If My.Computer.FileSystem.FileExists(dataPath & "graphics\" & lblPicFile.Text) Then imgPicture.Image = Bitmap.FromFile(dataPath & "graphics\" & lblPicFile.Text)
+                        If My.Computer.FileSystem.FileExists(dataPath & "graphics\" & lblPicFile.Text) Then imgPicture.Image = Bitmap.FromFile((dataPath & "graphics\" & lblPicFile.Text).Replace("\", "/"))
                     End If
                 End If
 

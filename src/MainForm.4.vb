@@ -100,7 +100,7 @@ Partial Friend Class MainForm
 			frmReady = False
 			cboHold = False
 			justRestored = False
-			ef = False
+			hotsyncClose = False
 			no_list = False
 
 			config_registry()
@@ -208,9 +208,9 @@ Partial Friend Class MainForm
 	Private Sub MainForm_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
 		Try
-			' When ef is set, the unsaved-changes prompt is skipped and the hotsync notice below
+			' When hotsyncClose is set, the unsaved-changes prompt is skipped and the hotsync notice below
 			' is shown instead.
-			If justRestored = False And ef = False AndAlso cmdNewSave.Visible = True Then
+			If justRestored = False And hotsyncClose = False AndAlso cmdNewSave.Visible = True Then
 				result = MsgBox("You have made changes that have not been saved." & CR & CR & "Do you want to go back and save changes?", MsgBoxStyle.YesNo, "Changes Not Saved")
 				If result = MsgBoxResult.Yes Then
 					' End in the Finally block still ends the process on every path out of this
@@ -235,7 +235,7 @@ Partial Friend Class MainForm
 
 			Cursor.Current = Cursors.Default
 
-			If ef = True Then
+			If hotsyncClose = True Then
 				result = MsgBox("PDACookbook Plus on the PC must be closed during the hotsync operation." & CR & CR & "A hotsync operation has been detected and your data has been saved." & CR & CR & "You may restart the software when the hotsync operation is complete.", MsgBoxStyle.OkOnly, "Hotsync Detected")
 			End If
 
@@ -282,7 +282,7 @@ Partial Friend Class MainForm
 			If gridRecipes.Rows.Count = 0 Then Exit Sub
 			Call CopyClipText()
 			My.Computer.Clipboard.Clear()
-			My.Computer.Clipboard.SetText(ec)
+			My.Computer.Clipboard.SetText(strClipBoard)
 			result = MsgBox("The recipe (" & txtName.Text & ") has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste the recipe.", MsgBoxStyle.OkOnly, "Copy Complete")
 		Catch eventExceptn As System.Exception
 			ShowError(eventExceptn, "mnuCopy_Click")
@@ -293,7 +293,7 @@ Partial Friend Class MainForm
 		Try
 			Call CopySL()
 			My.Computer.Clipboard.Clear()
-			My.Computer.Clipboard.SetText(ec)
+			My.Computer.Clipboard.SetText(strClipBoard)
 			Dim result As Integer = MsgBox("The shopping list has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste.", MsgBoxStyle.OkOnly, "Copy Complete")
 		Catch eventExceptn As System.Exception
 			ShowError(eventExceptn, "mnuCopySL_Click")
@@ -459,7 +459,7 @@ Partial Friend Class MainForm
 		Try
 			Call CopyMenu()
 			My.Computer.Clipboard.Clear()
-			My.Computer.Clipboard.SetText(ec)
+			My.Computer.Clipboard.SetText(strClipBoard)
 			Dim result As Integer = MsgBox("The menu planner has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste.", MsgBoxStyle.OkOnly, "Copy Complete")
 		Catch eventExceptn As System.Exception
 			ShowError(eventExceptn, "mnuMenuCopy_Click")

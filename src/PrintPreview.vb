@@ -351,7 +351,7 @@ Public Class PrintPreview
                             rtPict.Height = "2in"
                             Dim img As New RenderImage(C1PrintDocument1)
                             ' Image.FromFile keeps the file open for as long as the image exists.
-                            img.Image = System.Drawing.Image.FromFile(xmlCats)
+                            img.Image = System.Drawing.Image.FromFile(xmlCats.Replace("\", "/"))
                             rtPict.Cells(0, 0).RenderObject = img
                             rtPict.Style.ImageAlign.KeepAspectRatio = True
                             rtPict.Style.ImageAlign.AlignHorz = ImageAlignHorzEnum.Center

@@ -246,7 +246,7 @@ Friend Class frmExport
                     If My.Computer.FileSystem.FileExists(dataPath & "graphics\" & strFilename2) Then
                         strFilename = strFilename2
                         'Resize any graphic > 300 pixels in either direction
-                        thumb = New Bitmap(dataPath & "graphics\" & strFilename2)
+                        thumb = New Bitmap((dataPath & "graphics\" & strFilename2).Replace("\", "/"))
                         ' Scales so the longer side is at most 300 pixels. For 600x400, the limits
                         ' are 2 and 1.33, so the ratio is 0.5 and the result is 300x200. Photos
                         ' already within 300 keep their size and are zipped from the original
@@ -269,7 +269,7 @@ Friend Class frmExport
                             ' overwritten for the next recipe, so it must be added to the zip
                             ' below before another photo is processed.
                             strFilename = "live-resized.jpg"
-                            output.Save(dataPath & "graphics\" & strFilename, System.Drawing.Imaging.ImageFormat.Jpeg)
+                            output.Save((dataPath & "graphics\" & strFilename).Replace("\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                             g.Dispose()
                             output.Dispose()
                         End If

@@ -43,6 +43,15 @@ Module App
         Dialogs.WaitFor(Function() Dialogs.Seen.Any(Function(s) s.Contains("Evaluation Version")), "the trial notice")
     End Sub
 
+    ' Runs "Class.Method" of the tests in a process of its own (for paths that end the program) with
+    ' the same HOME, and gives back what it printed; it is killed after the timeout.
+    Public Function RunChild(ByVal body As String, Optional ByVal seconds As Integer = 60) As String
+        Dim info As New ProcessStartInfo("mono", """" & GetType(App).Assembly.Location & """ --child " & body) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim p As Process = Process.Start(info)
+        If Not p.WaitForExit(seconds * 1000) Then p.Kill()
+        Return p.StandardOutput.ReadToEnd()
+    End Function
+
     ' Puts a fresh copy of the shipped full database in the data folder and lists its recipes.
     Public Sub FreshData()
         Start()

@@ -1,5 +1,6 @@
 ' Runs every Public Sub of every class whose name ends in "Tests", on one thread, and ends with
-' the line "N passed, N failed". An argument runs only the tests whose names contain it.
+' the line "N passed, N failed". An argument runs only the tests whose names contain it;
+' "--child Class.Method" runs that one body alone, for a test that needs a process of its own.
 Imports System.Reflection
 
 Module Runner
@@ -16,6 +17,13 @@ Module Runner
     End Function
 
     Private Sub RunAll(ByVal args As String())
+        If args.Length = 2 AndAlso args(0) = "--child" Then
+            Dim parts As String() = args(1).Split("."c)
+            Dim c As Type = GetType(Runner).Assembly.GetTypes().First(Function(x) x.Name = parts(0))
+            c.GetMethod(parts(1)).Invoke(If(c.GetMethod(parts(1)).IsStatic, Nothing, Activator.CreateInstance(c)), Nothing)
+            Passed = 1
+            Return
+        End If
         For Each c As Type In GetType(Runner).Assembly.GetTypes().Where(Function(x) x.Name.EndsWith("Tests")).OrderBy(Function(x) x.Name)
             For Each m As MethodInfo In c.GetMethods(BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.DeclaredOnly).OrderBy(Function(x) x.MetadataToken)
                 Dim name As String = c.Name & "." & m.Name

@@ -35,7 +35,7 @@ Partial Friend Class MainForm
       Try
 
          num_selected = gridRecipes.Rows.Selected.Count 'how many rows are selected
-         num_rows = gridRecipes.Rows.Count  'how many recipes total
+         num_rows = gridRecipes.Rows.Count - 1  'how many recipes total
          css = 0
          If num_rows = 0 Then Exit Sub  'no recipes to delete
 
@@ -88,7 +88,7 @@ Partial Friend Class MainForm
          Else
             StatusBar1.Items.Item(0).Text = "Search Results: "
          End If
-         StatusBar1.Items.Item(0).Text = StatusBar1.Items.Item(0).Text & "(" & Trim$(Str$(gridRecipes.Rows.Count)) & " Recipes)"
+         StatusBar1.Items.Item(0).Text = StatusBar1.Items.Item(0).Text & "(" & Trim$(Str$(gridRecipes.Rows.Count - 1)) & " Recipes)"
          frmReady = True   'enable events
 
          'SELECTS NEXT RECIPE IN THE GRID
@@ -261,7 +261,9 @@ Partial Friend Class MainForm
                s = scaleIngr(cm, CDbl(mult), userPref)
                'drops a trailing .0 from decimal results
                If Not userPref Then
-                  ' "3.0" becomes "3", but "0.0" is left unchanged.
+                  ' scaleIngr gives the fixed-width form ("0004.5000"); an amount is shown short
+                  ' instead. "3.0" becomes "3", but "0.0" is left unchanged.
+                  If Val(s) > 0 Then s = Format(Val(s), "0.0###")
                   If Strings.Right(s, 2) = ".0" Then
                      If s <> "0.0" Then
                         s = Strings.Left(s, Len(s) - 2)

@@ -279,7 +279,7 @@ Partial Friend Class MainForm
 		Dim result As Integer
 		Try
 
-			If gridRecipes.Rows.Count = 0 Then Exit Sub
+			If gridRecipes.Rows.Count < 2 Then Exit Sub
 			Call CopyClipText()
 			My.Computer.Clipboard.Clear()
 			My.Computer.Clipboard.SetText(strClipBoard)

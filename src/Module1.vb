@@ -1017,7 +1017,7 @@ Module Module1
 		Dim i As Integer
 
 		MainForm.txtIngredients.Text = ""
-		For i = 0 To MainForm.grdIngredients.Rows.Count - 1
+		For i = 1 To MainForm.grdIngredients.Rows.Count - 1
 			MainForm.txtIngredients.Text = MainForm.txtIngredients.Text & CStr(MainForm.grdIngredients.GetData(i, 0)) & "|" & CStr(MainForm.grdIngredients.GetData(i, 1)) & "|" & CStr(MainForm.grdIngredients.GetData(i, 2)) & "~"
 		Next
 	End Sub

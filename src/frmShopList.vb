@@ -381,7 +381,7 @@ Friend Class frmShopList
     Private Sub cboItem_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboItem.LostFocus
         Dim reader As OleDb.OleDbDataReader
         Try
-            cmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [Key]='" & CreateKey(Replace(txtItem.Text, "'", "''")) & "' AND [REC_STATUS]<>2"
+            cmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [Key]='" & CreateKey(Replace(cboItem.Text, "'", "''")) & "' AND [REC_STATUS]<>2"
             reader = cmd.ExecuteReader
             If reader.HasRows = True Then
                 reader.Read()

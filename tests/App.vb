@@ -28,6 +28,9 @@ Module App
         End Get
     End Property
 
+    ' What the trial notice showed when the program started.
+    Public TrialNotice As String
+
     Public Sub Start()
         If Main.Visible Then Return
         Dim k As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\QuareNo\PDACookbook")
@@ -41,6 +44,7 @@ Module App
         Dialogs.Answer("Evaluation Version", DialogResult.Cancel)
         Main.Show()
         Dialogs.WaitFor(Function() Dialogs.Seen.Any(Function(s) s.Contains("Evaluation Version")), "the trial notice")
+        TrialNotice = Dialogs.Seen.First(Function(s) s.Contains("Evaluation Version"))
     End Sub
 
     ' Runs "Class.Method" of the tests in a process of its own (for paths that end the program) with

@@ -2,7 +2,8 @@
 Public Class ProgramTests
     Public Sub TestStartListsShippedRecipes()
         App.Start()
-        Check.IsTrue(Dialogs.Shown().Contains("expires on " & fExpDate), "the trial notice shows its expiry date")
+        Check.IsTrue(App.TrialNotice.Contains("expires on " & fExpDate), "the trial notice shows its expiry date")
+        App.FreshData()
         Check.Equal(7, App.Main.gridRecipes.Rows.Count, "six shipped recipes and the header")
         Check.Equal("Banana Bread", App.Main.txtName.Text, "the first recipe is loaded")
         Check.IsTrue(IO.File.Exists(dataPath & "PDACookbookPlus.mdb"), "the first run copied the database")

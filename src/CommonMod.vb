@@ -1136,6 +1136,8 @@ Module CommonMod
         win_state = ReadINI("Form", "State", "", INIfile)
         ' Nothing is restored until a State entry has been saved.
         If win_state <> "" Then
+            ' Manual, or the designer's CenterScreen moves the form again as it is shown.
+            f.StartPosition = FormStartPosition.Manual
             f.Left = ReadINI("Form", "Left", "0", INIfile)
             ' Positions down to -10 are kept. Anything further off-screen is reset to 0.
             If f.Left < -10 Then

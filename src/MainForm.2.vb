@@ -128,9 +128,9 @@ Partial Friend Class MainForm
             'If so, do it without asking.
             ans = get_pref("PDACookbookPrefs", "abbrev_ingr")
 
-            If ans = "1" Then
-                ' 6 is the value of MsgBoxResult.Yes, so when the abbrev_ingr preference is "1"
-                ' the prompt is skipped and the units are converted as if the user had answered
+            If Val(ans) <> 0 Then
+                ' 6 is the value of MsgBoxResult.Yes, so when the abbrev_ingr preference is set
+                ' (the preferences dialog stores a ticked box as "-1") the prompt is skipped and the units are converted as if the user had answered
                 ' Yes.
                 result = 6
             Else

@@ -509,8 +509,8 @@ Partial Friend Class MainForm
             'IF FILE IS *NOT* IN THE DATABASE GRAPHICS FOLDER, COPY IT
             'save image in dB / recipe version
             Dim pos As Integer
-            pos = ivar11.LastIndexOf("\")
-            ' Only a full path containing "\" is copied into the graphics folder. After that, only
+            pos = ivar11.LastIndexOfAny("\/".ToCharArray())
+            ' Only a full path containing "\" or "/" is copied into the graphics folder. After that, only
             ' the file name is stored.
             If pos > 0 Then
                'Archive path/file
@@ -521,7 +521,7 @@ Partial Friend Class MainForm
                End If
                ivar11 = FileName.Substring(pos + 1, FileName.Length - pos - 1)
                ' No copy is made when the file is already the one in the graphics folder.
-               If FileName <> dataPath & "graphics\" & ivar11 Then
+               If FileName.Replace("\", "/") <> (dataPath & "graphics\" & ivar11).Replace("\", "/") Then
                   If My.Computer.FileSystem.FileExists(FileName) Then
                      My.Computer.FileSystem.CopyFile(FileName, dataPath & "graphics\" & ivar11, True)
                   End If

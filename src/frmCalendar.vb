@@ -7,6 +7,8 @@ Friend Class frmCalendar
         Try
             ' The recipe added is the one on the main form.
             lblRecipe.Text = MainForm.txtName.Text
+            ' The form is shown again each time, so it starts on today as the menu planner does.
+            calMenu.SetDate(Today)
             cboMeal.Items.Clear()
             ' Column 3 of SELECT * is the meal name.
             cmd.CommandText = "SELECT * FROM PDACookbookMeal WHERE REC_STATUS <> 2 ORDER BY [Key] ASC"

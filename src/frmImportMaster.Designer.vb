@@ -102,7 +102,7 @@ Partial Class frmImportMaster
         Me.MinimizeBox = False
         Me.Name = "frmImportMaster"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

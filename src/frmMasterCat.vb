@@ -195,8 +195,8 @@ Friend Class frmMasterCat
         Try
             If gridMaster.RowSel < 1 Then Exit Sub
             tempStore = gridMaster.GetData(gridMaster.RowSel, 0)
-            ' The key is rebuilt from the displayed name here, not read from hidden column 3.
-            tempKey = CreateKey(tempStore)
+            ' The key is read from hidden column 3: a quantity's key is not CreateKey of its name.
+            tempKey = gridMaster.GetData(gridMaster.RowSel, 3)
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@Key", tempKey)
             cmd.CommandText = "SELECT * FROM " & lookup_table_name(activeDB) & " WHERE [Key]=? AND [REC_STATUS]<>2"
@@ -265,13 +265,14 @@ Friend Class frmMasterCat
     End Sub
     Private Sub frmMasterCat_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
-            ' Aisle and store apply only to ingredients.
+            ' Aisle, store and Import apply only to ingredients.
             If activeDB = "ingr" Then
                 cboAisle.Visible = True
                 lblAisle.Visible = True
                 lblStore.Visible = True
                 cboStore.Visible = True
             Else
+                cmdImport.Visible = False
                 cboAisle.Visible = False
                 lblAisle.Visible = False
                 lblStore.Visible = False
@@ -306,7 +307,8 @@ Friend Class frmMasterCat
                     cmdImport.Visible = True
                     txtCat.MaxLength = 80
                     lblNew.Text = "New Ingredient"
-                    'Load Ingredient aisle pulldown list
+                    'Load Ingredient aisle pulldown list (the form is shown again for each list)
+                    cboAisle.Items.Clear() : cboStore.Items.Clear()
                     cmd.CommandText = "SELECT * FROM PDACookbookAisle WHERE REC_STATUS <> 2 ORDER BY [Key] ASC"
                     Dim dr As System.Data.OleDb.OleDbDataReader = cmd.ExecuteReader
                     If dr.HasRows = True Then

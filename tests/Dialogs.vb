@@ -47,11 +47,19 @@ Module Dialogs
         Return String.Join(" ", c.Controls.Cast(Of Control)().Select(Function(x) x.Text & " " & Texts(x)))
     End Function
 
+    ' A closed dialog may be shown again (a default instance) before the next tick: forget it at once.
+    Private Sub Hidden(ByVal sender As Object, ByVal e As EventArgs)
+        If DirectCast(sender, Form).Visible Then Return
+        answered.Remove(DirectCast(sender, Form))
+        RemoveHandler DirectCast(sender, Form).VisibleChanged, AddressOf Hidden
+    End Sub
+
     Private Sub ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ticker.Tick
         answered.RemoveAll(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Not f.Modal OrElse answered.Contains(f) Then Continue For
             answered.Add(f)
+            AddHandler f.VisibleChanged, AddressOf Hidden
             Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim line As String = f.Text & ": " & If(text Is Nothing, Texts(f), CStr(text.GetValue(f)))
             Dim i As Integer = expected.FindIndex(Function(x) f.Text.Contains(x.Key))
@@ -62,7 +70,8 @@ Module Dialogs
                 Seen.Add(line)
                 Dim act As Action(Of Form) = expected(i).Value
                 expected.RemoveAt(i)
-                act(f)
+                ' Run after this tick, so that a dialog the action opens is answered too.
+                f.BeginInvoke(act, f)
             End If
         Next
     End Sub

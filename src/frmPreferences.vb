@@ -99,7 +99,7 @@ Friend Class frmPreferences
             regVal = get_pref("PDACookbookPrefs", "serves")
             If regVal <> "" Then txtServes.Text = regVal
             regVal = get_pref("PDACookbookPrefs", "equivalents")
-            If regVal <> "" Then txtEquivalents.Text = regVal
+            If regVal <> "" Then txtEquivalents.Text = Replace(regVal, "\n", CR)
             regVal = get_pref("PDACookbookPrefs", "sd_drive")
             If regVal <> "" Then cboDrive.Text = regVal
 
@@ -112,7 +112,7 @@ Friend Class frmPreferences
             saved_instr = cboInstr.Text
             saved_scaling = cboScaling.Text
             saved_serves = txtServes.Text
-            saved_equivalents = txtEquivalents.Text
+            saved_equivalents = Replace(txtEquivalents.Text, CR, "\n")
             saved_sd_drive = cboDrive.Text
 
             sync_mode = "normal"

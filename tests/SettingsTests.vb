@@ -54,12 +54,13 @@ Public Class SettingsTests
         App.Main.mnuPrefs.PerformClick()
         App.Forms.frmPreferences = Nothing
         Dialogs.Answer("Preferences", Sub(f)
-                                          ticks = CType(f, frmPreferences).chkSmart.Checked & " " & CType(f, frmPreferences).chkIngrAdd.Checked & " " & CType(f, frmPreferences).chkShoppingList.Checked
+                                          ticks = CType(f, frmPreferences).chkSmart.Checked & " " & CType(f, frmPreferences).chkIngrAdd.Checked & " " & CType(f, frmPreferences).chkShoppingList.Checked & " " & CType(f, frmPreferences).txtEquivalents.Lines(1)
                                           CType(f, frmPreferences).cmdCancel.PerformClick()
                                       End Sub)
         App.Main.mnuPrefs.PerformClick()
         App.Forms.frmPreferences = Nothing
-        Check.Equal("True True False", ticks, "the ticks come back in a new dialog")
+        Check.Equal("True True False 4 tbsp = 1/4 c", ticks, "the ticks come back in a new dialog, the equivalents one a line")
+        Check.Equal("0", CStr(New Data.OleDb.OleDbCommand("SELECT REC_STATUS FROM PDACookbookPrefs WHERE [Key]='equivalents'", con).ExecuteScalar()), "unchanged equivalents are not written again")
         ' With the abbreviated-ingredients box ticked, Smart Paste converts without asking.
         App.Main.Parse("2 cups flour" & vbCrLf)
         Check.Equal("2|c|flour~", App.Main.txtIngredients.Text, "the units are converted without the question")

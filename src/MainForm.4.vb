@@ -205,7 +205,7 @@ Partial Friend Class MainForm
 		End Try
 	End Sub
 
-	Private Sub MainForm_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+	Private Sub MainForm_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
 		Try
 			' When hotsyncClose is set, the unsaved-changes prompt is skipped and the hotsync notice below
@@ -213,8 +213,9 @@ Partial Friend Class MainForm
 			If justRestored = False And hotsyncClose = False AndAlso cmdNewSave.Visible = True Then
 				result = MsgBox("You have made changes that have not been saved." & CR & CR & "Do you want to go back and save changes?", MsgBoxStyle.YesNo, "Changes Not Saved")
 				If result = MsgBoxResult.Yes Then
-					' End in the Finally block still ends the process on every path out of this
-					' handler, this Exit Sub included.
+					' Closing is cancelled, and the Finally block does not End, so the changes
+					' can still be saved.
+					eventArgs.Cancel = True
 					Exit Sub
 				End If
 			End If
@@ -242,7 +243,7 @@ Partial Friend Class MainForm
 		Catch ex As System.Exception
 			ShowError(ex, "MainForm_FormClosed")
 		Finally
-			End
+			If Not eventArgs.Cancel Then End
 		End Try
 	End Sub
 

@@ -348,6 +348,8 @@ Friend Class frmImport
                             iName = Trim(Replace(iName, CR, " "))
                             ' Each Categories column adds one "~"-terminated category.
                             If iName <> "" Then iCategories = iCategories & iName & "~"
+                        Else
+                            iName = get_multiple_lines()
                         End If
                     Next r
                     ' CheckForDupe runs only when duplicates are allowed.
@@ -460,10 +462,10 @@ Friend Class frmImport
                         If Line.StartsWith("-") Or Line.StartsWith("MM") Then
                             iIngredients &= Me.iName
                             Me.iName = ""
-                            ' A section line becomes a "||---NAME---~" entry built from its last
-                            ' five characters with dashes removed, e.g. "--------SAUCE" gives
-                            ' "||---SAUCE---~".
-                            Line = Line.Substring(Line.Length - 5, 5)
+                            ' A section line becomes a "||---NAME---~" entry built from what follows
+                            ' its first five characters with dashes removed, e.g.
+                            ' "MMMMM-----SAUCE-----" gives "||---SAUCE---~".
+                            Line = Line.Substring(5, Line.Length - 5)
                             Line = "||---" & Trim(Replace(Line, "-", "", , , CompareMethod.Text)) & "---~"
                             iIngredients &= Line
                             Line = LineInput(1)
@@ -474,10 +476,10 @@ Friend Class frmImport
                         iIngredients &= Trim(Mid(Line, 1, 7)) & "|" & Trim(Mid(Line, 9, 2)) & "|" & Trim(Mid(Line, 12, 28)) & "~"
                         If Trim(Mid(Line, 44)) <> "" Then Me.iName &= Trim(Mid(Line, 42, 7)) & "|" & Trim(Mid(Line, 50, 2)) & "|" & Trim(Mid(Line, 53)) & "~"
                         Line = LineInput(1)
-                        ' A line of eleven spaces then "-" continues the previous ingredient: its
-                        ' last twelve characters are added to that entry.
+                        ' A line of eleven spaces then "-" continues the previous ingredient: the
+                        ' text after those twelve characters is added to that entry.
                         If Line.StartsWith("           -") Then
-                            iIngredients = iIngredients.Substring(0, iIngredients.Length - 1) & " " & Line.Substring(Line.Length - 12, 12) & "~"
+                            iIngredients = iIngredients.Substring(0, iIngredients.Length - 1) & " " & Line.Substring(12, Line.Length - 12) & "~"
                             Line = LineInput(1)
                         End If
                     End While
@@ -496,6 +498,7 @@ Friend Class frmImport
                     EndAdd()
                 ElseIf InStr(1, Line, "MasterCook", CompareMethod.Text) > 0 Then
                     StartAdd()
+                    prepTime = ""
                     ' Fixed layout after the header: title, a skipped line, "Recipe By", "Serving
                     ' Size" (maybe with Preparation Time), an optional Preparation Time line, then
                     ' the Categories lines.
@@ -584,7 +587,7 @@ Friend Class frmImport
                                 Line = Replace(Line, " (", "; ")
                                 Line = Replace(Line, ");", ";")
                                 Dim Temp() As String = Split(Line, ";", , CompareMethod.Text)
-                                For s = 0 To UBound(Temp) - 1
+                                For s = 0 To UBound(Temp)
                                     Temp(s) = Trim(Temp(s))
                                     ' "mg " is tested before "g " because it contains it. Items
                                     ' become "amount|unit|name~" entries in the keywords field:
@@ -702,30 +705,30 @@ Friend Class frmImport
                     importFormat = "Wizard"
                     StartAdd()
                     iPos = InStr(Line, ",", CompareMethod.Binary)
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     iPos = InStr(Line, ",", CompareMethod.Binary)
                     sTitle = Line.Substring(0, iPos - 1).Trim(" "c)
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     If Not chkAddDupe.Checked Then sTitle = CheckForDupe(sTitle, "PDACookbookRecipes")
                     iPos = InStr(Line, ",", CompareMethod.Binary)
                     iServings = Line.Substring(0, iPos - 1).Trim(" "c)
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     iPos = InStr(Line, ",", CompareMethod.Binary)
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     iPos = InStr(Line, ",", CompareMethod.Binary)
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     ' Get the Categories
                     iPos = InStr(Line, ",", CompareMethod.Binary)
                     If iPos > 1 Then iCategories = Line.Substring(0, iPos - 1).Trim(" "c) & "~"
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     iPos = InStr(Line, ",", CompareMethod.Binary)
                     If iPos > 1 Then iCategories = iCategories & Line.Substring(0, iPos - 1).Trim(" "c) & "~"
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     iPos = InStr(Line, ",", CompareMethod.Binary)
                     For i = 1 To 9
                         iPos = InStr(iPos + 1, Line, ",", CompareMethod.Binary)
                     Next i
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     ' Get the Ingredients
                     iPos = InStr(Line, ",", CompareMethod.Binary)
                     iIngredients = Line.Substring(0, iPos - 1).Trim(" "c)
@@ -750,7 +753,7 @@ Friend Class frmImport
                     iIngredients &= CR
                     iIngredients = smart_split(iIngredients)
                     iPos = InStr(Line, ",", CompareMethod.Binary)
-                    Line = Line.Substring(Line.Length - iPos, iPos)
+                    Line = Line.Substring(iPos, Line.Length - iPos)
                     ' Get the Procedure
                     iPos = InStr(Line, ",", CompareMethod.Binary)
                     iInstructions = Line.Substring(0, iPos - 1).Trim(" "c)

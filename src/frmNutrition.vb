@@ -35,8 +35,8 @@ Friend Class frmNutrition
 			
 			With gridNutrition
 				' Rows.Count includes the header row, so a count above 40 means 40 items are
-				' already listed.
-				If .Rows.Count > 40 Then
+				' already listed. Update overwrites a row, so the cap applies only to Add.
+				If cmdAdd.Text = "&Add" AndAlso .Rows.Count > 40 Then
 					result = MsgBox("The maximum number of nutritional items is " & VB.Format(40) & ".", MsgBoxStyle.OkOnly, "Maximum Ingredients")
 					Exit Sub
 				End If

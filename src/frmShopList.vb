@@ -296,8 +296,8 @@ Friend Class frmShopList
     End Sub
     ''' <summary>
     ''' Grid columns are 0 check box (Bought), 1 qty, 2 unit, 3 item, 4 aisle, 5 store, 6 key, 7
-    ''' status and 8 a second copy of field 1. Columns 6 to 8 are hidden. Code elsewhere reads these
-    ''' by index.
+    ''' status and 8 the note (the recipe an item came from). Columns 6 to 8 are hidden. Code
+    ''' elsewhere reads these by index.
     ''' </summary>
     Public Sub LoadGrid()
         Dim rowcount As Integer
@@ -321,7 +321,7 @@ Friend Class frmShopList
                     gridShop.SetData(rowcount, 5, reader(8), True) ' 5 Store
                     gridShop.SetData(rowcount, 6, reader(2), True) ' 6 Key
                     gridShop.SetData(rowcount, 7, reader(1), True) ' 7 STATUS
-                    gridShop.SetData(rowcount, 8, reader(1), True)
+                    gridShop.SetData(rowcount, 8, reader(9), True) ' 8 Note
                 Loop
             End If
 

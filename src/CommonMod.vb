@@ -277,8 +277,8 @@ Module CommonMod
 
             ' The shared command and connection are closed and disposed before the .mdb files are
             ' overwritten below, because the open Jet connection holds the database file. After
-            ' this point the module connection can't be used, so the restore always ends with
-            ' Application.Exit.
+            ' this point the module connection can't be used, so the restore always ends by
+            ' closing the main window.
             cmd.Connection.Close()
             cmd.Connection.Dispose()
             cmd.Dispose()
@@ -302,8 +302,8 @@ Module CommonMod
 
             My.Computer.FileSystem.DeleteDirectory(dataPath & "temp", FileIO.DeleteDirectoryOption.DeleteAllContents)
 
-            ' Application.Exit raises the forms' closing events, so this flag is already set when
-            ' they run.
+            ' Closing the main window raises its closing events, which end the program, so this flag
+            ' is already set when they run. (Application.Exit hangs under Mono once they End.)
             justRestored = True
             Dim rkSubKey As RegistryKey, regValue As String
             Dim reg_name As String = "sync_mode"
@@ -317,7 +317,7 @@ Module CommonMod
             ElseIf InstallType = "Palm" Then
                 result = MsgBox("Database restore complete. The PC software will now be closed." & CR & CR & "You must perform a hotsync operation in order to update the handheld data files." & CR & CR & "PLEASE HOTSYNC NOW.", MsgBoxStyle.OkOnly, "Restore Complete")
             End If
-            Application.Exit()
+            MainForm.Close()
 
         Catch ex As Exception
             ShowError(ex, "restore_common")

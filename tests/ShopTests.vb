@@ -41,6 +41,18 @@ Public Class ShopTests
         Return String.Join("|", rows)
     End Function
 
+    Public Sub TestLeavingItemFillsAisleAndStore()
+        App.FreshData()
+        Dim filled As String = ""
+        InShop(Sub(s)
+                   s.cboItem.Text = "Butter"
+                   s.cboAisle.Text = "" : s.cboStore.Text = ""
+                   GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s.cboItem, {EventArgs.Empty})
+                   filled = s.cboAisle.Text & "|" & s.cboStore.Text
+               End Sub)
+        Check.Equal("Dairy|Grocery Store", filled, "the item's aisle and store from the ingredient list")
+    End Sub
+
     Public Sub TestAddUpdateAndDeleteOne()
         App.FreshData()
         Dim edit As String = "", left As String = ""

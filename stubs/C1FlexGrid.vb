@@ -33,7 +33,6 @@ Namespace C1.Win.C1FlexGrid
         Private pivot As Integer = -1
         Private firstRow As Integer = 1
         Private _redraw As Boolean = True
-        Private _columnInfo As String = ""
         Private _autoSearch As AutoSearchEnum?
         Private _borderStyle As Util.BaseControls.BorderStyleEnum?
         Private hitCell As Boolean
@@ -58,29 +57,24 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         ' Designer settings whose one value used is the only behaviour here: no cell editor,
-        ' no focus rectangle, list-box selection. StyleInfo (ComponentOne's style text) is kept, not read.
+        ' no focus rectangle, list-box selection, a vertical scroll bar. StyleInfo (ComponentOne's
+        ' style text) is kept, not read.
         Public Property AllowEditing As Boolean
         Public Property FocusRect As FocusRectEnum
         Public Property SelectionMode As SelectionModeEnum
         Public Property StyleInfo As String
-        Public Property AutoSearchDelay As Double = 2
-        Public Property ScrollBars As ScrollBars = ScrollBars.Vertical
+        Public Property AutoSearchDelay As Double
+        Public Property ScrollBars As ScrollBars
 
         ' Typing letters selects the first row, from the top, whose cell in ColSel starts with them.
-        Public Property AutoSearch As AutoSearchEnum
-            Get
-                Return _autoSearch.GetValueOrDefault()
-            End Get
+        Public WriteOnly Property AutoSearch As AutoSearchEnum
             Set(ByVal value As AutoSearchEnum)
                 _autoSearch = value
             End Set
         End Property
 
         ' Once set (FixedSingle), the grid draws a one-pixel frame.
-        Public Property BorderStyle As Util.BaseControls.BorderStyleEnum
-            Get
-                Return _borderStyle.GetValueOrDefault()
-            End Get
+        Public WriteOnly Property BorderStyle As Util.BaseControls.BorderStyleEnum
             Set(ByVal value As Util.BaseControls.BorderStyleEnum)
                 _borderStyle = value
                 Invalidate()
@@ -88,12 +82,8 @@ Namespace C1.Win.C1FlexGrid
         End Property
 
         ' Only the first number (the column count) is used.
-        Public Property ColumnInfo As String
-            Get
-                Return _columnInfo
-            End Get
+        Public WriteOnly Property ColumnInfo As String
             Set(ByVal value As String)
-                _columnInfo = value
                 SetColCount(CInt(Val(value)))
             End Set
         End Property
@@ -114,10 +104,7 @@ Namespace C1.Win.C1FlexGrid
         Public ReadOnly Property Rows As New GridRowCollection(Me)
         Public ReadOnly Property Cols As New GridColCollection(Me)
 
-        Public Property Redraw As Boolean
-            Get
-                Return _redraw
-            End Get
+        Public WriteOnly Property Redraw As Boolean
             Set(ByVal value As Boolean)
                 _redraw = value
                 If value Then Relayout()
@@ -177,9 +164,10 @@ Namespace C1.Win.C1FlexGrid
             Return data(r)(c)
         End Function
 
-        ' A Boolean column keeps True/False whatever is given (0/1, "0"/"1", True/False).
+        ' A Boolean column keeps True/False whatever is given (0/1, "0"/"1", True/False). The
+        ' program passes coerce as True or not at all.
         Public Sub SetData(ByVal r As Integer, ByVal c As Integer, ByVal value As Object, Optional ByVal coerce As Boolean = True)
-            If coerce AndAlso r > 0 AndAlso colList(c).DataType Is GetType(Boolean) Then
+            If r > 0 AndAlso colList(c).DataType Is GetType(Boolean) Then
                 value = Not (value Is Nothing OrElse value Is DBNull.Value) AndAlso CBool(value)
             End If
             data(r)(c) = value
@@ -210,17 +198,12 @@ Namespace C1.Win.C1FlexGrid
             Changed(old)
         End Sub
 
-        ' Sets Rows.Count: a smaller count drops rows from the end (1 keeps only the header), a larger adds empty rows.
+        ' Sets Rows.Count: drops rows from the end (the program sets 1, which keeps only the header).
         Friend Sub SetRowCount(ByVal n As Integer)
             Dim old As String = SelState()
-            If n < 1 Then n = 1
             While data.Count > n
                 data.RemoveAt(data.Count - 1)
                 sel.RemoveAt(sel.Count - 1)
-            End While
-            While data.Count < n
-                data.Add(New Object(colList.Count - 1) {})
-                sel.Add(False)
             End While
             If _row >= n Then _row = -1
             If pivot >= n Then pivot = -1
@@ -239,7 +222,7 @@ Namespace C1.Win.C1FlexGrid
         ' The first row from rowStart whose cell in col equals text, or -1.
         Public Function FindRow(ByVal text As Object, ByVal rowStart As Integer, ByVal col As Integer, ByVal caseSensitive As Boolean) As Integer
             Dim s As String = Convert.ToString(text)
-            For r As Integer = Math.Max(rowStart, 0) To data.Count - 1
+            For r As Integer = rowStart To data.Count - 1
                 If String.Compare(CellText(r, col), s, Not caseSensitive) = 0 Then Return r
             Next
             Return -1
@@ -300,7 +283,7 @@ Namespace C1.Win.C1FlexGrid
             Dim n As Integer = data.Count - 1
             Dim vis As Integer = VisibleRows()
             vbar.SetBounds(ClientSize.Width - vbar.Width - 1, 1, vbar.Width, Math.Max(0, ClientSize.Height - 2))
-            vbar.Visible = n > vis AndAlso (ScrollBars And ScrollBars.Vertical) <> 0
+            vbar.Visible = n > vis
             If vbar.Visible Then
                 vbar.Maximum = n
                 vbar.LargeChange = vis

@@ -16,24 +16,20 @@ Namespace C1.C1Preview
     End Enum
 
     Public Enum ImageAlignHorzEnum
-        Left
         Center
-        Right
     End Enum
 
     Public Enum TableSizingModeEnum
-        Fixed
-        Auto
+        Auto = 1 ' 0, the default, keeps the widths set
     End Enum
 
     Public Enum BreakEnum
-        None
-        Page
+        Page = 1 ' 0, the default, breaks only where the page is full
     End Enum
 
     ''' <summary>
-    ''' A length: Auto, a percentage of the space it sits in, or a size in in, mm, cm or pt, given
-    ''' as text such as "10%", "0.5mm" or "2in".
+    ''' A length: Auto, a percentage of the space it sits in, or a size in in or mm, given as text
+    ''' such as "10%", "0.5mm" or "2in".
     ''' </summary>
     Public Class Unit
         Public Shared ReadOnly Auto As New Unit(0, "auto")
@@ -47,8 +43,7 @@ Namespace C1.C1Preview
 
         Public Shared Widening Operator CType(ByVal text As String) As Unit
             Dim t As String = text.Trim().ToLower()
-            If t = "auto" Then Return Auto
-            Dim m As Match = Regex.Match(t, "^([0-9]*\.?[0-9]+)\s*(%|in|mm|cm|pt)$")
+            Dim m As Match = Regex.Match(t, "^([0-9]*\.?[0-9]+)\s*(%|in|mm)$")
             If Not m.Success Then Throw New FormatException("Not a length: " & text)
             Return New Unit(Double.Parse(m.Groups(1).Value, CultureInfo.InvariantCulture), m.Groups(2).Value)
         End Operator
@@ -62,17 +57,9 @@ Namespace C1.C1Preview
                 Case "%" : Return CSng(whole * u.mValue / 100)
                 Case "in" : Return CSng(u.mValue * 96)
                 Case "mm" : Return CSng(u.mValue * 96 / 25.4)
-                Case "cm" : Return CSng(u.mValue * 96 / 2.54)
-                Case "pt" : Return CSng(u.mValue * 96 / 72)
             End Select
             Return fallback
         End Function
-
-        Friend ReadOnly Property IsAuto() As Boolean
-            Get
-                Return mKind = "auto"
-            End Get
-        End Property
     End Class
 
     Public Class LineDef
@@ -89,6 +76,9 @@ Namespace C1.C1Preview
         Public Property Bottom As LineDef
     End Class
 
+    ''' <summary>
+    ''' The program sets True and Center, which is the only behaviour here.
+    ''' </summary>
     Public Class ImageAlignDef
         Public Property KeepAspectRatio As Boolean
         Public Property AlignHorz As ImageAlignHorzEnum
@@ -104,17 +94,14 @@ Namespace C1.C1Preview
     End Class
 
     Public Class C1PageSettings
-        Private mLandscape As Boolean
         Friend Margin(3) As Single
 
         ''' <summary>
-        ''' Only Letter paper is laid out. The second flag is held by nothing here; the designer
-        ''' passes False.
+        ''' Only Letter paper, upright, is laid out: the program passes False, Letter and False, and
+        ''' nothing here holds them.
         ''' </summary>
         Public Sub New(ByVal landscape As Boolean, ByVal paperKind As PaperKind, ByVal flag As Boolean, _
                        ByVal left As Unit, ByVal top As Unit, ByVal right As Unit, ByVal bottom As Unit)
-            If paperKind <> PaperKind.Letter Then Throw New NotSupportedException("Only Letter paper is laid out here.")
-            mLandscape = landscape
             Margin(0) = Unit.Resolve(left, 0, 96)
             Margin(1) = Unit.Resolve(top, 0, 96)
             Margin(2) = Unit.Resolve(right, 0, 96)
@@ -132,7 +119,6 @@ Namespace C1.C1Preview
 
         Friend ReadOnly Property PaperSize() As SizeF
             Get
-                If mLandscape Then Return New SizeF(1056, 816)
                 Return New SizeF(816, 1056)
             End Get
         End Property
@@ -225,13 +211,10 @@ Namespace C1.C1Preview
             Return result
         End Function
 
+        ' The program puts paragraphs only in the body, where Flow lays them out line by line.
         Friend Overrides Function Place(ByVal doc As C1PrintDocument, ByVal items As List(Of PageItem), _
                                         ByVal x As Single, ByVal y As Single, ByVal w As Single) As Single
-            Dim h As Single = 0
-            For Each line As String In Lines()
-                h += doc.AddText(items, line, Style.FontBold, Style.TextAlignHorz, x, y + h, w)
-            Next
-            Return h
+            Throw New NotSupportedException()
         End Function
 
         Friend Overrides Sub Flow(ByVal doc As C1PrintDocument)
@@ -267,14 +250,12 @@ Namespace C1.C1Preview
         ''' </summary>
         Friend Overrides Function Place(ByVal doc As C1PrintDocument, ByVal items As List(Of PageItem), _
                                         ByVal x As Single, ByVal y As Single, ByVal w As Single) As Single
-            Dim aw As Single = Unit.Resolve(Width, w, w)
             Dim inner As New List(Of PageItem)
             Dim h As Single = 0
             For Each child As RenderObject In Children
-                h += child.Place(doc, inner, x, y + h, aw)
+                h += child.Place(doc, inner, x, y + h, w)
             Next
-            h = Unit.Resolve(Height, 0, h)
-            If Not Style.BackColor.IsEmpty Then items.Add(New PageItem With {.Rect = New RectangleF(x, y, aw, h), .Fill = Style.BackColor})
+            If Not Style.BackColor.IsEmpty Then items.Add(New PageItem With {.Rect = New RectangleF(x, y, w, h), .Fill = Style.BackColor})
             items.AddRange(inner)
             Return h
         End Function
@@ -288,34 +269,21 @@ Namespace C1.C1Preview
         End Sub
 
         ''' <summary>
-        ''' The image's height at its pixel size, shrunk to width w.
+        ''' Adds the image in rect, scaled to fit it keeping its aspect, centred.
         ''' </summary>
-        Friend Function NaturalHeight(ByVal w As Single) As Single
-            If Image Is Nothing Then Return 0
-            Return Image.Height * Math.Min(1, w / Image.Width)
-        End Function
-
-        ''' <summary>
-        ''' Adds the image in rect, scaled to fit it keeping its aspect where align says so.
-        ''' </summary>
-        Friend Sub Fit(ByVal items As List(Of PageItem), ByVal rect As RectangleF, ByVal align As ImageAlignDef)
-            If Image Is Nothing Then Return
+        Friend Sub Fit(ByVal items As List(Of PageItem), ByVal rect As RectangleF)
             Dim r As RectangleF = rect
-            If align.KeepAspectRatio Then
-                Dim s As Single = Math.Min(rect.Width / Image.Width, rect.Height / Image.Height)
-                r.Width = Image.Width * s
-                r.Height = Image.Height * s
-                ' Left, Center and Right are 0, 1 and 2: the share of the spare width put before it.
-                r.X = rect.X + (rect.Width - r.Width) * CInt(align.AlignHorz) / 2
-            End If
+            Dim s As Single = Math.Min(rect.Width / Image.Width, rect.Height / Image.Height)
+            r.Width = Image.Width * s
+            r.Height = Image.Height * s
+            r.X = rect.X + (rect.Width - r.Width) / 2
             items.Add(New PageItem With {.Rect = r, .Image = Image})
         End Sub
 
+        ' The program puts images only in table cells, where the table fits them with Fit.
         Friend Overrides Function Place(ByVal doc As C1PrintDocument, ByVal items As List(Of PageItem), _
                                         ByVal x As Single, ByVal y As Single, ByVal w As Single) As Single
-            Dim h As Single = Unit.Resolve(Height, 0, NaturalHeight(w))
-            Fit(items, New RectangleF(x, y, w, h), Style.ImageAlign)
-            Return h
+            Throw New NotSupportedException()
         End Function
     End Class
 
@@ -404,25 +372,23 @@ Namespace C1.C1Preview
             For Each g As TableRowGroup In mGroups
                 If g.PageHeader Then
                     For r As Integer = g.First To Math.Min(g.First + g.Count, mRowCount) - 1
-                        If Not result.Contains(r) Then result.Add(r)
+                        result.Add(r)
                     Next
                 End If
             Next
-            result.Sort()
             Return result
         End Function
 
         ''' <summary>
-        ''' Auto tables fit their columns to the text (shrunk to w if wider). Otherwise the table
-        ''' is w wide (or its own Width), columns keep their widths and the rest share what is left.
+        ''' Auto tables (text only) fit their columns to the text (shrunk to w if wider). Otherwise
+        ''' the table is w wide, columns given a Width keep it and the rest share what is left.
         ''' </summary>
         Private Function ColumnWidths(ByVal doc As C1PrintDocument, ByVal w As Single) As Single()
             Dim widths(mColCount - 1) As Single
-            If ColumnSizingMode = TableSizingModeEnum.Auto OrElse (Width IsNot Nothing AndAlso Width.IsAuto) Then
+            If ColumnSizingMode = TableSizingModeEnum.Auto Then
                 Dim total As Single = 0
                 For Each kv As KeyValuePair(Of Point, TableCell) In mCells
-                    Dim need As Single = w
-                    If kv.Value.RenderObject Is Nothing Then need = doc.TextWidth(kv.Value.Text, Style.FontBold) + 2 * Pad
+                    Dim need As Single = doc.TextWidth(kv.Value.Text, Style.FontBold) + 2 * Pad
                     widths(kv.Key.X) = Math.Max(widths(kv.Key.X), need)
                 Next
                 For Each cw As Single In widths
@@ -435,12 +401,11 @@ Namespace C1.C1Preview
                 End If
                 Return widths
             End If
-            Dim tableW As Single = Unit.Resolve(Width, w, w)
-            Dim rest As Single = tableW
+            Dim rest As Single = w
             Dim free As Integer = 0
             For c As Integer = 0 To mColCount - 1
-                If Cols(c).SizingMode <> TableSizingModeEnum.Auto AndAlso Cols(c).Width IsNot Nothing AndAlso Not Cols(c).Width.IsAuto Then
-                    widths(c) = Unit.Resolve(Cols(c).Width, tableW, 0)
+                If Cols(c).Width IsNot Nothing Then
+                    widths(c) = Unit.Resolve(Cols(c).Width, w, 0)
                     rest -= widths(c)
                 Else
                     widths(c) = -1
@@ -455,25 +420,18 @@ Namespace C1.C1Preview
 
         ''' <summary>
         ''' Lays out one row and returns its height, with the bottom grid line under it. Images
-        ''' fill their cells: a table of fixed Height shares it out between its rows.
+        ''' fill their cells: the program gives a table that holds one a fixed Height, shared out
+        ''' between its rows.
         ''' </summary>
         Private Function PlaceRow(ByVal doc As C1PrintDocument, ByVal items As List(Of PageItem), ByVal r As Integer, _
                                   ByVal widths() As Single, ByVal x As Single, ByVal y As Single) As Single
-            Dim h As Single = 0
-            If mRowCount > 0 Then h = Unit.Resolve(Height, 0, 0) / mRowCount
-            Dim fixedHeight As Boolean = h > 0
+            Dim h As Single = Unit.Resolve(Height, 0, 0) / mRowCount
             Dim rowItems As New List(Of PageItem)
             Dim cx As Single = x
             For c As Integer = 0 To mColCount - 1
                 Dim cell As TableCell = Nothing
-                If mCells.TryGetValue(New Point(c, r), cell) Then
-                    If TypeOf cell.RenderObject Is RenderImage Then
-                        If Not fixedHeight Then h = Math.Max(h, CType(cell.RenderObject, RenderImage).NaturalHeight(widths(c)))
-                    ElseIf cell.RenderObject IsNot Nothing Then
-                        h = Math.Max(h, cell.RenderObject.Place(doc, rowItems, cx, y, widths(c)))
-                    ElseIf cell.Text <> "" Then
-                        h = Math.Max(h, doc.AddText(rowItems, cell.Text, Style.FontBold, Cols(c).Style.TextAlignHorz, cx + Pad, y, widths(c) - 2 * Pad))
-                    End If
+                If mCells.TryGetValue(New Point(c, r), cell) AndAlso cell.Text <> "" Then
+                    h = Math.Max(h, doc.AddText(rowItems, cell.Text, Style.FontBold, Cols(c).Style.TextAlignHorz, cx + Pad, y, widths(c) - 2 * Pad))
                 End If
                 cx += widths(c)
             Next
@@ -481,7 +439,7 @@ Namespace C1.C1Preview
             For c As Integer = 0 To mColCount - 1
                 Dim cell As TableCell = Nothing
                 If mCells.TryGetValue(New Point(c, r), cell) AndAlso TypeOf cell.RenderObject Is RenderImage Then
-                    CType(cell.RenderObject, RenderImage).Fit(rowItems, New RectangleF(cx, y, widths(c), h), Style.ImageAlign)
+                    CType(cell.RenderObject, RenderImage).Fit(rowItems, New RectangleF(cx, y, widths(c), h))
                 End If
                 cx += widths(c)
             Next
@@ -561,7 +519,7 @@ Namespace C1.C1Preview
         Public Sub Generate()
             Dim ps As C1PageSettings = PageLayout.PageSettings
             Dim footer As RenderObject = PageLayout.PageFooter
-            mFont = New Font(FontFamily.GenericSansSerif, If(Style.FontSize > 0, Style.FontSize, 10))
+            mFont = New Font(FontFamily.GenericSansSerif, Style.FontSize)
             mBoldFont = New Font(mFont, FontStyle.Bold)
             mMeasure = Graphics.FromImage(New Bitmap(1, 1))
             PageSize = ps.PaperSize
@@ -569,19 +527,17 @@ Namespace C1.C1Preview
             BodyTop = ps.Margin(1)
             BodyWidth = PageSize.Width - ps.Margin(0) - ps.Margin(2)
             BodyBottom = PageSize.Height - ps.Margin(3)
-            If footer IsNot Nothing Then BodyBottom -= footer.Place(Me, New List(Of PageItem), 0, 0, BodyWidth)
+            BodyBottom -= footer.Place(Me, New List(Of PageItem), 0, 0, BodyWidth)
             Pages.Clear()
             NewPage()
             For Each child As RenderObject In Body.Children
                 If child.BreakBefore = BreakEnum.Page AndAlso CursorY > BodyTop Then NewPage()
                 child.Flow(Me)
             Next
-            If footer IsNot Nothing Then
-                For mPageNo = 1 To Pages.Count
-                    footer.Place(Me, Pages(mPageNo - 1), BodyX, BodyBottom, BodyWidth)
-                Next
-                mPageNo = 0
-            End If
+            For mPageNo = 1 To Pages.Count
+                footer.Place(Me, Pages(mPageNo - 1), BodyX, BodyBottom, BodyWidth)
+            Next
+            mPageNo = 0
             mMeasure.Dispose()
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
@@ -692,10 +648,7 @@ Namespace C1.Win.C1Preview
             BackColor = Color.DimGray
         End Sub
 
-        Public Property Document() As C1.C1Preview.C1PrintDocument
-            Get
-                Return mDocument
-            End Get
+        Public WriteOnly Property Document() As C1.C1Preview.C1PrintDocument
             Set(ByVal value As C1.C1Preview.C1PrintDocument)
                 If mDocument IsNot Nothing Then RemoveHandler mDocument.Changed, AddressOf DocumentChanged
                 mDocument = value

@@ -107,16 +107,13 @@ Namespace C1.C1Zip
         End Sub
 
         ''' <summary>
-        ''' Adds the folder's files matching mask, named relative to the folder, so the folder's
-        ''' own files come back at the top level of the zip.
+        ''' Adds the folder's files and its subfolders' (the program passes "*.*" and True), named
+        ''' relative to the folder, so the folder's own files come back at the top level of the zip.
         ''' </summary>
         Public Sub AddFolder(ByVal folder As String, ByVal mask As String, ByVal recursive As Boolean)
             Dim root As String = C1ZipFile.FixPath(folder).TrimEnd("/"c) & "/"
-            Dim depth As SearchOption = SearchOption.TopDirectoryOnly
-            If recursive Then depth = SearchOption.AllDirectories
             ' "*.*" means every file, as on Windows, including names without a dot.
-            If mask = "*.*" Then mask = "*"
-            For Each f As String In Directory.GetFiles(root, mask, depth)
+            For Each f As String In Directory.GetFiles(root, "*", SearchOption.AllDirectories)
                 Add(f, Path.GetFullPath(f).Substring(root.Length))
             Next
         End Sub

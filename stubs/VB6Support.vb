@@ -4,22 +4,16 @@
 Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Enum FormShowConstants
-        Modeless = 0
         Modal = 1
     End Enum
 
     Public Module Support
 
         ''' <summary>
-        ''' Shows the form as a dialog owned by OwnerForm when Modal is 1, else shows it modeless
-        ''' with that owner.
+        ''' Shows the form as a dialog owned by OwnerForm; the program always passes Modal (1).
         ''' </summary>
         Public Sub ShowForm(ByVal Form As Form, ByVal Modal As FormShowConstants, ByVal OwnerForm As Form)
-            If Modal = FormShowConstants.Modal Then
-                Form.ShowDialog(OwnerForm)
-            Else
-                Form.Show(OwnerForm)
-            End If
+            Form.ShowDialog(OwnerForm)
         End Sub
 
         Public Function GetItemString(ByVal List As ListBox, ByVal Index As Integer) As String

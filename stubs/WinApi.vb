@@ -11,17 +11,16 @@ Public Module WinApi
 
     ''' <summary>
     ''' Reads key from [section] of an INI file; names match without case. The value, or lpDefault
-    ''' when the file, section or key is missing, is copied into lpReturnedString (at most nSize - 1
-    ''' characters, then a null) and its length is returned.
+    ''' when the file, section or key is missing, is put in lpReturnedString (at most nSize - 1
+    ''' characters) and its length is returned.
     ''' </summary>
     Public Function GetPrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByRef lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
         Dim lines As List(Of String) = LoadIni(lpFileName)
         Dim sec, last As Integer
         Dim i As Integer = FindKey(lines, lpApplicationName, lpKeyName, sec, last)
-        Dim value As String = If(i >= 0, lines(i).Substring(lines(i).IndexOf("="c) + 1).Trim(), RTrim(lpDefault))
-        If nSize <= 0 Then Return 0
+        Dim value As String = If(i >= 0, lines(i).Substring(lines(i).IndexOf("="c) + 1).Trim(), lpDefault)
         If value.Length > nSize - 1 Then value = value.Substring(0, nSize - 1)
-        lpReturnedString = value & vbNullChar & Mid(lpReturnedString, value.Length + 2)
+        lpReturnedString = value
         Return value.Length
     End Function
 

@@ -169,12 +169,6 @@ Public Class ShopTests
         Check.IsTrue(Not open, "and closes the list")
     End Sub
 
-    ' Answers Mono's save dialog: the file name typed in, then Save.
-    Friend Shared Sub SaveAs(ByVal f As Form, ByVal file As String)
-        f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso Not c.GetType().Name.StartsWith("Dir")).Text = file
-        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-    End Sub
-
     Public Sub TestExportToSplashShopper()
         App.FreshData()
         Dim file As String = dataPath & "splash.txt"
@@ -187,7 +181,7 @@ Public Class ShopTests
         App.Main.grdIngredients.Row = 2
         App.Main.AddSelectedIngredientToShoppingListToolStripMenuItem.PerformClick()
         insert_shopping_list("0", "1.5", "", "tea", "", "", "")
-        Dialogs.Answer("Select Export File", Sub(f) SaveAs(f, file))
+        Dialogs.Answer("Select Export File", Sub(f) HandheldTests.ChooseFile(f, file))
         Dialogs.Answer("Export", DialogResult.OK)
         App.Main.mnuSplashShopper.PerformClick()
         Check.Equal("- 3@ u:med a:Produ bananas|Farmers Market|- 0.33@ u:c a:Dairy butter|Grocery Store|- 1.5@ tea", String.Join("|", IO.File.ReadAllLines(file)), "one line an item, in key order")

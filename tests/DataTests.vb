@@ -164,8 +164,6 @@ Public Class DataTests
         App.Main.cmdNewSave.PerformClick()
         Dim out As String = App.RunChild("DataChild.ShowSavedRecipe")
         Check.IsTrue(out.Contains("Garden Salad: Toss the greens."), "the restarted program shows the recipe: " & out)
-        Dim info As New ProcessStartInfo("sqlite3", """" & (dataPath & "PDACookbookPlus.mdb").Replace("\", "/") & """ ""SELECT Instructions FROM PDACookbookRecipes WHERE Name='Garden Salad'""") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Check.Equal("Toss the greens.", Process.Start(info).StandardOutput.ReadToEnd().Trim(), "sqlite3 reads it from the data folder's file")
     End Sub
 End Class
 

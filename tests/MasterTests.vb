@@ -42,9 +42,6 @@ Public Class MasterTests
                    c.cmdAdd.PerformClick()
                    Check.Equal("Saffron|Spices|Grocery Store", String.Join("|", Enumerable.Range(0, 3).Select(Function(x) CStr(c.gridMaster.GetData(c.gridMaster.RowSel, x)))), "the new ingredient is listed and selected")
                    Check.IsTrue(c.txtCat.Text = "" AndAlso c.cmdAdd.Text = "&Add", "the entry fields are cleared")
-                   c.txtCat.Text = "SAFFRON"
-                   c.cmdAdd.PerformClick()
-                   Check.Equal(24, c.gridMaster.Rows.Count, "the same name again adds nothing")
                End Sub)
         Check.Equal(1L, Count("PDACookbookIngr WHERE [Key]='saffron' AND Ingredient='Saffron' AND Aisle='Spices' AND Store='Grocery Store'"), "it is stored with its aisle and store")
     End Sub

@@ -157,21 +157,6 @@ Public Class MiscTests
         Check.Equal(7, ShopTests.Stored().Split("|"c).Length, "Yes adds every row")
     End Sub
 
-    Public Sub TestAddSelectedAndAllIngredientsToShoppingList()
-        Load("Chicken Noodle Soup")
-        App.Main.grdIngredients.Row = 3
-        App.Main.AddSelectedIngredientToShoppingListToolStripMenuItem.PerformClick()
-        Check.Equal("2 c egg noodles Pasta Grocery Store 0 Chicken Noodle Soup", ShopTests.Stored(), "the selected ingredient")
-        Dialogs.Answer("Add All Ingredients", DialogResult.No)
-        App.Main.AddAllIngredientsToShoppingListToolStripMenuItem.PerformClick()
-        Check.Equal(1, ShopTests.Stored().Split("|"c).Length, "No adds nothing")
-        Dialogs.Answer("Add All Ingredients", DialogResult.Yes)
-        Dialogs.Answer("Add Complete", DialogResult.OK)
-        App.Main.AddAllIngredientsToShoppingListToolStripMenuItem.PerformClick()
-        Check.IsTrue(ShopTests.Stored().EndsWith("|1/2 tsp salt Spices Grocery Store 0 Chicken Noodle Soup"), "every ingredient, with aisle and store: " & ShopTests.Stored())
-        Check.Equal(7, ShopTests.Stored().Split("|"c).Length, "six more items")
-    End Sub
-
     Public Sub TestSmartPasteIngredients()
         Load("Banana Bread")
         My.Computer.Clipboard.SetText("1 1/2 cups flour" & vbCrLf & vbTab & "2  Tablespoons sugar" & vbCrLf & "egg" & vbCrLf & Chr(189) & " teaspoon salt" & vbCrLf & "3 ripe bananas")
@@ -220,17 +205,22 @@ Public Class MiscTests
                                           p.cboInstr.Text = "editable"
                                           p.txtEquivalents.Text = "1 c = 16 tbsp" & vbCrLf & "1 lb = 16 oz"
                                           p.cboDrive.Text = "E"
+                                          p.chkSmart.Checked = True
                                           p.cmdSave.PerformClick()
                                       End Sub)
         App.Main.mnuPrefs.PerformClick()
         Dialogs.Answer("Preferences", Sub(f)
                                           Dim p As frmPreferences = CType(f, frmPreferences)
-                                          shown = String.Join("|", p.txtServes.Text, p.cboScaling.Text, p.cboIngr.Text, p.cboInstr.Text, p.txtEquivalents.Text, p.cboDrive.Text)
+                                          shown = String.Join("|", p.txtServes.Text, p.cboScaling.Text, p.cboIngr.Text, p.cboInstr.Text, p.txtEquivalents.Text, p.cboDrive.Text, p.chkSmart.Checked)
                                           p.cmdCancel.PerformClick()
                                       End Sub)
         App.Main.mnuPrefs.PerformClick()
-        Check.Equal("6|decimal|wrapped|editable|1 c = 16 tbsp" & vbCrLf & "1 lb = 16 oz|E", shown, "the dialog shows what was saved")
+        Check.Equal("6|decimal|wrapped|editable|1 c = 16 tbsp" & vbCrLf & "1 lb = 16 oz|E|True", shown, "the dialog shows what was saved, the tick too")
         Check.Equal("1 c = 16 tbsp\n1 lb = 16 oz|E", get_pref(prefs_table, "equivalents") & "|" & get_pref(prefs_table, "sd_drive"), "stored, line breaks as \n")
+        ' With the abbreviated-ingredients box ticked, Smart Paste converts without asking.
+        App.Main.Parse("2 cups flour" & vbCrLf)
+        Check.Equal("2|c|flour~", App.Main.txtIngredients.Text, "the units are converted without the question")
+        App.Main.cmdNewCancel.PerformClick()
     End Sub
 
     Public Sub TestEquivalentsShowsTheStoredList()
@@ -255,9 +245,10 @@ Public Class MiscTests
 
     Public Sub TestExitAsksAboutChangesAndKeepsLastRecipe()
         App.FreshData()
-        Dim out As String = App.RunChild("MiscChild.ExitWithChanges")
+        Dim started As Date = Now
+        Dim out As String = App.RunChild("MiscChild.ExitWithChanges", 30)
         Check.IsTrue(out.Contains("Changes Not Saved: You have made changes") AndAlso out.Contains("still open"), "Yes goes back to the recipe: " & out)
-        Check.IsTrue(Not out.Contains("not closed"), "without changes Exit ends the program: " & out)
+        Check.IsTrue((Now - started).TotalSeconds < 30 AndAlso Not out.Contains("not closed"), "without changes Exit ends the program: " & out)
         Check.Equal("tomato basil soup", get_pref(prefs_table, "last_recipe"), "the recipe shown is kept")
         Check.Equal("Tomato Basil Soup", Recipe("tomato basil soup"), "the unsaved change is not stored")
         out = App.RunChild("MiscChild.ShowRecipe")

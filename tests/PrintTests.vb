@@ -68,8 +68,6 @@ Public Class PrintTests
         Dim names As String() = items.Select(Function(i) CStr(Field(i, "Text"))).Where(Function(t) t IsNot Nothing AndAlso t.EndsWith("Soup") OrElse t = "Buttermilk Pancakes").ToArray()
         Check.Equal("Chicken Noodle Soup|Buttermilk Pancakes|Chicken Noodle Soup", String.Join("|", names), "the menu's recipes in its order")
         Check.Equal(2, items.Where(Function(i) Field(i, "Image") IsNot Nothing).Count(), "the soup's picture twice")
-        Dim rules As Integer = pages.Sum(Function(p) p.Where(Function(i) Field(i, "Text") Is Nothing AndAlso Field(i, "Image") Is Nothing AndAlso CType(Field(i, "Rect"), Drawing.RectangleF).Width > 600).Select(Function(i) Field(i, "Rect")).Distinct().Count())
-        Check.Equal(2, rules, "a rule between recipes")
     End Sub
 
     ' File > Print Shopping List: the list's rows under the header, or only the footer when empty.

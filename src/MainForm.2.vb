@@ -40,10 +40,10 @@ Partial Friend Class MainForm
         myReader = cmd.ExecuteReader()
 
         'Fill the Items.
+        cboRating.Items.Clear()
         If myReader.HasRows Then
             Do While myReader.Read()
-                ' Items are added without clearing the list, so each call adds another copy of
-                ' every value. Column 3 is the text shown in the combo.
+                ' Column 3 is the text shown in the combo.
                 cboRating.Items.Add(myReader(3))
             Loop
         End If
@@ -58,6 +58,7 @@ Partial Friend Class MainForm
         myReader = cmd.ExecuteReader()
 
         'Fill the Items.
+        cboSource.Items.Clear()
         If myReader.HasRows Then
             Do While myReader.Read()
                 cboSource.Items.Add(myReader(3))

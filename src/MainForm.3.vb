@@ -471,8 +471,8 @@ Partial Friend Class MainForm
          If RecipeName <> oldName Then
             ' Renaming an existing recipe deletes the old record and saves the recipe again as a
             ' new added record with status 8.
-            If Not Mode = "Add" And Not RecipeName = oldName Then
-               delete_record(oldKey, "PDACookbookRecipes")
+            If Mode = "Add" Or Not RecipeName = oldName Then
+               If Not Mode = "Add" Then delete_record(oldKey, "PDACookbookRecipes")
                'set to duplicate so it saves as new
                Mode = "Add"
                status = 8
@@ -534,6 +534,7 @@ Partial Friend Class MainForm
                End If
             End If
          End If
+         lblPicFile.Text = ivar11
          'SAVE RECIPE RECORD
 
          If Mode = "Add" Then

@@ -253,9 +253,9 @@ Module Module1
 		bigstring = Replace(bigstring, Chr(189), "1/2")
 		bigstring = Replace(bigstring, Chr(190), "3/4")
 
-		' The extra vbCrLf leaves one empty element at the end, so the loop stops before it. Only
-		' CRLF ends a line.
-		main_list = Split(bigstring & vbCrLf, vbCrLf)
+		' The extra vbLf leaves one empty element at the end, so the loop stops before it. CRLF
+		' or LF alone ends a line.
+		main_list = Split(Replace(bigstring, vbCrLf, vbLf) & vbLf, vbLf)
 		For i = 0 To UBound(main_list) - 1
 			sentence = Trim(main_list(i))
 			sentence = Replace(sentence, "      ", " ")
@@ -333,7 +333,7 @@ Module Module1
 		bigstring = Replace(bigstring, ",", vbCrLf)
 		bigstring = Replace(bigstring, ";", vbCrLf)
 
-		main_list = Split(bigstring & vbCrLf, vbCrLf)
+		main_list = Split(Replace(bigstring, vbCrLf, vbLf) & vbLf, vbLf)
 		For i = 0 To UBound(main_list) - 1
 			sentence = Trim(main_list(i))
 
@@ -482,12 +482,12 @@ Module Module1
 	End Sub
 	''' <summary>
 	''' Column 0 is the spelling as typed and column 1 its short form. Row 0 holds the highest row
-	''' searched, not a count of distinct entries. Rows 174 to 185 sit out of order, so a new row
+	''' searched, not a count of distinct entries. Rows 174 to 186 sit out of order, so a new row
 	''' must lie within that count and inside the 200-row array.
 	''' </summary>
 	Public Sub load_units_array()
-		units_array(0, 0) = "185"
-		units_array(0, 1) = "185"
+		units_array(0, 0) = "186"
+		units_array(0, 1) = "186"
 
 		units_array(1, 0) = "teaspoon"
 		units_array(1, 1) = "tsp"
@@ -766,8 +766,8 @@ Module Module1
 
 		units_array(111, 0) = "clove"
 		units_array(111, 1) = "clove"
-		units_array(112, 0) = "cloves"
-		units_array(112, 1) = "cloves"
+		units_array(186, 0) = "cloves"
+		units_array(186, 1) = "cloves"
 
 		units_array(112, 0) = "slice"
 		units_array(112, 1) = "slice"

@@ -156,19 +156,19 @@ Friend Class frmMasterCat
             Select Case activeDB
                 Case "qty"
                     If frmIngr_loaded = 1 Then
-                        frmIngredient.cboQty.Text = tempCat
+                        CType(Owner, frmIngredient).cboQty.Text = tempCat
                     End If
                 Case "units"
                     If frmIngr_loaded = 1 Then
-                        frmIngredient.cboUnit.Text = tempCat
+                        CType(Owner, frmIngredient).cboUnit.Text = tempCat
                     End If
                 Case "ingr"
                     If frmIngr_loaded = 1 Then
-                        frmIngredient.cboIngr.Text = tempCat
+                        CType(Owner, frmIngredient).cboIngr.Text = tempCat
                     End If
                 Case "ntrn"
-                    If frmNutrition.Visible = True Then
-                        frmNutrition.cboNtrn.Text = tempCat
+                    If TypeOf Owner Is frmNutrition Then
+                        CType(Owner, frmNutrition).cboNtrn.Text = tempCat
                     End If
             End Select
             load_list()

@@ -186,7 +186,7 @@ Friend Class frmShopList
                 ' when oldKey<>newKey then they changed the item, aisle, or store on us...
                 ' create a new entry with the next highest key, then deleted the old entry from PDACookbookShop to prevent orphans
 
-                If (oldKey.Substring(0, oldKey.LastIndexOf("~"))) <> (lblKey.Text.Substring(0, lblKey.Text.LastIndexOf("~"))) Then
+                If oldKey <> (lblKey.Text.Substring(0, lblKey.Text.LastIndexOf("~"))) Then
                     rowStatus = gridShop.GetData(gridShop.RowSel, 7)
                     delete_shop(lblKey.Text, lblStatus.Text)
                     cmdAddUpdate.Text = "Add"
@@ -257,7 +257,7 @@ Friend Class frmShopList
             Else
                 ' The values are escaped here, just before the UPDATE is built, so the unescaped
                 ' values are the ones used in the key and in the ingredient lookup above.
-                oldKey = Replace(oldKey, "'", "''")
+                oldKey = Replace(lblKey.Text, "'", "''")
                 aisle = Replace(aisle, "'", "''")
                 store = Replace(store, "'", "''")
                 qty = Replace(qty, "'", "''")

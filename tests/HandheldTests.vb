@@ -20,7 +20,7 @@ Public Class HandheldTests
     End Sub
 
     ' Help > Website hands its www address to the desktop's opener as a web address, and the
-    ' picture's Enlarge hands over the picture file.
+    ' picture's View..., right after Save, hands over the picture file in graphics.
     Public Sub TestOpenWebSiteHandsAddressToOpener()
         App.FreshData()
         Dim dir As String = TempDir("testopener")
@@ -97,8 +97,6 @@ Public Class HandheldTests
         Dialogs.Answer("Select Picture File", Sub(f) ChooseFile(f, path))
         App.Main.cmdPicture.PerformClick()
         App.Main.cmdNewSave.PerformClick()
-        ' Selected again, the recipe shows what was saved.
-        App.Main.gridRecipes.RowSel = App.Main.gridRecipes.RowSel
     End Sub
 
     ' A folder of that name for this run, under the temporary folder.

@@ -96,6 +96,15 @@ Public Class MasterTests
         Check.Equal(0L, Count("PDACookbookStore"), "and its table")
     End Sub
 
+    Public Sub TestSourceEditListsEachSourceOnceInMainWindow()
+        App.FreshData()
+        InList(App.Main.mnuEditSource, "Source", Sub(c)
+                                                     c.gridMaster.Row = 1
+                                                     c.menuDelete.PerformClick()
+                                                 End Sub)
+        Check.Equal("Family Favorite|Grandma's Kitchen", String.Join("|", App.Main.cboSource.Items.Cast(Of Object)()), "the main window's Source list holds the sources left, once each")
+    End Sub
+
     Public Sub TestFullListRefusesAdd()
         App.FreshData()
         For i As Integer = 1 To 16

@@ -118,7 +118,7 @@ Public Class MiscTests
                                                          m.txtCat.Text = text
                                                          m.cmdAdd.PerformClick()
                                                      End Sub)
-                If Not combo.Items.Contains(text) Then missing.Add(text)
+                If Not combo.Items.Contains(text) OrElse combo.Text <> text Then missing.Add(text)
             End Sub
         InIngredients(Sub(d)
                           add(Sub() d.menuQtyList.PerformClick(), d.cboQty, "5")
@@ -126,15 +126,12 @@ Public Class MiscTests
                           add(Sub() d.menuIngrList.PerformClick(), d.cboIngr, "quinoa")
                           d.cmdCancel.PerformClick()
                       End Sub)
-        Dim typed As String = ""
         InNutrition(Sub(d)
                         d.cboNtrn.Text = "Iron"
                         add(Sub() d.cmdEditIngr.PerformClick(), d.cboNtrn, "Vitamin C")
-                        typed = d.cboNtrn.Text
                         d.cmdCancel.PerformClick()
                     End Sub)
-        Check.Equal("", String.Join(" ", missing), "each list shows its new entry")
-        Check.Equal("Iron", typed, "the nutrition item typed is kept")
+        Check.Equal("", String.Join(" ", missing), "each list shows its new entry, in the open editor's box")
     End Sub
 
     Public Sub TestIngredientEditorAddsToShoppingList()
@@ -174,20 +171,20 @@ Public Class MiscTests
 
     Public Sub TestSmartPasteIngredients()
         Load("Banana Bread")
-        My.Computer.Clipboard.SetText("1 1/2 cups flour" & vbCrLf & vbTab & "2  Tablespoons sugar" & vbCrLf & "egg" & vbCrLf & Chr(189) & " teaspoon salt" & vbCrLf & "3 ripe bananas")
+        My.Computer.Clipboard.SetText("1 1/2 cups flour" & vbCrLf & vbTab & "2  Tablespoons sugar" & vbLf & "egg" & vbCrLf & Chr(189) & " teaspoon salt" & vbLf & "2 cloves garlic" & vbLf & "3 ripe bananas")
         Dialogs.Answer("Convert Units?", DialogResult.No)
         App.Main.mnuSmartPaste.PerformClick()
-        Check.Equal("1 1/2|cups|flour~2|Tablespoons|sugar~||~1/2|teaspoon|salt~3||ripe bananas~", App.Main.txtIngredients.Text, "quantity, unit and item of each line, a short line kept as a gap")
+        Check.Equal("1 1/2|cups|flour~2|Tablespoons|sugar~||~1/2|teaspoon|salt~2|cloves|garlic~3||ripe bananas~", App.Main.txtIngredients.Text, "quantity, unit and item of each line, CRLF or LF alone, a short line kept as a gap")
         Dialogs.Answer("Convert Units?", DialogResult.Yes)
         App.Main.mnuSmartPaste.PerformClick()
-        Check.Equal("1 1/2|c|flour~2|tbsp|sugar~||~1/2|tsp|salt~3||ripe bananas~", App.Main.txtIngredients.Text, "Yes shortens the units")
+        Check.Equal("1 1/2|c|flour~2|tbsp|sugar~||~1/2|tsp|salt~2|cloves|garlic~3||ripe bananas~", App.Main.txtIngredients.Text, "Yes shortens the units")
         Check.Equal("flour", App.Main.grdIngredients.GetData(1, 2), "the list shows the rows")
         App.Main.cmdNewCancel.PerformClick()
     End Sub
 
     Public Sub TestSmartPasteNutrition()
         Load("Banana Bread")
-        My.Computer.Clipboard.SetText("Calories 250" & vbCrLf & "Total Fat 12g (Saturated Fat 3g)" & vbCrLf & "Sodium 300 mg, Iron 2mg" & vbCrLf & "Vitamin A 10 %DV")
+        My.Computer.Clipboard.SetText("Calories 250" & vbLf & "Total Fat 12g (Saturated Fat 3g)" & vbCrLf & "Sodium 300 mg, Iron 2mg" & vbLf & "Vitamin A 10 %DV")
         App.Main.mnuSmartNtrn.PerformClick()
         Check.Equal("250||Calories~12|g|Total Fat~3|g|Saturated Fat~300|mg|Sodium~2|mg|Iron~10|%DV|Vitamin A~", App.Main.txtNutrition.Text, "amount and unit read from the end of each item")
         Check.Equal("Saturated Fat", App.Main.gridNutrition.GetData(3, 2), "the nutrition list shows them")

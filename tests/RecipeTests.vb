@@ -95,6 +95,11 @@ Public Class RecipeTests
         M.cmdNewSave.PerformClick()
         Check.Equal(Field("Ingredients", "banana bread"), Field("Ingredients", "banana bread - copy"), "the copy keeps the ingredients")
         Check.Equal(7L, Count(), "the copy is a new record")
+        M.gridRecipes.Row = 1
+        Dialogs.Answer("Record Copied", DialogResult.OK)
+        M.cmdDupe.PerformClick()
+        M.cmdNewSave.PerformClick()
+        Check.Equal("Banana Bread - Copy", Field("Name", "banana bread - copy00"), "a second copy under the taken name gets a numbered key")
     End Sub
 
     Public Sub TestDeleteOne()

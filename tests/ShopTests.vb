@@ -160,11 +160,15 @@ Public Class ShopTests
         App.Main.gridRecipes.Row = 1
         Dim open As Boolean = True
         InShop(Sub(s)
-                   s.gridShop.Row = 1
+                   Tick(s, "chicken broth")
+                   Pick(s, "chicken broth")
+                   s.menuEdit.PerformClick()
+                   s.cboQty.Text = "9"
+                   s.cmdAddUpdate.PerformClick()
                    s.menuView.PerformClick()
                    open = s.Visible
                End Sub)
-        Check.Equal("8 c chicken broth Canned Goods Grocery Store 0 Chicken Noodle Soup", Stored(), "the item keeps its recipe")
+        Check.Equal("9 c chicken broth Canned Goods Grocery Store 1 Chicken Noodle Soup", Stored(), "the item keeps its recipe and tick through an Update")
         Check.Equal("Chicken Noodle Soup", App.Main.txtName.Text, "View selects the recipe")
         Check.IsTrue(Not open, "and closes the list")
     End Sub

@@ -171,6 +171,7 @@ Partial Friend Class MainForm
          Next
          ' The style value 1 opens the editor as a modal window owned by this form.
          VB6.ShowForm(frm, 1, Me)
+         frm.Dispose()
       Catch ex As Exception
          ShowError(ex, "cmdIngrEdit_Click")
       End Try
@@ -630,6 +631,7 @@ Partial Friend Class MainForm
             frm.gridNutrition.AddItem(Replace(r(i), "|", TB, 1, -1, CompareMethod.Text))
          Next
          VB6.ShowForm(frm, 1, Me)
+         frm.Dispose()
       Catch ex As Exception
          ShowError(ex, "cmdNtrnEdit_Click")
       End Try

@@ -11,6 +11,7 @@ Partial Friend Class MainForm
 		Try
 			Dim frmS As New frmSearch
 			VB6.ShowForm(frmS, VB6.FormShowConstants.Modal, Me)
+			frmS.Dispose()
 
 			If SearchOperator = "cancel" Then Exit Sub
 
@@ -226,8 +227,9 @@ Partial Friend Class MainForm
 			Me.Enabled = False
 			Me.Refresh()
 
-			If gridRecipes.Rows.Count > 1 Then
-				' Errors from saving the preference are swallowed so that shutdown carries on.
+			' Not after a restore, which has closed the connection.
+			If gridRecipes.Rows.Count > 1 And justRestored = False Then
+				' save_pref shows its own errors; anything else is swallowed so that shutdown carries on.
 				Try
 					Call save_pref("PDACookbookPrefs", "last_recipe", "", CStr(gridRecipes.GetData(gridRecipes.RowSel, 4)))
 				Catch

@@ -64,17 +64,17 @@ Friend Class frmExport
                         NutrString &= NutrientsPerServing(0)
                         If UBound(NutrientsPerServing) > 0 Then NutrString &= NutrientsPerServing(1)
                         If UBound(NutrientsPerServing) > 1 Then NutrString &= " " & NutrientsPerServing(2)
-                        NutrString &= ";"
+                        NutrString &= "; "
                     End If
                 Next
-                ' Puts the fat calories in brackets, so "Fat; 10 calories from fat;" becomes "Fat
-                ' (10 calories from fat);".
+                ' Puts the fat calories in brackets, so "Fat; 10 calories from fat; " becomes "Fat
+                ' (10 calories from fat); ".
                 If InStr(1, NutrString, "calories from fat") > 0 Then
                     NutrString = Replace(NutrString, "calories from fat;", "calories from fat);")
                     NutrString = Replace(NutrString, "Fat; ", "Fat (")
                 End If
-                If NutrString.EndsWith(";") Then
-                    NutrString = NutrString.Substring(0, NutrString.Length - 1) & "."
+                If NutrString.EndsWith("; ") Then
+                    NutrString = NutrString.Substring(0, NutrString.Length - 2) & "."
                 End If
             Else
                 NutrString = RS.Item(8)
@@ -99,21 +99,28 @@ Friend Class frmExport
                 ArrayNutr = Split(RS.Item(6), "~", , CompareMethod.Text)
                 For X = 0 To UBound(ArrayNutr) - 1
                     If ArrayNutr(X).Length > 3 Then
-                        ' An entry with no amount gets extra separators, so the Split below always
-                        ' yields indexes 0 to 2. Other entries must already contain two "|".
-                        If ArrayNutr(X).StartsWith("|") Then
+                        ' An entry with no separators gets them, so the Split below always yields
+                        ' indexes 0 to 2. Other entries must already contain two "|".
+                        If InStr(ArrayNutr(X), "|") = 0 Then
                             ArrayNutr(X) = "||" & ArrayNutr(X)
                         End If
                         NutrientsPerServing = Split(ArrayNutr(X), "|")
                         ' Meal-Master columns are a right-aligned amount of 7 characters and a
-                        ' unit of 2. Long text is cut at 28 characters and continues indented by
-                        ' 11, which is 7+1+2+1.
+                        ' unit of 2. Long text is cut at its last space within 28 characters and
+                        ' continues on a line of 11 spaces, which is 7+1+2+1, and "-".
                         NutrientsPerServing(0) = NutrientsPerServing(0).PadLeft(7)
-                        NutrientsPerServing(1) = NutrientsPerServing(1).PadRight(2)
+                        NutrientsPerServing(1) = NutrientsPerServing(1).PadRight(2).Substring(0, 2)
                         If NutrientsPerServing(2).Length > 28 Then
-                            NutrientsPerServing(2) = NutrientsPerServing(2).Substring(0, 28) & CR & Space(11) & Mid(NutrientsPerServing(2), 29)
+                            c = InStrRev(NutrientsPerServing(2), " ", 29)
+                            If c = 0 Then c = 29
+                            NutrientsPerServing(2) = NutrientsPerServing(2).Substring(0, c - 1) & CR & Space(11) & "-" & Trim(Mid(NutrientsPerServing(2), c))
                         End If
-                        PrintLine(lngFilenum, NutrientsPerServing(0) & " " & NutrientsPerServing(1) & " " & NutrientsPerServing(2))
+                        ' A section line, "||---NAME---", is written as Meal-Master's "-----NAME-----".
+                        If ArrayNutr(X).StartsWith("||---") Then
+                            PrintLine(lngFilenum, "--" & NutrientsPerServing(2) & "--")
+                        Else
+                            PrintLine(lngFilenum, NutrientsPerServing(0) & " " & NutrientsPerServing(1) & " " & NutrientsPerServing(2))
+                        End If
                     End If
                 Next
                 PrintLine(lngFilenum)
@@ -189,7 +196,7 @@ Friend Class frmExport
                 ArrayNutr = Split(RS.Item(6), "~", , CompareMethod.Text)
                 For X = 0 To UBound(ArrayNutr) - 1
                     If Len(ArrayNutr(X)) > 3 Then
-                        If ArrayNutr(X).StartsWith("|") Then
+                        If InStr(ArrayNutr(X), "|") = 0 Then
                             ArrayNutr(X) = "||" & ArrayNutr(X)
                         End If
                         NutrientsPerServing = Split(ArrayNutr(X), "|")

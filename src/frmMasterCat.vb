@@ -257,6 +257,7 @@ Friend Class frmMasterCat
     Private Sub cmdImport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdImport.Click
         Dim frmIdata As New frmImportMaster
         frmIdata.ShowDialog()
+        frmIdata.Dispose()
         ' Reload so the grid reflects any changes made while the import dialog was open.
         load_list()
     End Sub

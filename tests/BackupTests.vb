@@ -22,7 +22,7 @@ Public Class BackupTests
     End Sub
 
     ' A backup, restored after the data changed (in a process of its own: restore ends the
-    ' program), brings back the database and the picture it held.
+    ' program with no error), brings back the database and the picture it held.
     Public Sub TestRestoreBringsBackBackup()
         App.FreshData()
         GridTests.Query("UPDATE PDACookbookRecipes SET Serves=? WHERE [Key]=?", "12", "banana bread")
@@ -34,6 +34,7 @@ Public Class BackupTests
         Dim started As Date = Now
         Dim output As String = App.RunChild("BackupChild.Restore", 30)
         Check.IsTrue((Now - started).TotalSeconds < 30 AndAlso Not output.Contains("still running"), "the program ends: " & output)
+        Check.IsTrue(Not IO.File.Exists(dataPath & "errorlog.txt") OrElse Not IO.File.ReadAllText(dataPath & "errorlog.txt").Contains("save_pref"), "no error box on closing")
         con.Close()
         con.Open()
         Check.Equal("12", GridTests.Query("SELECT Serves FROM PDACookbookRecipes WHERE [Key]=?", "banana bread"), "the backup's data")

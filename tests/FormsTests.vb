@@ -132,6 +132,13 @@ Public Class FormsTests
                                   End Sub)
         Check.Equal("Ground Cumin", GridTests.Query("SELECT Ingredient FROM PDACookbookIngr WHERE [Key]=?", "ground cumin"), "each line is saved under its key")
     End Sub
+
+    ' The dialogs made with New are disposed once closed: one left to Mono's finalizer can end
+    ' the program (in a process of its own) with a GDI+ error.
+    Public Sub TestClosedDialogsLeaveNothingToFinalizer()
+        Dim output As String = App.RunChild("FormsChild.DialogsThenCollect")
+        Check.IsTrue(output.Contains("disposed 4 of 4") AndAlso output.Contains("collected"), "closed dialogs disposed, and the program goes on: " & output)
+    End Sub
 End Class
 
 ' The expired trial in a process of its own: a refused registration ends the program.
@@ -145,5 +152,35 @@ Public Class FormsChild
                                                   End Sub)
         App.Start()
         Console.WriteLine("still running")
+    End Sub
+
+    ' Import... of a file that is not there and the ingredient editor with an entry not added,
+    ' each with its message box, the nutrition editor and the search; then a garbage collection.
+    Public Sub DialogsThenCollect()
+        App.Start()
+        Dim shown As New List(Of Form)
+        FormsTests.InDialog(Of frmMasterCat)("Ingredient Master List", Sub() App.Main.mnuEditMasterIngr.PerformClick(),
+                                             Sub(m) FormsTests.InDialog(Of frmImportMaster)("Import Master List", Sub() m.cmdImport.PerformClick(),
+                                                                                            Sub(i)
+                                                                                                shown.Add(i)
+                                                                                                Dialogs.Answer("Import Master List", DialogResult.OK)
+                                                                                                i.txtFile.Text = "missing.txt"
+                                                                                                i.cmdOK.PerformClick()
+                                                                                            End Sub))
+        FormsTests.InDialog(Of frmIngredient)("Edit Ingredients", Sub() App.Main.cmdIngrEdit.PerformClick(),
+                                              Sub(d)
+                                                  shown.Add(d)
+                                                  Dialogs.Answer("Changes Not Saved", DialogResult.Yes)
+                                                  d.cboIngr.Text = "salt"
+                                                  d.cmdOK.PerformClick()
+                                              End Sub)
+        App.Main.RecipeTabs.SelectedTab = App.Main.TabPage2
+        FormsTests.InDialog(Of frmNutrition)("Edit Nutritional Information", Sub() App.Main.cmdNtrnEdit.PerformClick(), AddressOf shown.Add)
+        FormsTests.InDialog(Of frmSearch)("Search Recipes", Sub() App.Main.cmdSearch.PerformClick(), AddressOf shown.Add)
+        Console.WriteLine("disposed " & shown.Where(Function(f) f.IsDisposed).Count() & " of " & shown.Count)
+        shown.Clear()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        Console.WriteLine("collected")
     End Sub
 End Class

@@ -188,4 +188,19 @@ Public Class ImportTests
         Import(dataPath & "export.txt", "MealMaster", False, False)
         Check.Equal(Recipe("banana bread", "Ingredients") & "|8|Breads~", Recipe("banana bread#2", "Ingredients") & "|" & Recipe("banana bread#2", "Serves") & "|" & Recipe("banana bread#2", "Category"), "the file imports again")
     End Sub
+
+    ' Entries with no amount, a section line, units over two characters, a name over 28 and the
+    ' fat calories, exported to each format, come back whole when the files are imported again.
+    Public Sub TestExportImportsBackWhole()
+        App.FreshData()
+        Dim ingredients As String = "2|cloves|garlic~||Whipped cream~||---GARNISH---~1/2|c|Butter softened at room temperature~"
+        GridTests.Query("UPDATE PDACookbookRecipes SET Ingredients=?, Nutrition=?, Instructions=? WHERE [Key]=?", ingredients, "450||Calories~20|g|Fat~40|%|calories from fat~", "Mix." & vbCrLf & "Exchanges: 2 Fat.", "banana bread")
+        Export(False, False)
+        Import(dataPath & "export.txt", "MealMaster", False, False)
+        Check.Equal(ingredients.Replace("cloves", "cl"), Recipe("banana bread#2", "Ingredients"), "Meal-Master: units in their column, every line, names whole")
+        Dim text As String = Export(True, False)
+        Check.IsTrue(text.Contains(": 450 Calories; 20g Fat (40% calories from fat).  Exchanges"), "the nutrition's brackets: " & text)
+        Import(dataPath & "export.txt", "MealMaster", False, False)
+        Check.Equal(ingredients, Recipe("banana bread#3", "Ingredients"), "MasterCook: every line")
+    End Sub
 End Class

@@ -4,6 +4,7 @@
 # Palm, WM or BB from PDACOOKBOOK_INSTALL_TYPE), install_date (new when the type changes) and app_path;
 # a WM install also gets the synchronizer (the tools' stand-in, build/QuareNoSync.exe) registered as
 # HKLM\Software\Microsoft\Windows CE Services\AutoStartOnConnect "QuareNo Sync".
+# Help > Help File hands the help file to Debian's xchm (MONO_HELP_VIEWER).
 set -e
 cd "$(dirname "$0")"
 dotnet build src/PDACookbookPlus.vbproj -o build -nologo -clp:ErrorsOnly
@@ -19,5 +20,5 @@ if [ "$type" = WM ]; then
     mkdir -p "$sync"
     printf '<values>\n<value name="QuareNo Sync"\ntype="string">%s</value>\n</values>\n' "$PWD/build/QuareNoSync.exe" > "$sync/values.xml"
 fi
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_HELP_VIEWER=xchm
 if [ -n "$DISPLAY" ]; then exec mono build/PDACookbookPlus.exe; else exec xvfb-run -a -s "-screen 0 1280x1024x24" mono build/PDACookbookPlus.exe; fi

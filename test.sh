@@ -4,7 +4,7 @@
 set -e
 cd "$(dirname "$0")"
 need=""
-for p in mono-complete xvfb xauth sqlite3 xdg-utils x11-utils; do dpkg -s $p >/dev/null 2>&1 || need="$need $p"; done
+for p in mono-complete xvfb xauth sqlite3 xdg-utils x11-utils fp-utils xchm; do dpkg -s $p >/dev/null 2>&1 || need="$need $p"; done
 if [ -n "$need" ]; then apt-get update && DEBIAN_FRONTEND=noninteractive apt-get install -y $need; fi
 dotnet build tests/Tests.vbproj -o build -nologo -clp:ErrorsOnly
 export HOME=$(mktemp -d) MONO_IOMAP=all

@@ -81,7 +81,7 @@ Partial Class PrintPreview
         'PrintPreview
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(624, 444)
         Me.Controls.Add(Me.C1PrintPreviewControl1)
         Me.MinimizeBox = False

@@ -166,7 +166,7 @@ Partial Class frmAbout
 		'
 		Me.AcceptButton = Me.cmdOK
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.CancelButton = Me.cmdOK
 		Me.ClientSize = New System.Drawing.Size(423, 408)

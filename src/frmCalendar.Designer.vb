@@ -89,7 +89,7 @@ Partial Class frmCalendar
         '
         Me.AcceptButton = Me.cmdOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(250, 283)
         Me.Text = "Add to Menu"

@@ -176,11 +176,10 @@ Partial Class frmCategory
         '
         Me.AcceptButton = Me.cmdSave
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(492, 310)
-        Me.ControlBox = False
         Me.Controls.Add(Me.cmdIngrEdit)
         Me.Controls.Add(Me.cmdCatAdd)
         Me.Controls.Add(Me.cmdCatDelete)
@@ -201,6 +200,7 @@ Partial Class frmCategory
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Edit Recipe Categories"
+        Me.ControlBox = False
         Me.ResumeLayout(False)
 
     End Sub

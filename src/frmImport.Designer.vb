@@ -444,11 +444,10 @@
         'frmImport
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(492, 471)
-        Me.ControlBox = False
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.Frame2)
         Me.Controls.Add(Me.cmdSelect)
@@ -468,6 +467,7 @@
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Import Recipes"
+        Me.ControlBox = False
         Me.Frame2.ResumeLayout(False)
         Me.Frame2.PerformLayout()
         Me.GroupBox1.ResumeLayout(False)

@@ -87,7 +87,7 @@ Partial Class frmImportMaster
         '
         Me.AcceptButton = Me.cmdOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(390, 100)
         Me.Text = "Import Master List"

@@ -264,7 +264,7 @@ Partial Class frmMasterCat
         'frmMasterCat
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(561, 310)
         Me.Controls.Add(Me.lblKey)

@@ -108,11 +108,10 @@ Partial Class frmNag
 		'frmNag
 		'
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.CancelButton = Me.cmdEnterCode
 		Me.ClientSize = New System.Drawing.Size(524, 161)
-		Me.ControlBox = False
 		Me.Controls.Add(Me.cmdEnterCode)
 		Me.Controls.Add(Me.cmdCancel)
 		Me.Controls.Add(Me.cmdOK)
@@ -130,6 +129,7 @@ Partial Class frmNag
 		Me.ShowInTaskbar = False
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 		Me.Text = "Evaluation Version..."
+		Me.ControlBox = False
 		Me.TopMost = True
 		Me.ResumeLayout(False)
 

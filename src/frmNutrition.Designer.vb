@@ -288,7 +288,7 @@ Partial Class frmNutrition
 		'frmNutrition
 		'
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.CancelButton = Me.cmdCancel
 		Me.ClientSize = New System.Drawing.Size(555, 341)

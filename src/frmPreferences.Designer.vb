@@ -412,10 +412,9 @@
         'frmPreferences
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(618, 353)
-        Me.ControlBox = False
         Me.Controls.Add(Me.grpWM)
         Me.Controls.Add(Me.grpHH)
         Me.Controls.Add(Me.grpPalm)
@@ -433,6 +432,7 @@
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Preferences"
+        Me.ControlBox = False
         Me.Frame1.ResumeLayout(False)
         Me.Frame1.PerformLayout()
         Me.grpPalm.ResumeLayout(False)

@@ -246,7 +246,7 @@ Partial Class frmPrintOptions
         '
         Me.AcceptButton = Me.cmdPrint
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.CancelButton = Me.Command1
         Me.ClientSize = New System.Drawing.Size(294, 336)

@@ -113,10 +113,9 @@
 		Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
 		Me.AcceptButton = Me.cmdCodeOK
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.ClientSize = New System.Drawing.Size(367, 175)
-		Me.ControlBox = False
 		Me.Controls.Add(Me.Label1)
 		Me.Controls.Add(Me.txtCode)
 		Me.Controls.Add(Me.cmdCodeOK)
@@ -135,6 +134,7 @@
 		Me.ShowInTaskbar = False
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 		Me.Text = "Register Software"
+		Me.ControlBox = False
 		Me.ResumeLayout(False)
 		Me.PerformLayout()
 

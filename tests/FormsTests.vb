@@ -49,6 +49,16 @@ Public Class FormsTests
         App.Forms.frmRegister = Nothing
     End Sub
 
+    ' The trial notice opens at its designed size, with its bottom button whole.
+    Public Sub TestTrialNoticeOpensAtItsDesignedSize()
+        App.Start()
+        InDialog(Of frmNag)("Evaluation Version", AddressOf show_trial_info,
+                            Sub(n)
+                                Check.Equal("{Width=524, Height=161}", n.ClientSize.ToString(), "the trial notice opens at its designed client size")
+                                Check.IsTrue(n.ClientRectangle.Contains(n.cmdCancel.Bounds), "with Remind Me Later whole inside it")
+                            End Sub)
+    End Sub
+
     Public Sub TestExpiredTrialFailedRegistrationEnds()
         App.Start()
         Dim stored As String = ReadINI("Main", "Parameter1", "", INIfile)

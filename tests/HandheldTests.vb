@@ -1,4 +1,5 @@
-' Pictures, web pages and the handhelds' desktop tools: the hand-offs to what lies outside the program.
+' Pictures, web pages, the help file and the handhelds' desktop tools: the hand-offs to what lies
+' outside the program.
 Public Class HandheldTests
     ' A picture chosen for a recipe and saved is copied into graphics\ and shows when the recipe
     ' is selected again; choosing that copy for another recipe keeps it whole.
@@ -42,6 +43,25 @@ Public Class HandheldTests
         Finally
             Environment.SetEnvironmentVariable("PATH", path)
         End Try
+    End Sub
+
+    ' Help > Help File hands the help file built beside the program, as a path that exists, to the
+    ' help viewer MONO_HELP_VIEWER names (here a copy of the tools' stand-in, which logs it).
+    Public Sub TestHelpFileHandedToViewer()
+        App.Start()
+        Dim viewer As String = IO.Path.Combine(TempDir("testhelp"), "HelpViewer.exe")
+        IO.File.Copy(IO.Path.Combine(App.ProgramDir, "QuareNoSync.exe"), viewer, True)
+        Dim log As String = IO.Path.Combine(IO.Path.GetDirectoryName(viewer), "handheld-tools.log")
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
+        Try
+            App.Main.mnuManual.PerformClick()
+            Dialogs.WaitFor(Function() IO.File.Exists(log), "the help viewer")
+        Finally
+            Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Nothing)
+        End Try
+        Dim help As String = IO.Path.Combine(App.ProgramDir, "PDACookbook Help.chm")
+        Check.Equal("HelpViewer.exe" & vbTab & help, IO.File.ReadAllText(log).TrimEnd(), "the viewer gets the help file's path")
+        Check.IsTrue(IO.File.Exists(help), "the build made the help file")
     End Sub
 
     ' Reinstall Handheld Software on a Palm install runs Palm Desktop's conduit registration and

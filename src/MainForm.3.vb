@@ -470,36 +470,34 @@ Partial Friend Class MainForm
 
          'If RECIPE NAME IS CHANGED FROM INITIAL VALUE, DELETE INITIAL KEY
          If RecipeName <> oldName Then
-            ' Renaming an existing recipe deletes the old record and saves the recipe again as a
-            ' new added record with status 8.
-            If Mode = "Add" Or Not RecipeName = oldName Then
-               If Not Mode = "Add" Then delete_record(oldKey, "PDACookbookRecipes")
-               'set to duplicate so it saves as new
-               Mode = "Add"
-               status = 8
-               'Check for duplicate keys
+            ' Renaming an existing recipe deletes the old record. A renamed, new or copied recipe is
+            ' saved as a new added record with status 8, under a key that no other recipe holds.
+            If Not Mode = "Add" Then delete_record(oldKey, "PDACookbookRecipes")
+            'set to duplicate so it saves as new
+            Mode = "Add"
+            status = 8
+            'Check for duplicate keys
+            cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
+            cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@Key", ivar1)
+            Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            Do While reader.HasRows
+               If dupeCount = 0 Then
+                  ' The first clash adds a two-digit number. Later clashes replace those two
+                  ' digits, so "Soup" becomes "Soup00", then "Soup01", and so on.
+                  ivar1 = ivar1 & Format(dupeCount, "00")
+               Else
+                  ivar1 = ivar1.Substring(0, ivar1.Length - 2) & Format(dupeCount, "00")
+               End If
+               dupeCount += 1
+               reader.Close()
                cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
                cmd.Parameters.Clear()
                cmd.Parameters.AddWithValue("@Key", ivar1)
-               Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
-               Do While reader.HasRows
-                  If dupeCount = 0 Then
-                     ' The first clash adds a two-digit number. Later clashes replace those two
-                     ' digits, so "Soup" becomes "Soup00", then "Soup01", and so on.
-                     ivar1 = ivar1 & Format(dupeCount, "00")
-                  Else
-                     ivar1 = ivar1.Substring(0, ivar1.Length - 2) & Format(dupeCount, "00")
-                  End If
-                  dupeCount += 1
-                  reader.Close()
-                  cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
-                  cmd.Parameters.Clear()
-                  cmd.Parameters.AddWithValue("@Key", ivar1)
-                  reader = cmd.ExecuteReader()
-               Loop
-               reader.Close()
-               cmd.Parameters.Clear()
-            End If
+               reader = cmd.ExecuteReader()
+            Loop
+            reader.Close()
+            cmd.Parameters.Clear()
          End If
 
          'When editing, we set status to edited but don't want to loose "added" status. Also if previous records were deleted on the palm, we want them to show back up as added (new).

@@ -138,6 +138,8 @@ Module CommonMod
 
         Catch ex As Exception
             ShowError(ex, "delete_record")
+        Finally
+            If dt IsNot Nothing Then dt.Close()
         End Try
     End Sub
 
@@ -161,6 +163,8 @@ Module CommonMod
 
         Catch ex As Exception
             ShowError(ex, "delete_index")
+        Finally
+            If dt IsNot Nothing Then dt.Close()
         End Try
     End Sub
 
@@ -185,6 +189,8 @@ Module CommonMod
 
         Catch ex As Exception
             ShowError(ex, "delete_record_bynum")
+        Finally
+            If dt IsNot Nothing Then dt.Close()
         End Try
     End Sub
 
@@ -233,7 +239,9 @@ Module CommonMod
                 End If
                 zip.Close()
             Catch
+                zip.Close()
                 MessageBox.Show("Can't create backup file, please try again." & CR & CR & "Directory: " & backupPath & CR & CR & "Filename: " & zipname, "Backup Failed")
+                Exit Sub
             End Try
 
             result = MsgBox("Database backup complete." & CR & CR & "The backup has been saved to:" & CR & backupPath & CR & CR & "The filename is: " & CR & zipname, MsgBoxStyle.OkOnly, "Backup Complete")
@@ -593,11 +601,11 @@ Module CommonMod
     Public Sub DeleteDSN(ByVal sDSN As String)
         Dim rkSubKey As RegistryKey
 
-        rkSubKey = Registry.CurrentUser.OpenSubKey("Software\ODBC\ODBC.INI\ODBC Data Sources\" & sDSN)
+        rkSubKey = Registry.CurrentUser.OpenSubKey("Software\ODBC\ODBC.INI\ODBC Data Sources", True)
         If rkSubKey IsNot Nothing Then
-            Registry.CurrentUser.DeleteSubKeyTree("Software\ODBC\ODBC.INI\ODBC Data Sources\" & sDSN)
+            rkSubKey.DeleteValue(sDSN, False)
         End If
-        ' Each tree is deleted only after OpenSubKey finds it, because DeleteSubKeyTree throws on
+        ' The tree is deleted only after OpenSubKey finds it, because DeleteSubKeyTree throws on
         ' a missing key.
         rkSubKey = Registry.CurrentUser.OpenSubKey("Software\ODBC\ODBC.INI\" & sDSN)
         If rkSubKey IsNot Nothing Then
@@ -730,8 +738,10 @@ Module CommonMod
         End If
     End Sub
 
+    ' Held by the module, so the named mutex stays open while the program runs.
+    Private namedmutex As Threading.Mutex
+
     Public Sub check_single_instance()
-        Dim namedmutex As Threading.Mutex
         Dim IsSingleInstance As Boolean
 
         ' IsSingleInstance is True only when this call created the named mutex. End stops the
@@ -932,7 +942,9 @@ Module CommonMod
         Dim s As String
 
         If fld <> "" Then
-            ' Braces are escaped because they open and close groups in RTF.
+            ' Backslashes and braces are escaped because they start control words and open and
+            ' close groups in RTF.
+            fld = Replace(fld, "\", "\\")
             fld = Replace(fld, "}", "\}")
             fld = Replace(fld, "{", "\{")
             fld = Replace(fld, CR, "\line\tab ")
@@ -956,7 +968,7 @@ Module CommonMod
         Do
             sngElapsed = DateAndTime.Timer
             If sngElapsed < sngStart Then
-                sngFinish = sngStart - 24 * 60 * 60
+                sngFinish = sngStart + sngDelay - 24 * 60 * 60
             End If
             System.Windows.Forms.Application.DoEvents()
         Loop Until sngElapsed >= sngFinish

@@ -301,6 +301,7 @@ Partial Friend Class MainForm
             'Close the ACCESS Connection
             myReader.Close()
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Close()
             ShowError(ex, "CopyMenu")
         End Try
 
@@ -463,6 +464,7 @@ Partial Friend Class MainForm
 
                     ''''Clear anything in the picture box first
                     lblPicFile.Text = ""
+                    If imgPicture.Image IsNot Nothing Then imgPicture.Image.Dispose()
                     imgPicture.Image = Nothing
 
                     lblPicFile.Text = myReader.GetString(13)
@@ -478,6 +480,7 @@ Partial Friend Class MainForm
             End If
 
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Close()
             ShowError(ex, "ShowFields")
         End Try
 

@@ -143,10 +143,12 @@ Partial Friend Class MainForm
          ' The picture is looked up by its name inside the graphics folder under dataPath. Nothing
          ' happens when no picture is set.
          sImagePath = dataPath & "graphics\" & Me.lblPicFile.Text
+         ' A picture chosen but not saved yet is still named by its full path.
+         If lblPicFile.Text.IndexOfAny("\/".ToCharArray()) >= 0 Then sImagePath = lblPicFile.Text
 
          If My.Computer.FileSystem.FileExists(sImagePath) Then
             instance = Me.Handle.ToInt32()
-            OpenWebSite(instance, dataPath & "graphics\" & lblPicFile.Text)
+            OpenWebSite(instance, sImagePath)
          Else
             MsgBox("Picture not found: " & vbCrLf & vbCrLf & sImagePath, vbOKOnly, "File Not Found")
          End If
@@ -202,7 +204,7 @@ Partial Friend Class MainForm
    Private Sub cmdMenuAdd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMenuAdd.Click
       'OPEN CALENDAR FOR ADDING RECIPE TO A MENU
       Try
-         If gridRecipes.Rows.Count = 0 Then Return
+         If gridRecipes.Rows.Count <= 1 Then Return
          VB6.ShowForm(frmCalendar, 1, Me)
       Catch ex As Exception
          ShowError(ex, "cmdMenuAdd_Click")
@@ -343,6 +345,7 @@ Partial Friend Class MainForm
                oldRating = cboRating.Text
                oldPrepTime = txtPrepTime.Text
                lblPicFile.Text = ""
+               If imgPicture.Image IsNot Nothing Then imgPicture.Image.Dispose()
                imgPicture.Image = Nothing
                eb = ""
             Else
@@ -614,8 +617,9 @@ Partial Friend Class MainForm
       Catch ex As Exception
          ShowError(ex, "cmdNewSave_Click")
       Finally
-         ' This runs even after the blank-title Exit Sub, so the form always leaves edit mode.
-         ChangeMode("Clear")
+         ' The form leaves edit mode after an error too, but not after the blank-title Exit Sub,
+         ' so that a title can be entered and the recipe saved.
+         If RecipeName <> "" Then ChangeMode("Clear")
       End Try
    End Sub
 
@@ -649,7 +653,9 @@ Partial Friend Class MainForm
          OpenFileDialog1.FileName = ""
          If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             lblPicFile.Text = OpenFileDialog1.FileName
+            Dim oldImage As Image = imgPicture.Image
             imgPicture.Image = System.Drawing.Image.FromFile(lblPicFile.Text)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' Edit mode is turned on so the new picture can be saved or cancelled.
             ChangeMode("Edit")
          End If

@@ -116,12 +116,14 @@ Partial Friend Class MainForm
                 tmpName = SaveFileDialog1.FileName
 
                 If tmpName = "" Then
+                    reader.Close()
                     Exit Sub
                 End If
                 If My.Computer.FileSystem.FileExists(tmpName) Then
                     result = MsgBox("The filename already exists.  Would you like to overwrite the current file?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "File Exists")
                     ' 7 is the MsgBox result for No.
                     If result = 7 Then
+                        reader.Close()
                         Exit Sub
                     End If
                 End If
@@ -490,9 +492,9 @@ Partial Friend Class MainForm
             txtIngredients.Text = ""
 
             For I = 0 To UBound(NewIngredients) - 1
-                ' Appending "|" makes sure NewIngr(1) exists even when an entry holds only an
-                ' amount.
-                NewIngr = Split(NewIngredients(I) & "|", "|")
+                ' Appending "||" makes sure NewIngr(1) and NewIngr(2) exist even when an entry holds
+                ' only an amount.
+                NewIngr = Split(NewIngredients(I) & "||", "|")
                 Ingr_sm = NewIngr(1)
                 ' "T" and "T." keep their case, and every other unit is lowercased before the
                 ' lookup. So the case of those two stays significant when matched against
@@ -582,7 +584,7 @@ Partial Friend Class MainForm
 
             ' Only the unit names are standardised here; amounts are copied as they are.
             For I = 0 To UBound(NewIngredients) - 1
-                NewIngr = Split(NewIngredients(I) & "|", "|")
+                NewIngr = Split(NewIngredients(I) & "||", "|")
                 Ingr_sm = NewIngr(1)
                 If Ingr_sm <> "T" And Ingr_sm <> "T." Then
                     Ingr_sm = LCase(Ingr_sm)

@@ -431,13 +431,13 @@ Module Module1
 	End Function
 	''' <summary>
 	''' Matches against column 0 only, up to the count in units_array(0, 0). "T", "T." and "Tbl"
-	''' keep their case, so they stay apart from "t" and "t."; "%DV" and "% DV" do too. u is ByRef
-	''' and comes back lowercased to the caller.
+	''' keep their case, so they stay apart from "t" and "t."; "%DV", "% DV" and "IU" do too, as the
+	''' nutrition units hold them so. u is ByRef and comes back lowercased to the caller.
 	''' </summary>
 	Public Function isUnit(ByRef u As String) As Boolean
 		Dim i As Integer
 		Dim found As Boolean = False
-		If u <> "T" And u <> "T." And u <> "Tbl" And u <> "%DV" And u <> "% DV" Then u = LCase(u)
+		If u <> "T" And u <> "T." And u <> "Tbl" And u <> "%DV" And u <> "% DV" And u <> "IU" Then u = LCase(u)
 		For i = 1 To CInt(Val(units_array(0, 0)))
 			If u = units_array(i, 0) Then
 				found = True

@@ -10,6 +10,17 @@ Public Class BackupTests
         Check.Equal((dataPath & "Backup\").Replace("\", "/"), IO.Path.GetDirectoryName(first) & "/", "the default folder")
         Check.IsTrue(Text.RegularExpressions.Regex.IsMatch(IO.Path.GetFileName(first), "^PDACookbook-\d{8}-\d{4}\.zip$"), "the name " & first)
         Check.Equal("PDACookbookPlus.mdb|pie.jpg", String.Join("|", Names(Unzip(first))), "the databases and the picture")
+        Dim notFolder As String = IO.Path.Combine(HandheldTests.TempDir("testbackup"), "file")
+        IO.File.WriteAllText(notFolder, "")
+        Dialogs.Answer("Backup Location", DialogResult.No)
+        Dialogs.Answer("Browse", Sub(f)
+                                     App.Main.FolderBrowserDialog.SelectedPath = notFolder
+                                     f.DialogResult = DialogResult.OK
+                                 End Sub)
+        ' A backup that can't be written is not reported complete: Dialogs fails the test on
+        ' a window it doesn't expect.
+        Dialogs.Answer("Backup Failed", DialogResult.OK)
+        App.Main.mnuBackup.PerformClick()
         Dim chosen As String = HandheldTests.TempDir("testbackup")
         Dialogs.Answer("Browse", Sub(f)
                                      App.Main.FolderBrowserDialog.SelectedPath = chosen

@@ -169,9 +169,9 @@ Public Class MiscTests
 
     Public Sub TestSmartPasteNutrition()
         Load("Banana Bread")
-        My.Computer.Clipboard.SetText("Calories 250" & vbLf & "Total Fat 12g (Saturated Fat 3g)" & vbCrLf & "Sodium 300 mg, Iron 2mg" & vbLf & "Vitamin A 10 %DV")
+        My.Computer.Clipboard.SetText("Calories 250" & vbLf & "Total Fat 12g (Saturated Fat 3g)" & vbCrLf & "Sodium 300 mg, Iron 2mg" & vbLf & "Vitamin A 10 %DV" & vbLf & "Vitamin D 400 IU")
         App.Main.mnuSmartNtrn.PerformClick()
-        Check.Equal("250||Calories~12|g|Total Fat~3|g|Saturated Fat~300|mg|Sodium~2|mg|Iron~10|%DV|Vitamin A~", App.Main.txtNutrition.Text, "amount and unit read from the end of each item")
+        Check.Equal("250||Calories~12|g|Total Fat~3|g|Saturated Fat~300|mg|Sodium~2|mg|Iron~10|%DV|Vitamin A~400|IU|Vitamin D~", App.Main.txtNutrition.Text, "amount and unit read from the end of each item")
         Check.Equal("Saturated Fat", App.Main.gridNutrition.GetData(3, 2), "the nutrition list shows them")
         App.Main.cmdNewCancel.PerformClick()
     End Sub
@@ -188,6 +188,14 @@ Public Class MiscTests
         App.Main.mnuConvertStdUnits.PerformClick()
         Check.Equal("2|c|flour~1|tbsp|sugar~1|tbsp|butter~1|tsp|salt~2|lb|apples~", App.Main.txtIngredients.Text, "units become the standard US ones, T apart from t")
         Check.Equal("c", App.Main.grdIngredients.GetData(1, 1), "the list shows them")
+        App.Main.cmdNewCancel.PerformClick()
+        GridTests.Query("UPDATE PDACookbookRecipes SET Ingredients=? WHERE [Key]=?", "3~1|c|milk~", "banana bread")
+        App.Main.gridRecipes.Row = App.Main.gridRecipes.FindRow("Banana Bread", 1, 0, False)
+        App.Main.mnuUStoMetric.PerformClick()
+        Check.Equal("3||~240|ml|milk~", App.Main.txtIngredients.Text, "an entry with only an amount is kept")
+        App.Main.cmdNewCancel.PerformClick()
+        App.Main.mnuConvertStdUnits.PerformClick()
+        Check.Equal("3||~1|c|milk~", App.Main.txtIngredients.Text, "by either conversion")
         App.Main.cmdNewCancel.PerformClick()
     End Sub
 

@@ -24,6 +24,7 @@ Public Class RecipeTests
         M.cmdNewSave.PerformClick()
         Check.IsTrue(Dialogs.Shown().Contains("The Title cannot be blank"), "a blank title is refused")
         Check.Equal(6L, Count(), "and nothing is saved")
+        Check.IsTrue(M.cmdNewSave.Visible, "the form stays in edit mode for the title")
         M.txtName.Text = "Lentil Stew"
         Check.IsTrue(M.cmdNewSave.Visible AndAlso M.txtServes.Text = "4", "typing a name with nothing loaded starts a new recipe")
         M.txtServes.Text = "3"

@@ -582,9 +582,9 @@ Partial Friend Class MainForm
             mainGrid = Split(ivar5, "~", -1, CompareMethod.Text)
             For j = 0 To UBound(mainGrid) - 1
                Dim ingrPart() As String
-               ' Field 2 of each ingredient record is the name recorded in the lookup list. Each
-               ' record needs at least three fields.
-               ingrPart = Split(mainGrid(j), "|", -1)
+               ' Field 2 of each ingredient record is the name recorded in the lookup list.
+               ' Appending "||" gives an entry of only an amount a blank name, which save_master skips.
+               ingrPart = Split(mainGrid(j) & "||", "|", -1)
                save_master("add", 0, CreateKey(ingrPart(2)), ingrPart(2), "", "")
             Next
          End If

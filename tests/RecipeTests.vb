@@ -53,6 +53,11 @@ Public Class RecipeTests
         Check.Equal("Good", Field("Rating", "buttermilk pancakes"), "with the rating")
         Check.Equal(6L, Count(), "no copy is added")
         Check.IsTrue(Not M.cmdNewSave.Visible AndAlso M.txtName.Text = "Buttermilk Pancakes", "the recipe stays loaded")
+        GridTests.Query("UPDATE PDACookbookRecipes SET Ingredients=? WHERE [Key]=?", "3~1|c|milk~", "banana bread")
+        M.gridRecipes.Row = 1
+        M.txtServes.Text = "8"
+        M.cmdNewSave.PerformClick()
+        Check.IsTrue(Field("Serves", "banana bread") = "8" AndAlso Not M.cmdNewSave.Visible, "an entry with only an amount is saved with no error")
     End Sub
 
     Public Sub TestRenameSavesUnderNewKey()

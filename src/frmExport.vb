@@ -282,10 +282,10 @@ Friend Class frmExport
                         End If
                         thumb.Dispose()
                         ' The zip entry name and the CSV column share this name: lowercase, no
-                        ' spaces, and a ".jpg" extension, because shrunk photos are saved as JPEG.
+                        ' spaces, and a ".jpg" extension for a shrunk photo, which is saved as JPEG.
                         strFilename2 = strFilename2.ToLower.Replace(" ", "")
                         key = System.IO.Path.GetExtension(strFilename2)
-                        If key <> ".jpg" Then strFilename2 = strFilename2.Replace(key, ".jpg")
+                        If key <> ".jpg" And ratio < 1 Then strFilename2 = strFilename2.Replace(key, ".jpg")
                         zipFile.Entries.Add(dataPath & "graphics\" & strFilename, strFilename2)
                         If zipFile.Entries.Count > MaxEntrySize Then
                             ' Rolls over to a new zip once one holds 210 entries. It reads the
@@ -430,13 +430,15 @@ Friend Class frmExport
                 End If
             End If
             MsgBox("Export Complete", MsgBoxStyle.OkOnly, "Export")
+            Me.Close()
         Catch ex As Exception
             ShowError(ex, "cmdExport_Click")
+            Me.Close()
         Finally
             ' This runs on every exit from the Try, including the early Exit Sub, so it always
-            ' closes the file number and the dialog.
+            ' closes the file number and the zip. The dialog stays open after an early Exit Sub.
             FileClose(lngFilenum)
-            Me.Close()
+            zipFile.Close()
         End Try
     End Sub
 

@@ -102,7 +102,7 @@
         Me.cmdSelect.Size = New System.Drawing.Size(81, 25)
         Me.cmdSelect.TabIndex = 0
         Me.cmdSelect.Text = "&Select File"
-        Me.ToolTip1.SetToolTip(Me.cmdSelect, "Cancel Changes")
+        Me.ToolTip1.SetToolTip(Me.cmdSelect, "Select the file to import")
         Me.cmdSelect.UseVisualStyleBackColor = False
         '
         'cmdCancel

@@ -41,6 +41,7 @@ Friend Class frmImport
     ''' lists. StartAdd and a format parser must have filled the fields first.
     ''' </summary>
     Public Sub EndAdd()
+        Dim rs As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             If sTitle.Length > 60 Then sTitle = sTitle.Substring(0, 60)
             ' The key comes from the truncated title, so it matches the title that is saved.
@@ -81,7 +82,7 @@ Friend Class frmImport
             cmd.Connection = con
             cmd.CommandText = "SELECT [Key] FROM PDACookbookRecipes WHERE [Key]=?"
             cmd.Parameters.AddWithValue("@Key", kRecipe)
-            Dim rs As System.Data.OleDb.OleDbDataReader = cmd.ExecuteReader
+            rs = cmd.ExecuteReader
             ' chkAddDupe checked means "do not import duplicates": a recipe whose key already
             ' exists is skipped entirely. With it unchecked every recipe is stored, and the loop
             ' below finds a free key.
@@ -156,6 +157,7 @@ Friend Class frmImport
         Catch ex As System.Exception
             ' An error in one recipe is reported and the import goes on with the next.
             ShowError(ex, "EndAdd for " & sTitle)
+            If rs IsNot Nothing Then rs.Close()
         End Try
     End Sub
 
@@ -283,6 +285,7 @@ Friend Class frmImport
                 ' so an import can stop partway.
                 If InstallType = "Palm" AndAlso count_records("PDACookbookRecipes") > 15999 Then
                     result = MsgBox("You may not have more than " & Str(CShort(15999)) & " recipes.  This is a synchronization limit.", MsgBoxStyle.OkOnly, "Database Limit")
+                    FileClose(1)
                     Exit Sub
                 End If
                 ' With the MealMaster option, lines are skipped until one names a known header.
@@ -423,7 +426,7 @@ Friend Class frmImport
                         iGraphic = Replace(Line.Substring(0, s - 1), """""", """", , , CompareMethod.Text)
                         EndAdd()
                     End If
-                ElseIf InStr(1, Line, "Meal-Master", CompareMethod.Text) > 1 Or InStr(1, Line, "RecipeCenter", CompareMethod.Text) > 1 Then
+                ElseIf InStr(1, Line, "Meal-Master", CompareMethod.Text) > 0 Or InStr(1, Line, "RecipeCenter", CompareMethod.Text) > 0 Then
                     StartAdd()
                     If Len(Line) < 3 Then Line = LineInput(1)
                     ' " Title:" plus eight characters skips the label and the space after it.
@@ -880,7 +883,7 @@ Friend Class frmImport
                 If iSel = lstFieldsImport.Items.Count - 1 Then Exit Sub
                 sTmp = GetItemString(lstFieldsImport, iSel)
                 SetItemString(lstFieldsImport, iSel, GetItemString(lstFieldsImport, iSel + 1))
-                SetItemString(lstFieldsImport, lstFieldsImport.SelectedIndex + 1, sTmp)
+                SetItemString(lstFieldsImport, iSel + 1, sTmp)
                 lstFieldsImport.SelectedIndex = iSel + 1
             End If
         Catch ex As System.Exception

@@ -5,9 +5,9 @@ Imports System.Data.OleDb
 
 Public Class ImportTests
     ' File > Import Recipes as a user runs it: the format, the file, the two options and, for CSV,
-    ' the field order picked from the available fields; then Import, and OK to close. A relative
-    ' file name is one of tests/data.
-    Friend Shared Sub Import(ByVal file As String, ByVal format As String, ByVal skipDupes As Boolean, ByVal addMaster As Boolean, Optional ByVal fields As String() = Nothing)
+    ' the field order picked from the available fields (the one at index down then moved down
+    ' once); then Import, and OK to close. A relative file name is one of tests/data.
+    Friend Shared Sub Import(ByVal file As String, ByVal format As String, ByVal skipDupes As Boolean, ByVal addMaster As Boolean, Optional ByVal fields As String() = Nothing, Optional ByVal down As Integer = -1)
         Dialogs.Answer("Import Recipes", Sub(f)
                                              Dim d As frmImport = CType(f, frmImport)
                                              d.optFormatCSV.Checked = format = "CSV"
@@ -22,6 +22,7 @@ Public Class ImportTests
                                                  d.lstFieldsAvailable.SelectedItem = field
                                                  d.cmdAdd.PerformClick()
                                              Next
+                                             If down >= 0 Then d.lstFieldsImport.SelectedIndex = down : d.cmdDown.PerformClick()
                                              d.cmdImport.PerformClick()
                                              d.cmdCancel.PerformClick()
                                          End Sub)
@@ -45,7 +46,7 @@ Public Class ImportTests
 
     Public Sub TestImportCsvInChosenFieldOrder()
         App.FreshData()
-        Import("recipes.csv", "CSV", True, False, {"Title", "IGNORE this field", "Categories", "Categories", "Servings", "Ingredients", "Instructions", "Source"})
+        Import("recipes.csv", "CSV", True, False, {"Title", "IGNORE this field", "Categories", "Categories", "Ingredients", "Servings", "Instructions", "Source"}, 4)
         Check.Equal("Pasta Salad", Recipe("pasta salad", "Name"), "the title column")
         Check.Equal("Salads~Side Dishes~", Recipe("pasta salad", "Category"), "two category columns, the ignored column skipped")
         Check.Equal("6", Recipe("pasta salad", "Serves"), "Serves: label dropped")
@@ -65,6 +66,9 @@ Public Class ImportTests
         Check.Equal("Heat the oven to 375 F. Toss the apples with the sugar, cinnamon and salt. " & vbCrLf & vbCrLf & "Rub the topping together and bake 40 minutes. " & vbCrLf & vbCrLf, Recipe("apple crisp", "Instructions"), "instructions reflowed")
         Check.Equal("1|hd|Lettuce~2|tb|Olive oil~", Recipe("green salad", "Ingredients"), "the second recipe, after the first one's end")
         Check.Equal(8, Count("PDACookbookRecipes"), "two recipes, the text before the first header skipped")
+        ' A header at the start of a line, in a process of its own: a missed header loops for ever.
+        App.RunChild("ImportChild.ImportHeaderAtLineStart", 30)
+        Check.Equal("2|c|Tomatoes~1|ts|Salt~", Recipe("tomato soup", "Ingredients"), "a header in column 1")
     End Sub
 
     Public Sub TestImportMasterCook()
@@ -202,5 +206,13 @@ Public Class ImportTests
         Check.IsTrue(text.Contains(": 450 Calories; 20g Fat (40% calories from fat).  Exchanges"), "the nutrition's brackets: " & text)
         Import(dataPath & "export.txt", "MealMaster", False, False)
         Check.Equal(ingredients, Recipe("banana bread#3", "Ingredients"), "MasterCook: every line")
+    End Sub
+End Class
+
+' Bodies run in a process of their own by ImportTests.
+Public Class ImportChild
+    Public Sub ImportHeaderAtLineStart()
+        App.Start()
+        ImportTests.Import("mealmaster-plain.mmf", "MealMaster", True, False)
     End Sub
 End Class

@@ -34,7 +34,7 @@ Public Class PrintPreview
             tableFont = CommonMod.ReadINI("Main", "print_fontsize", "10", INIfile)
             fntSize = 10
             ' Values of 5 or below, or ones that are not numeric, keep the 10-point default.
-            If Val(tableFont) > 5 Then fntSize = CSng(tableFont)
+            If Val(tableFont) > 5 Then fntSize = CSng(Val(tableFont))
             C1PrintDocument1.Style.FontSize = fntSize
 
             ' Replaces the default layout, so the footer must be assigned after this line, to the
@@ -265,6 +265,7 @@ Public Class PrintPreview
 
         Catch ex As Exception
             ' Any failure here skips Generate, so the preview stays empty.
+            If records IsNot Nothing Then records.Close()
             ShowError(ex, "PrintPreview_Load")
         End Try
     End Sub

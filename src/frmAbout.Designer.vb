@@ -151,7 +151,7 @@ Partial Class frmAbout
 		'
 		Me.btnCopyInfo.BackColor = System.Drawing.SystemColors.Control
 		Me.btnCopyInfo.Cursor = System.Windows.Forms.Cursors.Default
-		Me.btnCopyInfo.DialogResult = System.Windows.Forms.DialogResult.Cancel
+		Me.btnCopyInfo.DialogResult = System.Windows.Forms.DialogResult.None
 		Me.btnCopyInfo.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.btnCopyInfo.ForeColor = System.Drawing.SystemColors.ControlText
 		Me.btnCopyInfo.Location = New System.Drawing.Point(16, 370)

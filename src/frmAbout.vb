@@ -67,19 +67,22 @@ Friend Class frmAbout
                 txtInfo.Text = txtInfo.Text & "HKLM\app_path: " & CStr(regMachine.GetValue("app_path", "")) & vbCrLf
                 txtInfo.Text = txtInfo.Text & "HKLM\install_date: " & CStr(regMachine.GetValue("install_date", "")) & vbCrLf
                 txtInfo.Text = txtInfo.Text & "HKLM\install_type: " & CStr(regMachine.GetValue("install_type", "")) & vbCrLf
+                regMachine.Close()
             End If
 
             regUser = Registry.CurrentUser.OpenSubKey("Software\QuareNo\PDACookbook")
             If Not regUser Is Nothing Then
                 txtInfo.Text = txtInfo.Text & "HKCU\install_date: " & CStr(regUser.GetValue("install_date", "")) & vbCrLf
                 txtInfo.Text = txtInfo.Text & "HKCU\install_type: " & CStr(regUser.GetValue("install_type", "")) & vbCrLf
+                regUser.Close()
             End If
 
             ' The ODBC data source is only listed for Palm installs.
             If InstallType = "Palm" Then
-                regUser = Registry.CurrentUser.OpenSubKey("Software\ODBC\ODBC.INI\ODBC Data Sources\PDACookbookPlus")
+                regUser = Registry.CurrentUser.OpenSubKey("Software\ODBC\ODBC.INI\PDACookbookPlus")
                 If Not regUser Is Nothing Then
                     txtInfo.Text = txtInfo.Text & "ODBC DSN File: " & regUser.GetValue("DBQ").ToString & vbCrLf
+                    regUser.Close()
                 End If
             End If
 
@@ -93,8 +96,7 @@ Friend Class frmAbout
     End Sub
 
 	''' <summary>
-	''' The designer gives this button DialogResult Cancel, so when the form is shown modally,
-	''' clicking it also closes the form once this handler returns.
+	''' Copies the support text to the clipboard; the About box stays open.
 	''' </summary>
 	Private Sub btnCopyInfo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCopyInfo.Click
 		Try
@@ -102,11 +104,15 @@ Friend Class frmAbout
 			My.Computer.Clipboard.SetText(txtInfo.Text)
 		Catch ex As Exception
 			' Reached if clearing or setting the clipboard fails; it tries once more with a note
-			' in front of the text.
-			My.Computer.Clipboard.SetText("Unable to copy error information." & vbCrLf & vbCrLf & txtInfo.Text)
-		Finally
-            ' Runs whether the first copy worked or the fallback in Catch ran.
-            MsgBox("Program information has been copied to the clipboard." & vbCrLf & vbCrLf & "To send this information to support, do a Paste into a new email.", MsgBoxStyle.OkOnly, "Information Copied to Clipboard")
+			' in front of the text, and reports a second failure instead of the copy.
+			Try
+				My.Computer.Clipboard.SetText("Unable to copy error information." & vbCrLf & vbCrLf & txtInfo.Text)
+			Catch ex2 As Exception
+				ShowError(ex2, "btnCopyInfo_Click")
+				Exit Sub
+			End Try
 		End Try
+		' Runs when the first copy worked or the fallback in Catch did.
+		MsgBox("Program information has been copied to the clipboard." & vbCrLf & vbCrLf & "To send this information to support, do a Paste into a new email.", MsgBoxStyle.OkOnly, "Information Copied to Clipboard")
 	End Sub
 End Class

@@ -98,52 +98,52 @@ Friend Class frmMasterCat
                     Case "cat"
                         ' Rows.Count - 1 is the number of data rows shown, excluding the header
                         ' and status-2 records. Limits are checked only when adding.
-                        If gridMaster.Rows.Count - 1 >= 199 Then
+                        If gridMaster.Rows.Count - 1 >= 200 Then
                             result = MsgBox("The maximum number of Categories is " & VB.Format(200, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Categories")
                             Exit Sub
                         End If
                     Case "source"
-                        If gridMaster.Rows.Count - 1 >= 199 Then
+                        If gridMaster.Rows.Count - 1 >= 200 Then
                             result = MsgBox("The maximum number of Sources is " & VB.Format(200, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Sources")
                             Exit Sub
                         End If
                     Case "rating"
-                        If gridMaster.Rows.Count - 1 >= 19 Then
+                        If gridMaster.Rows.Count - 1 >= 20 Then
                             result = MsgBox("The maximum number of Ratings is " & VB.Format(20, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Ratings")
                             Exit Sub
                         End If
                     Case "aisle"
-                        If gridMaster.Rows.Count - 1 >= 39 Then
+                        If gridMaster.Rows.Count - 1 >= 40 Then
                             result = MsgBox("The maximum number of Aisles is " & VB.Format(40, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Aisles")
                             Exit Sub
                         End If
                     Case "meal"
-                        If gridMaster.Rows.Count - 1 >= 19 Then
+                        If gridMaster.Rows.Count - 1 >= 20 Then
                             result = MsgBox("The maximum number of Meals is " & VB.Format(20, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Meals")
                             Exit Sub
                         End If
                     Case "qty"
-                        If gridMaster.Rows.Count - 1 >= 29 Then
+                        If gridMaster.Rows.Count - 1 >= 30 Then
                             result = MsgBox("The maximum number of Quantities is " & VB.Format(30, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Quantities")
                             Exit Sub
                         End If
                     Case "units"
-                        If gridMaster.Rows.Count - 1 >= 49 Then
+                        If gridMaster.Rows.Count - 1 >= 50 Then
                             result = MsgBox("The maximum number of Units is " & VB.Format(50, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Units")
                             Exit Sub
                         End If
                     Case "ingr"
-                        If gridMaster.Rows.Count - 1 >= 9999 Then
+                        If gridMaster.Rows.Count - 1 >= 10000 Then
                             result = MsgBox("The maximum number of Ingredients is " & VB.Format(10000, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Ingredients")
                             Exit Sub
                         End If
                     Case "ntrn"
-                        If gridMaster.Rows.Count - 1 >= 9999 Then
+                        If gridMaster.Rows.Count - 1 >= 10000 Then
                             result = MsgBox("The maximum number of Nutrition items is " & VB.Format(10000, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Nutrition Items")
                             Exit Sub
                         End If
                     Case "store"
-                        If gridMaster.Rows.Count - 1 >= 39 Then
+                        If gridMaster.Rows.Count - 1 >= 40 Then
                             result = MsgBox("The maximum number of Stores is " & VB.Format(40, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Stores")
                             Exit Sub
                         End If

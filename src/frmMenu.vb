@@ -41,8 +41,8 @@ Friend Class frmMenu
             dr = cmd.ExecuteReader
             If dr.HasRows Then
                 dr.Read()
-                If Not dr.GetValue(4) Is System.DBNull.Value Then otype = dr(4)
-                If Not dr.GetValue(5) Is System.DBNull.Value Then oser = dr(5)
+                If Not dr.GetValue(4) Is System.DBNull.Value Then otype = dr(4) Else otype = ""
+                If Not dr.GetValue(5) Is System.DBNull.Value Then oser = dr(5) Else oser = ""
             Else
                 otype = ""
                 oser = ""
@@ -99,6 +99,7 @@ Friend Class frmMenu
             dr = Nothing
             If gridMenu.Rows.Count > 1 Then gridMenu.RowSel = 1
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             ShowError(ex, "LoadGrid")
         End Try
     End Sub

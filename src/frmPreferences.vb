@@ -33,9 +33,9 @@ Friend Class frmPreferences
             save_pref("PDACookbookPrefs", "instructions", saved_instr, cboInstr.Text)
             save_pref("PDACookbookPrefs", "scaling", saved_scaling, cboScaling.Text)
             save_pref("PDACookbookPrefs", "serves", saved_serves, txtServes.Text)
-            ' Each CR in the text is stored as the two characters \n, which keeps the value on one
-            ' line.
-            save_pref("PDACookbookPrefs", "equivalents", saved_equivalents, Replace(txtEquivalents.Text, CR, "\n"))
+            ' Each line break in the text (CR LF, or the LF alone that a typed Enter gives under Mono)
+            ' is stored as the two characters \n, which keeps the value on one line.
+            save_pref("PDACookbookPrefs", "equivalents", saved_equivalents, Replace(Replace(txtEquivalents.Text, CR, "\n"), vbLf, "\n"))
             save_pref("PDACookbookPrefs", "sd_drive", saved_sd_drive, cboDrive.Text)
 
             ' The index-to-value mapping must match the item order of cboSyncMode and the reverse
@@ -54,6 +54,7 @@ Friend Class frmPreferences
             ' CreateSubKey opens the key or creates it when missing, so the first save also works.
             regKey = Registry.CurrentUser.CreateSubKey("Software\QuareNo\PDACookbook")
             regKey.SetValue("sync_mode", sync_mode)
+            regKey.Close()
 
         Catch ex As Exception
             ShowError(ex, "cmdSave_Click")
@@ -121,6 +122,7 @@ Friend Class frmPreferences
             regKey = Registry.CurrentUser.OpenSubKey("Software\QuareNo\PDACookbook")
             If Not (regKey Is Nothing) Then
                 sync_mode = regKey.GetValue("sync_mode", "normal")
+                regKey.Close()
             End If
             If (sync_mode = "device_overwrites") Then
                 cboSyncMode.SelectedIndex = 2

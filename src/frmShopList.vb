@@ -223,12 +223,12 @@ Friend Class frmShopList
                     If InstallType = "Win" Then
                         CFingrkey = reader(1)
                     End If
-                    If reader.GetString(4) IsNot DBNull.Value Then
+                    If reader(4) IsNot DBNull.Value Then
                         If reader.GetString(4) = "" Then
                             foundingr = True
                         End If
                     End If
-                    If reader.GetString(5) IsNot DBNull.Value Then
+                    If reader(5) IsNot DBNull.Value Then
                         If reader.GetString(5) = "" Then
                             foundaisle = True
                         End If
@@ -236,8 +236,6 @@ Friend Class frmShopList
                 End If
                 reader.Close()
                 If foundingr = True And foundaisle = True Then
-                    aisle = Replace(aisle, "'", "''")
-                    store = Replace(store, "'", "''")
                     cmd.CommandText = "UPDATE PDACookbookIngr SET [REC_STATUS]='" & CFingrkey & "', [Aisle]='" & Replace(aisle, "'", "''") & _
                     "', [Store]='" & Replace(store, "'", "''") & _
                     "' WHERE [Key]='" & Replace(CreateKey(item), "'", "''") & "'"
@@ -385,8 +383,8 @@ Friend Class frmShopList
             reader = cmd.ExecuteReader
             If reader.HasRows = True Then
                 reader.Read()
-                cboAisle.Text = reader(4)
-                cboStore.Text = reader(5)
+                cboAisle.Text = reader(4).ToString
+                cboStore.Text = reader(5).ToString
             End If
 
             reader.Close()

@@ -94,6 +94,7 @@ Public Class MenuTests
     Public Sub TestAddIngredientsToShoppingList()
         App.FreshData()
         App.Main.gridRecipes.Row = 4
+        GridTests.Query("UPDATE PDACookbookIngr SET Aisle=NULL WHERE [Key]='butter'")
         InMenu(Sub(m)
                    Plan(m, 14, "Dinner", "Banana Bread")
                    Plan(m, 15, "Lunch", "Tomato Basil Soup")
@@ -102,6 +103,7 @@ Public Class MenuTests
                    m.menuAddShopOne.PerformClick()
                    Check.Equal(6L, Count("PDACookbookShop"), "the selected recipe's six ingredients are added")
                    Check.Equal(1L, Count("PDACookbookShop WHERE Qty='3' AND Units='med' AND Item='bananas' AND Aisle='Produce' AND Store='Farmers Market' AND [Note]=?", "Banana Bread"), "each with its aisle and store, noted with the recipe")
+                   Check.Equal(1L, Count("PDACookbookShop WHERE Item='butter' AND Aisle='' AND Store='Grocery Store'"), "an ingredient without aisle gets none, not the one before's")
                    Dialogs.Answer("Add Ingredients", DialogResult.Yes)
                    m.menuAddShopAll.PerformClick()
                    Check.Equal(6L + 6 + 7, Count("PDACookbookShop"), "then every planned recipe's ingredients")

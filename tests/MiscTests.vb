@@ -200,7 +200,7 @@ Public Class MiscTests
                                           p.cboScaling.Text = "decimal"
                                           p.cboIngr.Text = "wrapped"
                                           p.cboInstr.Text = "editable"
-                                          p.txtEquivalents.Text = "1 c = 16 tbsp" & vbCrLf & "1 lb = 16 oz"
+                                          p.txtEquivalents.Text = "1 c = 16 tbsp" & vbCrLf & "1 lb = 16 oz" & vbLf & "2 c = 1 pt"
                                           p.cboDrive.Text = "E"
                                           p.chkSmart.Checked = True
                                           p.cmdSave.PerformClick()
@@ -212,8 +212,8 @@ Public Class MiscTests
                                           p.cmdCancel.PerformClick()
                                       End Sub)
         App.Main.mnuPrefs.PerformClick()
-        Check.Equal("6|decimal|wrapped|editable|1 c = 16 tbsp" & vbCrLf & "1 lb = 16 oz|E|True", shown, "the dialog shows what was saved, the tick too")
-        Check.Equal("1 c = 16 tbsp\n1 lb = 16 oz|E", get_pref(prefs_table, "equivalents") & "|" & get_pref(prefs_table, "sd_drive"), "stored, line breaks as \n")
+        Check.Equal("6|decimal|wrapped|editable|1 c = 16 tbsp" & vbCrLf & "1 lb = 16 oz" & vbCrLf & "2 c = 1 pt|E|True", shown, "the dialog shows what was saved, the tick too")
+        Check.Equal("1 c = 16 tbsp\n1 lb = 16 oz\n2 c = 1 pt|E", get_pref(prefs_table, "equivalents") & "|" & get_pref(prefs_table, "sd_drive"), "stored, line breaks as \n")
         ' With the abbreviated-ingredients box ticked, Smart Paste converts without asking.
         App.Main.Parse("2 cups flour" & vbCrLf)
         Check.Equal("2|c|flour~", App.Main.txtIngredients.Text, "the units are converted without the question")
@@ -233,6 +233,7 @@ Public Class MiscTests
         Dialogs.Answer("About PDACookbook Plus", Sub(f)
                                                      info = CType(f, frmAbout).txtInfo.Text
                                                      CType(f, frmAbout).btnCopyInfo.PerformClick()
+                                                     CType(f, frmAbout).cmdOK.PerformClick()
                                                  End Sub)
         Dialogs.Answer("Information Copied", DialogResult.OK)
         App.Main.mnuAbout.PerformClick()

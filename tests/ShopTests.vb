@@ -55,6 +55,7 @@ Public Class ShopTests
 
     Public Sub TestAddUpdateAndDeleteOne()
         App.FreshData()
+        GridTests.Query("UPDATE PDACookbookIngr SET Aisle=NULL WHERE [Key]='milk'")
         Dim edit As String = "", left As String = ""
         InShop(Sub(s)
                    Enter(s, "2", "c", "milk", "Dairy", "Grocery Store")
@@ -146,10 +147,11 @@ Public Class ShopTests
                                                             End Sub)
                        If Not DirectCast(b(1), ComboBox).Items.Contains(b(2)) Then missing.Add(CStr(b(2)))
                    Next
-                   Enter(s, "1", "c", "quinoa", "Grains", "Corner Shop")
+                   Enter(s, "1", "c", "quinoa", "Grains", "Trader Joe's")
                End Sub)
         Check.Equal("", String.Join(" ", missing), "each list shows its new entry")
-        Check.Equal("Grains", GridTests.Query("SELECT Aisle FROM PDACookbookIngr WHERE [Key]='quinoa'"), "an ingredient without aisle takes the item's")
+        Check.Equal("Grains|Trader Joe's", GridTests.Query("SELECT Aisle || '|' || Store FROM PDACookbookIngr WHERE [Key]='quinoa'"), "an ingredient without aisle takes the item's aisle and store")
+        Check.Equal("1 c quinoa Grains Trader Joe's 0", Stored(), "the item keeps them as typed")
     End Sub
 
     Public Sub TestViewShowsTheItemsRecipe()

@@ -22,7 +22,7 @@ Friend Class frmMenu
     ''' <summary>
     ''' Each ingredient in ingr_list ends with "~" and holds "|"-separated fields; field 2 is looked
     ''' up as a PDACookbookIngr key, and columns 4 and 5 of that row are passed on to the shopping
-    ''' list.
+    ''' list. Appending "||" gives an entry of only an amount a blank unit and item.
     ''' </summary>
     Sub insert_shopping_all(ByVal ingr_list As String, ByVal recipe As String)
         'insert whole ingredient list
@@ -36,7 +36,7 @@ Friend Class frmMenu
         temp_list2 = Split(ingr_list, "~", -1, CompareMethod.Text)
         ' The loop stops one short of UBound because the piece after the final "~" is empty.
         For cnt = 0 To UBound(temp_list2) - 1
-            temp2 = Split(temp_list2(cnt), "|", -1, CompareMethod.Text)
+            temp2 = Split(temp_list2(cnt) & "||", "|", -1, CompareMethod.Text)
             cmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 AND [Key]='" & VB.Replace(temp2(2), "'", "''") & "'"
             dr = cmd.ExecuteReader
             If dr.HasRows Then

@@ -108,6 +108,12 @@ Public Class MenuTests
                    m.menuAddShopAll.PerformClick()
                    Check.Equal(6L + 6 + 7, Count("PDACookbookShop"), "then every planned recipe's ingredients")
                    Check.Equal(7L, Count("PDACookbookShop WHERE [Note]=?", "Tomato Basil Soup"), "the soup's among them")
+                   GridTests.Query("UPDATE PDACookbookRecipes SET Ingredients=? WHERE [Key]=?", "2~1|pn|saffron~", "tomato basil soup")
+                   m.gridMenu.Row = 2
+                   Dialogs.Answer("Add Ingredients", DialogResult.Yes)
+                   m.menuAddShopOne.PerformClick()
+                   Check.Equal(1L, Count("PDACookbookShop WHERE Qty='2' AND Item=''"), "an entry of only an amount is added")
+                   Check.Equal(1L, Count("PDACookbookShop WHERE Item='saffron'"), "and the entries after it")
                End Sub)
         Check.Equal("Chocolate Chip Cookies", App.Main.txtName.Text, "the main window keeps its recipe")
     End Sub

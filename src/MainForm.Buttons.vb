@@ -5,28 +5,6 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class MainForm
    Inherits System.Windows.Forms.Form
 
-   Private n As System.Windows.Forms.ToolStripMenuItem
-   Private r As System.Windows.Forms.ToolStripSeparator
-   Private be As System.Windows.Forms.ToolStripMenuItem
-
-   Dim dq As String     'holds current running mode (edit, add, clear)
-
-#Region "Record data"
-
-   Dim dr As String  'servings
-   Dim ds As String  'recipe key
-   Dim du As String  'recipe name
-   Dim dv As String  'servings before scaling
-   Dim BEAAA As String  'prep time
-   Dim CEAA0 As String   'holds last ingredients entered
-   Dim dw As String  'recipe category
-   Dim dx As String  'recipe instructions
-   Dim dy As String  'recipe nutrition
-   Dim dz As String  'recipe rating
-   Dim ea As String  'recipe source
-   Dim eb As String  'holds last instructions entered
-#End Region
-
    Private Sub cmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
       Dim num_selected, num_rows, bookmark As Integer
       Dim css As Integer
@@ -347,7 +325,6 @@ Partial Friend Class MainForm
                lblPicFile.Text = ""
                If imgPicture.Image IsNot Nothing Then imgPicture.Image.Dispose()
                imgPicture.Image = Nothing
-               eb = ""
             Else
                txtName.Text = txtName.Text & " - Copy"
                ' The saved originals are blanked for a copy. The name then differs from oldName, so
@@ -363,7 +340,6 @@ Partial Friend Class MainForm
                oldSource = ""
                oldRating = ""
                oldPrepTime = ""
-               eb = ""
             End If
 
             ' The flag is cleared here too, so a copy is never made by accident on the next New.

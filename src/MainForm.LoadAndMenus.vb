@@ -4,9 +4,6 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class MainForm
 	Inherits System.Windows.Forms.Form
 
-	Private ec As String
-	Private ef As Boolean
-
 	Private Sub cmdSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSearch.Click
 		Try
 			Dim frmS As New frmSearch

@@ -91,24 +91,7 @@ Partial Class MainForm
 
 #End Region
 
-    Private strValue1 As String
     Public frmReady As Boolean
     Public no_list As Boolean
-    Private strValue2 As String
-    Private strValue3 As String
-    Private strValue4 As String
-    Private strValue5 As String
-    Private strValue6 As String
-    Private strValue7 As String
-    Private strValue8 As String
-    Private strValue9 As String
-    Private strValue10 As String
-    Private strValue11 As String
-    Private strValue12 As String
-    Private strValue13 As String
-    Private strValue14 As String
-    Private intValue1 As Integer
-    Private intValue2 As Integer
-    Private blnValue As Boolean
 
 End Class

@@ -98,43 +98,43 @@ Friend Class frmMasterCat
                     Case "cat"
                         ' Rows.Count - 1 is the number of data rows shown, excluding the header
                         ' and status-2 records. Limits are checked only when adding.
-                        If gridMaster.Rows.Count - 1 >= 200 Then
-                            result = MsgBox("The maximum number of Categories is " & VB.Format(200, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Categories")
+                        If gridMaster.Rows.Count - 1 >= maxMasterCat Then
+                            result = MsgBox("The maximum number of Categories is " & VB.Format(maxMasterCat, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Categories")
                             Exit Sub
                         End If
                     Case "source"
-                        If gridMaster.Rows.Count - 1 >= 200 Then
-                            result = MsgBox("The maximum number of Sources is " & VB.Format(200, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Sources")
+                        If gridMaster.Rows.Count - 1 >= maxMasterSource Then
+                            result = MsgBox("The maximum number of Sources is " & VB.Format(maxMasterSource, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Sources")
                             Exit Sub
                         End If
                     Case "rating"
-                        If gridMaster.Rows.Count - 1 >= 20 Then
-                            result = MsgBox("The maximum number of Ratings is " & VB.Format(20, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Ratings")
+                        If gridMaster.Rows.Count - 1 >= maxMasterRating Then
+                            result = MsgBox("The maximum number of Ratings is " & VB.Format(maxMasterRating, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Ratings")
                             Exit Sub
                         End If
                     Case "aisle"
-                        If gridMaster.Rows.Count - 1 >= 40 Then
-                            result = MsgBox("The maximum number of Aisles is " & VB.Format(40, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Aisles")
+                        If gridMaster.Rows.Count - 1 >= maxMasterAisle Then
+                            result = MsgBox("The maximum number of Aisles is " & VB.Format(maxMasterAisle, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Aisles")
                             Exit Sub
                         End If
                     Case "meal"
-                        If gridMaster.Rows.Count - 1 >= 20 Then
-                            result = MsgBox("The maximum number of Meals is " & VB.Format(20, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Meals")
+                        If gridMaster.Rows.Count - 1 >= maxMasterMeal Then
+                            result = MsgBox("The maximum number of Meals is " & VB.Format(maxMasterMeal, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Meals")
                             Exit Sub
                         End If
                     Case "qty"
-                        If gridMaster.Rows.Count - 1 >= 30 Then
-                            result = MsgBox("The maximum number of Quantities is " & VB.Format(30, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Quantities")
+                        If gridMaster.Rows.Count - 1 >= maxMasterQty Then
+                            result = MsgBox("The maximum number of Quantities is " & VB.Format(maxMasterQty, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Quantities")
                             Exit Sub
                         End If
                     Case "units"
-                        If gridMaster.Rows.Count - 1 >= 50 Then
-                            result = MsgBox("The maximum number of Units is " & VB.Format(50, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Units")
+                        If gridMaster.Rows.Count - 1 >= maxMasterUnits Then
+                            result = MsgBox("The maximum number of Units is " & VB.Format(maxMasterUnits, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Units")
                             Exit Sub
                         End If
                     Case "ingr"
-                        If gridMaster.Rows.Count - 1 >= 10000 Then
-                            result = MsgBox("The maximum number of Ingredients is " & VB.Format(10000, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Ingredients")
+                        If gridMaster.Rows.Count - 1 >= maxMasterIngr Then
+                            result = MsgBox("The maximum number of Ingredients is " & VB.Format(maxMasterIngr, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Ingredients")
                             Exit Sub
                         End If
                     Case "ntrn"
@@ -143,8 +143,8 @@ Friend Class frmMasterCat
                             Exit Sub
                         End If
                     Case "store"
-                        If gridMaster.Rows.Count - 1 >= 40 Then
-                            result = MsgBox("The maximum number of Stores is " & VB.Format(40, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Stores")
+                        If gridMaster.Rows.Count - 1 >= maxMasterStore Then
+                            result = MsgBox("The maximum number of Stores is " & VB.Format(maxMasterStore, "0") & ".", MsgBoxStyle.OkOnly, "Maximum Stores")
                             Exit Sub
                         End If
                 End Select
@@ -281,32 +281,32 @@ Friend Class frmMasterCat
             End If
             Select Case activeDB
                 Case "source"
-                    txtCat.MaxLength = 32
+                    txtCat.MaxLength = maxSourceLength
                     lblNew.Text = "New Source"
                     Me.Text = "Edit Source Master List"
                 Case "rating"
-                    txtCat.MaxLength = 10
+                    txtCat.MaxLength = maxRatingLength
                     lblNew.Text = "New Rating"
                     Me.Text = "Edit Rating Master List"
                 Case "aisle"
-                    txtCat.MaxLength = 15
+                    txtCat.MaxLength = maxAisleLength
                     lblNew.Text = "New Aisle"
                     Me.Text = "Edit Aisle Master List"
                 Case "meal"
-                    txtCat.MaxLength = 12
+                    txtCat.MaxLength = maxMealLength
                     lblNew.Text = "New Meal"
                     Me.Text = "Edit Meal Master List"
                 Case "qty"
-                    txtCat.MaxLength = 12
+                    txtCat.MaxLength = maxQtyLength
                     lblNew.Text = "New Quantity"
                     Me.Text = "Edit Quantity Master List"
                 Case "units"
-                    txtCat.MaxLength = 12
+                    txtCat.MaxLength = maxUnitLength
                     lblNew.Text = "New Unit"
                     Me.Text = "Edit Unit Master List"
                 Case "ingr"
                     cmdImport.Visible = True
-                    txtCat.MaxLength = 80
+                    txtCat.MaxLength = maxIngrLength
                     lblNew.Text = "New Ingredient"
                     'Load Ingredient aisle pulldown list (the form is shown again for each list)
                     cboAisle.Items.Clear() : cboStore.Items.Clear()
@@ -336,7 +336,7 @@ Friend Class frmMasterCat
                     lblNew.Text = "New Store"
                     Me.Text = "Edit Store Master List"
                 Case Else
-                    txtCat.MaxLength = 32
+                    txtCat.MaxLength = maxCatLength
                     lblNew.Text = "New Category"
                     Me.Text = "Edit Category Master List"
             End Select

@@ -40,8 +40,8 @@ Friend Class frmCategory
             If lstCatAll.SelectedIndex = -1 Then Exit Sub
 
             ' The limit is checked before adding, so the recipe list never holds more than 10.
-            If lstCatRecipe.Items.Count >= 10 Then 'max of 10 categories allowed in current version
-                result = MsgBox("A maximum of " & Format(10, "0") & " categories are allowed in the current version.", MsgBoxStyle.OkOnly, "Category Limit")
+            If lstCatRecipe.Items.Count >= maxRecipeCat Then 'max of 10 categories allowed in current version
+                result = MsgBox("A maximum of " & Format(maxRecipeCat, "0") & " categories are allowed in the current version.", MsgBoxStyle.OkOnly, "Category Limit")
                 Exit Sub
             End If
 

@@ -28,7 +28,6 @@ Friend Class frmMasterCat
     End Sub
     Public Sub delete_master(ByVal tempkey As String)
         Dim dr As System.Data.OleDb.OleDbDataReader
-        Dim result As Int32
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("@Key", tempkey)
         cmd.CommandText = "SELECT * FROM " & lookup_table_name(activeDB) & " WHERE [Key]=?"
@@ -46,7 +45,7 @@ Friend Class frmMasterCat
             ' Close the reader before the delete or update runs on the same command. The @Key
             ' parameter stays bound, and both statements use it as their single placeholder.
             dr.Close()
-            result = cmd.ExecuteNonQuery()
+            cmd.ExecuteNonQuery()
         Else
             dr.Close()
         End If
@@ -376,7 +375,6 @@ Friend Class frmMasterCat
         End If
     End Sub
     Private Sub mnuClearList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuClearList.Click
-        Dim result As Int32
         Try
             If gridMaster.Rows.Count = 1 Then Exit Sub
             If MsgBox("Do you want to CLEAR this Master List?" & CR & CR & "This will delete ALL entries.", MsgBoxStyle.YesNo, "Clear Master List") = MsgBoxResult.Yes Then
@@ -387,13 +385,13 @@ Friend Class frmMasterCat
                     ' were reversed, those records would become status-2 rows and stay in the
                     ' table.
                     cmd.CommandText = "DELETE FROM " & lookup_table_name(activeDB) & "  WHERE [REC_STATUS]=8"
-                    result = cmd.ExecuteNonQuery()
+                    cmd.ExecuteNonQuery()
                     cmd.CommandText = "UPDATE " & lookup_table_name(activeDB) & "  SET [REC_STATUS]=2 WHERE [REC_STATUS]<>2"
-                    result = cmd.ExecuteNonQuery()
+                    cmd.ExecuteNonQuery()
                 Else
                     ' Win installs have no status tracking, so every record is deleted.
                     cmd.CommandText = "DELETE FROM " & lookup_table_name(activeDB)
-                    result = cmd.ExecuteNonQuery()
+                    cmd.ExecuteNonQuery()
                 End If
             End If
         Catch ex As Exception

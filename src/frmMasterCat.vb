@@ -190,10 +190,8 @@ Friend Class frmMasterCat
         Dim dr As System.Data.OleDb.OleDbDataReader
         Dim selTemp As Integer
         Dim tempKey As String
-        Dim tempStore As String
         Try
             If gridMaster.RowSel < 1 Then Exit Sub
-            tempStore = gridMaster.GetData(gridMaster.RowSel, 0)
             ' The key is read from hidden column 3: a quantity's key is not CreateKey of its name.
             tempKey = gridMaster.GetData(gridMaster.RowSel, 3)
             cmd.Parameters.Clear()

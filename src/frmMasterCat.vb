@@ -367,7 +367,6 @@ Friend Class frmMasterCat
             Else
                 cmdAdd_Click(eventSender, eventArgs)
             End If
-            KeyAscii = 0
             ' Handled stops the Enter key from reaching the text box.
             eventArgs.Handled = True
         End If

@@ -113,8 +113,8 @@ Friend Class frmCategory
             For i = 0 To lstCatRecipe.Items.Count - 1
                 ' Each category is followed by "~", so two categories give "Breads~Soups~" and an
                 ' empty list gives "".
-                lstString = lstString & (GetItemString(lstCatRecipe, CInt(i)) & "~")
-                MainForm.lstCatRecipe.Items.Add(GetItemString(lstCatRecipe, CInt(i)))
+                lstString = lstString & (GetItemString(lstCatRecipe, i) & "~")
+                MainForm.lstCatRecipe.Items.Add(GetItemString(lstCatRecipe, i))
             Next i
             MainForm.txtCategory.Text = lstString
         Catch ex As Exception

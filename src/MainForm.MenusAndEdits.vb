@@ -480,8 +480,8 @@ Partial Friend Class MainForm
         Dim NewIngredients() As String
         Dim NewIngr() As String
         Dim I As Short
-        Dim Ingr_ssj As Double
-        Dim Ingr_sm As String
+        Dim Ingr_factor As Double
+        Dim Ingr_unit As String
         Dim x As Short
         Dim tmpName As String
 
@@ -495,60 +495,60 @@ Partial Friend Class MainForm
                 ' Appending "||" makes sure NewIngr(1) and NewIngr(2) exist even when an entry holds
                 ' only an amount.
                 NewIngr = Split(NewIngredients(I) & "||", "|")
-                Ingr_sm = NewIngr(1)
+                Ingr_unit = NewIngr(1)
                 ' "T" and "T." keep their case, and every other unit is lowercased before the
                 ' lookup. So the case of those two stays significant when matched against
                 ' units_array.
-                If Ingr_sm <> "T" And Ingr_sm <> "T." Then
-                    Ingr_sm = LCase(Ingr_sm)
+                If Ingr_unit <> "T" And Ingr_unit <> "T." Then
+                    Ingr_unit = LCase(Ingr_unit)
                 End If
                 ' units_array(0, 0) holds the entry count. Rows 1 to count map an alias in column
                 ' 0 to a standard name in column 1.
                 For x = 1 To Val(units_array(0, 0))
-                    If Ingr_sm = units_array(x, 0) Then
-                        Ingr_sm = units_array(x, 1)
+                    If Ingr_unit = units_array(x, 0) Then
+                        Ingr_unit = units_array(x, 1)
                         Exit For
                     End If
                 Next x
 
                 ' An unit not listed below keeps a factor of 0, so its amount is left untouched.
                 ' Its unit name is still replaced by the standard name found above.
-                Ingr_ssj = 0
-                If Ingr_sm = "tsp" Then
-                    Ingr_sm = "ml"
-                    Ingr_ssj = 5
-                ElseIf Ingr_sm = "tbsp" Then
-                    Ingr_sm = "ml"
-                    Ingr_ssj = 15
-                ElseIf Ingr_sm = "c" Then
-                    Ingr_sm = "ml"
-                    Ingr_ssj = 240
-                ElseIf Ingr_sm = "pt" Then
-                    Ingr_sm = "ml"
-                    Ingr_ssj = 475
-                ElseIf Ingr_sm = "qt" Then
-                    Ingr_sm = "ml"
-                    Ingr_ssj = 950
-                ElseIf Ingr_sm = "gal" Then
-                    Ingr_sm = "ml"
-                    Ingr_ssj = 3800
-                ElseIf Ingr_sm = "oz" Then
-                    Ingr_sm = "g"
-                    Ingr_ssj = 28
-                ElseIf Ingr_sm = "lb" Then
-                    Ingr_sm = "g"
-                    Ingr_ssj = 450
+                Ingr_factor = 0
+                If Ingr_unit = "tsp" Then
+                    Ingr_unit = "ml"
+                    Ingr_factor = 5
+                ElseIf Ingr_unit = "tbsp" Then
+                    Ingr_unit = "ml"
+                    Ingr_factor = 15
+                ElseIf Ingr_unit = "c" Then
+                    Ingr_unit = "ml"
+                    Ingr_factor = 240
+                ElseIf Ingr_unit = "pt" Then
+                    Ingr_unit = "ml"
+                    Ingr_factor = 475
+                ElseIf Ingr_unit = "qt" Then
+                    Ingr_unit = "ml"
+                    Ingr_factor = 950
+                ElseIf Ingr_unit = "gal" Then
+                    Ingr_unit = "ml"
+                    Ingr_factor = 3800
+                ElseIf Ingr_unit = "oz" Then
+                    Ingr_unit = "g"
+                    Ingr_factor = 28
+                ElseIf Ingr_unit = "lb" Then
+                    Ingr_unit = "g"
+                    Ingr_factor = 450
                 End If
 
-                If Ingr_ssj > 0 Then
-                    NewIngr(0) = scaleIngr(NewIngr(0), Ingr_ssj, False)
+                If Ingr_factor > 0 Then
+                    NewIngr(0) = scaleIngr(NewIngr(0), Ingr_factor, False)
                     ' Only results above 1000 move to l or kg, so exactly 1000 stays ml or g. For
                     ' example, 3 qt gives 2850 ml, which becomes "2.85" l, and 5 lb gives 2250 g,
                     ' which becomes "2.25" kg. Smaller results are rounded to whole units, so 1
                     ' tsp gives "5" ml.
-                    If (Ingr_sm = "ml" Or Ingr_sm = "g") And Val(NewIngr(0)) > 1000 Then
-                        If Ingr_sm = "ml" Then Ingr_sm = "l"
-                        If Ingr_sm = "g" Then Ingr_sm = "kg"
+                    If (Ingr_unit = "ml" Or Ingr_unit = "g") And Val(NewIngr(0)) > 1000 Then
+                        If Ingr_unit = "ml" Then Ingr_unit = "l"
+                        If Ingr_unit = "g" Then Ingr_unit = "kg"
                         NewIngr(0) = Format(Val(NewIngr(0)) / 1000, "#.##")
                     Else
                         NewIngr(0) = Format(Val(NewIngr(0)), "0")
@@ -556,7 +556,7 @@ Partial Friend Class MainForm
                 End If
                 ' Each entry is rebuilt as amount|unit|name with a trailing "~", the same format
                 ' the Split above expects. Any fields after the third are dropped.
-                txtIngredients.Text = txtIngredients.Text & NewIngr(0) & "|" & Ingr_sm & "|" & NewIngr(2) & "~"
+                txtIngredients.Text = txtIngredients.Text & NewIngr(0) & "|" & Ingr_unit & "|" & NewIngr(2) & "~"
             Next I
 
             Call FillLists()
@@ -572,7 +572,7 @@ Partial Friend Class MainForm
         Dim NewIngredients() As String
         Dim NewIngr() As String
         Dim I As Short
-        Dim Ingr_sm As String
+        Dim Ingr_unit As String
         Dim x As Short
         Dim tmpName As String
 
@@ -585,17 +585,17 @@ Partial Friend Class MainForm
             ' Only the unit names are standardised here; amounts are copied as they are.
             For I = 0 To UBound(NewIngredients) - 1
                 NewIngr = Split(NewIngredients(I) & "||", "|")
-                Ingr_sm = NewIngr(1)
-                If Ingr_sm <> "T" And Ingr_sm <> "T." Then
-                    Ingr_sm = LCase(Ingr_sm)
+                Ingr_unit = NewIngr(1)
+                If Ingr_unit <> "T" And Ingr_unit <> "T." Then
+                    Ingr_unit = LCase(Ingr_unit)
                 End If
                 For x = 1 To Val(units_array(0, 0))
-                    If Ingr_sm = units_array(x, 0) Then
-                        Ingr_sm = units_array(x, 1)
+                    If Ingr_unit = units_array(x, 0) Then
+                        Ingr_unit = units_array(x, 1)
                         Exit For
                     End If
                 Next x
-                txtIngredients.Text = txtIngredients.Text & NewIngr(0) & "|" & Ingr_sm & "|" & NewIngr(2) & "~"
+                txtIngredients.Text = txtIngredients.Text & NewIngr(0) & "|" & Ingr_unit & "|" & NewIngr(2) & "~"
             Next I
 
             Call FillLists()

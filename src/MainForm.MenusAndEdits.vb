@@ -25,15 +25,13 @@ Partial Friend Class MainForm
     Dim hotsyncClose As Boolean
 
     Public Sub mnuPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrint.Click
-        Dim x As String
         Try
             ' Only the header row is present, so there is nothing to print.
             If gridRecipes.Rows.Count < 2 Then Exit Sub
             frmPrintOptions.ShowDialog()
             ChangeMode("Clear")
         Catch ex As Exception
-            x = "mnuPrint_Click"
-            ShowError(ex, x)
+            ShowError(ex, "mnuPrint_Click")
         End Try
 
     End Sub
@@ -85,7 +83,6 @@ Partial Friend Class MainForm
     End Sub
 
     Public Sub mnuSplashShopper_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSplashShopper.Click
-        Dim tLine As String
         Dim tmpName As String
         Dim fileNum As Integer
         Dim curStr As String
@@ -183,8 +180,7 @@ Partial Friend Class MainForm
             End If
             reader.Close()
         Catch ex As Exception
-            tLine = "mnuSplashShopper_Click"
-            ShowError(ex, tLine)
+            ShowError(ex, "mnuSplashShopper_Click")
             ' Any failure during export closes the main form, not just the export.
             Me.Close()
         End Try
@@ -286,7 +282,6 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub cmdCatAdd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCatAdd.Click
-        Dim tStr As String
         Dim newCat As frmCategory
         Dim I As Integer
         Dim TStrings() As String
@@ -304,8 +299,7 @@ Partial Friend Class MainForm
                 End If
             Next I
         Catch ex As Exception
-            tStr = "cmdCatAdd_Click"
-            ShowError(ex, tStr)
+            ShowError(ex, "cmdCatAdd_Click")
         End Try
 
     End Sub
@@ -314,7 +308,6 @@ Partial Friend Class MainForm
         Dim I As Integer
         Dim TStrings() As String
         Dim oldReady As Boolean
-        Dim x As String
         ' Row 0 is the header, so fewer than 2 rows means no recipe is listed. no_list is set
         ' while rows are selected in bulk, so each row is not loaded in turn.
         If gridRecipes.Rows.Count < 2 Or no_list Then Exit Sub
@@ -360,8 +353,7 @@ Partial Friend Class MainForm
 
             ChangeMode("Clear")
         Catch ex As Exception
-            x = "gridRecipes_SelChange"
-            ShowError(ex, x)
+            ShowError(ex, "gridRecipes_SelChange")
         Finally
             frmReady = oldReady
         End Try
@@ -423,7 +415,7 @@ Partial Friend Class MainForm
 
     Private Sub mnuSDtransfer_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSDtransfer.Click
 
-        Dim x, mem_drive, tStrS, tStrD As String
+        Dim mem_drive, tStrS, tStrD As String
 
         Try
             mem_drive = ""
@@ -466,8 +458,7 @@ Partial Friend Class MainForm
 
             End If
         Catch ex As Exception
-            x = "mnuSDtransfer_Click"
-            ShowError(ex, x)
+            ShowError(ex, "mnuSDtransfer_Click")
         End Try
 
     End Sub
@@ -483,7 +474,6 @@ Partial Friend Class MainForm
         Dim Ingr_factor As Double
         Dim Ingr_unit As String
         Dim x As Short
-        Dim tmpName As String
 
         Try
             Call load_units_array()
@@ -562,8 +552,7 @@ Partial Friend Class MainForm
             Call FillLists()
             ChangeMode("Edit")
         Catch ex As Exception
-            tmpName = "mnuUStoMetric_Click"
-            ShowError(ex, tmpName)
+            ShowError(ex, "mnuUStoMetric_Click")
         End Try
 
     End Sub
@@ -574,7 +563,6 @@ Partial Friend Class MainForm
         Dim I As Short
         Dim Ingr_unit As String
         Dim x As Short
-        Dim tmpName As String
 
         Try
             Call load_units_array()
@@ -601,8 +589,7 @@ Partial Friend Class MainForm
             Call FillLists()
             ChangeMode("Edit")
         Catch ex As Exception
-            tmpName = "mnuConvertStdUnits_Click"
-            ShowError(ex, tmpName)
+            ShowError(ex, "mnuConvertStdUnits_Click")
         End Try
     End Sub
 

@@ -118,8 +118,7 @@ Partial Friend Class MainForm
                 End If
                 If My.Computer.FileSystem.FileExists(tmpName) Then
                     result = MsgBox("The filename already exists.  Would you like to overwrite the current file?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "File Exists")
-                    ' 7 is the MsgBox result for No.
-                    If result = 7 Then
+                    If result = MsgBoxResult.No Then
                         reader.Close()
                         Exit Sub
                     End If
@@ -408,7 +407,7 @@ Partial Friend Class MainForm
             For I = 1 To grdIngredients.Rows.Count - 1
                 AddShopIngr(grdIngredients.GetData(I, 0), grdIngredients.GetData(I, 1), grdIngredients.GetData(I, 2), txtName.Text)
             Next I
-            result = MsgBox("Finished adding all items to the shopping list.", 0, "Add Complete")
+            result = MsgBox("Finished adding all items to the shopping list.", MsgBoxStyle.OkOnly, "Add Complete")
         End If
 
     End Sub
@@ -421,7 +420,7 @@ Partial Friend Class MainForm
             mem_drive = ""
             mem_drive = get_pref("PDACookbookPrefs", "sd_drive")
             If mem_drive = "" Then
-                MsgBox("SD Card drive letter not selected in preferences." & vbCrLf & vbCrLf & "Please select it under Edit / Preferences.", 0, "Drive Unknown")
+                MsgBox("SD Card drive letter not selected in preferences." & vbCrLf & vbCrLf & "Please select it under Edit / Preferences.", MsgBoxStyle.OkOnly, "Drive Unknown")
                 Exit Sub
             End If
 
@@ -454,7 +453,7 @@ Partial Friend Class MainForm
 
                 Next
 
-                MsgBox("Transfer to " & mem_drive & " complete." & vbCrLf & vbCrLf & "The pictures are now available on the handheld.", 0, "Transfer Complete")
+                MsgBox("Transfer to " & mem_drive & " complete." & vbCrLf & vbCrLf & "The pictures are now available on the handheld.", MsgBoxStyle.OkOnly, "Transfer Complete")
 
             End If
         Catch ex As Exception

@@ -276,14 +276,13 @@ Partial Friend Class MainForm
 	End Sub
 
 	Public Sub mnuCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCopy.Click
-		Dim result As Integer
 		Try
 
 			If gridRecipes.Rows.Count < 2 Then Exit Sub
 			Call CopyClipText()
 			My.Computer.Clipboard.Clear()
 			My.Computer.Clipboard.SetText(strClipBoard)
-			result = MsgBox("The recipe (" & txtName.Text & ") has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste the recipe.", MsgBoxStyle.OkOnly, "Copy Complete")
+			MsgBox("The recipe (" & txtName.Text & ") has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste the recipe.", MsgBoxStyle.OkOnly, "Copy Complete")
 		Catch eventExceptn As System.Exception
 			ShowError(eventExceptn, "mnuCopy_Click")
 		End Try
@@ -294,7 +293,7 @@ Partial Friend Class MainForm
 			Call CopySL()
 			My.Computer.Clipboard.Clear()
 			My.Computer.Clipboard.SetText(strClipBoard)
-			Dim result As Integer = MsgBox("The shopping list has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste.", MsgBoxStyle.OkOnly, "Copy Complete")
+			MsgBox("The shopping list has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste.", MsgBoxStyle.OkOnly, "Copy Complete")
 		Catch eventExceptn As System.Exception
 			ShowError(eventExceptn, "mnuCopySL_Click")
 		End Try
@@ -460,7 +459,7 @@ Partial Friend Class MainForm
 			Call CopyMenu()
 			My.Computer.Clipboard.Clear()
 			My.Computer.Clipboard.SetText(strClipBoard)
-			Dim result As Integer = MsgBox("The menu planner has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste.", MsgBoxStyle.OkOnly, "Copy Complete")
+			MsgBox("The menu planner has been copied to the clipboard." & CR & CR & "You can now open your word processor or email software and paste.", MsgBoxStyle.OkOnly, "Copy Complete")
 		Catch eventExceptn As System.Exception
 			ShowError(eventExceptn, "mnuMenuCopy_Click")
 		End Try

@@ -14,7 +14,7 @@ Public Class PrintPreview
     ''' In the shopping, menu and index tables this is the next data row, with row 0 left for the
     ''' header. In print_recipe_details a value above zero only means a recipe was already printed.
     ''' </summary>
-    Dim intColCounter As Integer
+    Dim intRowCounter As Integer
     ''' <summary>
     ''' Created once per form. It is added to the body before any rows exist, and rows are filled in
     ''' later by print_recipe_index.
@@ -53,7 +53,7 @@ Public Class PrintPreview
             header.Cols(2).Style.TextAlignHorz = AlignHorzEnum.Right
             C1PrintDocument1.PageLayouts.Default.PageFooter = header
             'first record in recordset prints the column header
-            intColCounter = 0
+            intRowCounter = 0
 
             'clear output
             C1PrintDocument1.Body.Children.Clear()
@@ -74,34 +74,34 @@ Public Class PrintPreview
                     Dim rtShop As New RenderTable()
 
                     'column headers
-                    rtShop.Cells(intColCounter, 0).Text = "Qty "
-                    rtShop.Cells(intColCounter, 1).Text = "Amt "
-                    rtShop.Cells(intColCounter, 2).Text = "Item "
-                    rtShop.Cells(intColCounter, 3).Text = "Aisle "
-                    rtShop.Cells(intColCounter, 4).Text = "Store "
+                    rtShop.Cells(intRowCounter, 0).Text = "Qty "
+                    rtShop.Cells(intRowCounter, 1).Text = "Amt "
+                    rtShop.Cells(intRowCounter, 2).Text = "Item "
+                    rtShop.Cells(intRowCounter, 3).Text = "Aisle "
+                    rtShop.Cells(intRowCounter, 4).Text = "Store "
 
                     Do While records.Read()
 
-                        intColCounter = intColCounter + 1
+                        intRowCounter = intRowCounter + 1
                         'qty
                         If Not records.Item(4) Is DBNull.Value Then
-                            rtShop.Cells(intColCounter, 0).Text = records.GetString(4)
+                            rtShop.Cells(intRowCounter, 0).Text = records.GetString(4)
                         End If
                         'amount
                         If Not records.Item(5) Is DBNull.Value Then
-                            rtShop.Cells(intColCounter, 1).Text = records.GetString(5)
+                            rtShop.Cells(intRowCounter, 1).Text = records.GetString(5)
                         End If
                         'item
                         If Not records.Item(6) Is DBNull.Value Then
-                            rtShop.Cells(intColCounter, 2).Text = records.GetString(6)
+                            rtShop.Cells(intRowCounter, 2).Text = records.GetString(6)
                         End If
                         'aisle
                         If Not records.Item(7) Is DBNull.Value Then
-                            rtShop.Cells(intColCounter, 3).Text = records.GetString(7)
+                            rtShop.Cells(intRowCounter, 3).Text = records.GetString(7)
                         End If
                         'store
                         If Not records.Item(8) Is DBNull.Value Then
-                            rtShop.Cells(intColCounter, 4).Text = records.GetString(8)
+                            rtShop.Cells(intRowCounter, 4).Text = records.GetString(8)
                         End If
                     Loop
                     ' The fixed columns take 54 percent of the width, and the Item column gets the
@@ -134,13 +134,13 @@ Public Class PrintPreview
                     Dim rtMenu As New RenderTable()
 
                     'column headers
-                    rtMenu.Cells(intColCounter, 0).Text = "Date"
-                    rtMenu.Cells(intColCounter, 1).Text = "Meal"
-                    rtMenu.Cells(intColCounter, 2).Text = "Recipe/Item"
+                    rtMenu.Cells(intRowCounter, 0).Text = "Date"
+                    rtMenu.Cells(intRowCounter, 1).Text = "Meal"
+                    rtMenu.Cells(intRowCounter, 2).Text = "Recipe/Item"
 
                     Do While records.Read()
 
-                        intColCounter = intColCounter + 1
+                        intRowCounter = intRowCounter + 1
                         'date
                         Dim strMtgDate As String = records.GetString(3)
                         ' Column 3 is read as yyyyMMdd: four year digits, then two month digits,
@@ -150,11 +150,11 @@ Public Class PrintPreview
                             strMtgDate.Substring(4, 2), _
                             strMtgDate.Substring(6, 2))
                         ' "d" is the short date pattern of the current culture.
-                        rtMenu.Cells(intColCounter, 0).Text = Format(menudate, "d")
+                        rtMenu.Cells(intRowCounter, 0).Text = Format(menudate, "d")
                         'meal
-                        rtMenu.Cells(intColCounter, 1).Text = records.GetString(4)
+                        rtMenu.Cells(intRowCounter, 1).Text = records.GetString(4)
                         'recipe
-                        rtMenu.Cells(intColCounter, 2).Text = records.GetString(5)
+                        rtMenu.Cells(intRowCounter, 2).Text = records.GetString(5)
 
                     Loop
                     rtMenu.Cols(0).Width = "18%"
@@ -276,8 +276,8 @@ Public Class PrintPreview
         Dim xmlCats As String = ""
 
         ' Increment before writing so the header in row 0 is never overwritten.
-        intColCounter = intColCounter + 1
-        rtIndex.Cells(intColCounter, 0).Text = records.GetString(3)
+        intRowCounter = intRowCounter + 1
+        rtIndex.Cells(intRowCounter, 0).Text = records.GetString(3)
         If Not records.Item(4) Is DBNull.Value Then
             xmlCats = records.GetString(4)
             ' Categories are stored with a trailing tilde. For example, "Soup~Quick~" loses its
@@ -285,7 +285,7 @@ Public Class PrintPreview
             ' empty.
             If xmlCats.Length > 1 Then
                 xmlCats = xmlCats.Substring(0, xmlCats.Length - 1)
-                rtIndex.Cells(intColCounter, 1).Text = xmlCats.Replace("~", ", ")
+                rtIndex.Cells(intRowCounter, 1).Text = xmlCats.Replace("~", ", ")
             End If
         End If
     End Sub
@@ -307,7 +307,7 @@ Public Class PrintPreview
             '********************************************************************************************************************
             recipe = New RenderParagraph(AlignHorzEnum.Center)
             ' No separator goes before the first recipe, only between recipes.
-            If intColCounter > 0 Then
+            If intRowCounter > 0 Then
                 If frmPrintOptions.chkNewPage.Checked Then
                     'new page for recipe
                     recipe.BreakBefore = BreakEnum.Page
@@ -515,7 +515,7 @@ Public Class PrintPreview
 
             ' Marks that a recipe has been printed, so the next one gets a page break or a rule
             ' before it. This is skipped if anything above throws.
-            intColCounter = intColCounter + 1
+            intRowCounter = intRowCounter + 1
 
         Catch ex As Exception
             ' Errors are reported one recipe at a time, so the caller's loop moves on to the next

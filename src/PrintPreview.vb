@@ -25,16 +25,16 @@ Public Class PrintPreview
 #Region "Form Events"
     Private Sub PrintPreview_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
-            Dim header As RenderTable
-            Dim tableFont As String
+            Dim footer As RenderTable
+            Dim strFontSize As String
             Dim fntSize As Single
 
             C1PrintDocument1.Clear()
 
-            tableFont = CommonMod.ReadINI("Main", "print_fontsize", "10", INIfile)
+            strFontSize = CommonMod.ReadINI("Main", "print_fontsize", "10", INIfile)
             fntSize = 10
             ' Values of 5 or below, or ones that are not numeric, keep the 10-point default.
-            If Val(tableFont) > 5 Then fntSize = CSng(Val(tableFont))
+            If Val(strFontSize) > 5 Then fntSize = CSng(Val(strFontSize))
             C1PrintDocument1.Style.FontSize = fntSize
 
             ' Replaces the default layout, so the footer must be assigned after this line, to the
@@ -42,16 +42,16 @@ Public Class PrintPreview
             C1PrintDocument1.PageLayouts.Default = New PageLayout()
 
             'set the footer (RenderTable to display multiple text columns)
-            header = New RenderTable()
-            header.Cells(0, 0).Text = Format(Now, "MMM d, yyyy")
-            header.Cells(0, 1).Text = "PDACookbook Plus"
+            footer = New RenderTable()
+            footer.Cells(0, 0).Text = Format(Now, "MMM d, yyyy")
+            footer.Cells(0, 1).Text = "PDACookbook Plus"
             ' [PageNo] and [PageCount] are C1Preview tags that are filled in for each page when
             ' the document is generated.
-            header.Cells(0, 2).Text = "Page [PageNo] of [PageCount]"
-            header.Cols(0).Style.TextAlignHorz = AlignHorzEnum.Left
-            header.Cols(1).Style.TextAlignHorz = AlignHorzEnum.Center
-            header.Cols(2).Style.TextAlignHorz = AlignHorzEnum.Right
-            C1PrintDocument1.PageLayouts.Default.PageFooter = header
+            footer.Cells(0, 2).Text = "Page [PageNo] of [PageCount]"
+            footer.Cols(0).Style.TextAlignHorz = AlignHorzEnum.Left
+            footer.Cols(1).Style.TextAlignHorz = AlignHorzEnum.Center
+            footer.Cols(2).Style.TextAlignHorz = AlignHorzEnum.Right
+            C1PrintDocument1.PageLayouts.Default.PageFooter = footer
             'first record in recordset prints the column header
             intRowCounter = 0
 

@@ -142,13 +142,13 @@ Public Class PrintPreview
 
                         intRowCounter = intRowCounter + 1
                         'date
-                        Dim strMtgDate As String = records.GetString(3)
+                        Dim strMenuDate As String = records.GetString(3)
                         ' Column 3 is read as yyyyMMdd: four year digits, then two month digits,
                         ' then two day digits. A shorter string throws, and the outer handler
                         ' stops the whole load.
-                        Dim menudate As Date = New Date(strMtgDate.Substring(0, 4), _
-                            strMtgDate.Substring(4, 2), _
-                            strMtgDate.Substring(6, 2))
+                        Dim menudate As Date = New Date(strMenuDate.Substring(0, 4), _
+                            strMenuDate.Substring(4, 2), _
+                            strMenuDate.Substring(6, 2))
                         ' "d" is the short date pattern of the current culture.
                         rtMenu.Cells(intRowCounter, 0).Text = Format(menudate, "d")
                         'meal
@@ -273,19 +273,19 @@ Public Class PrintPreview
 #End Region
 
     Public Sub print_recipe_index()
-        Dim xmlCats As String = ""
+        Dim strCats As String = ""
 
         ' Increment before writing so the header in row 0 is never overwritten.
         intRowCounter = intRowCounter + 1
         rtIndex.Cells(intRowCounter, 0).Text = records.GetString(3)
         If Not records.Item(4) Is DBNull.Value Then
-            xmlCats = records.GetString(4)
+            strCats = records.GetString(4)
             ' Categories are stored with a trailing tilde. For example, "Soup~Quick~" loses its
             ' last character and prints as "Soup, Quick". A value of length 0 or 1 leaves the cell
             ' empty.
-            If xmlCats.Length > 1 Then
-                xmlCats = xmlCats.Substring(0, xmlCats.Length - 1)
-                rtIndex.Cells(intRowCounter, 1).Text = xmlCats.Replace("~", ", ")
+            If strCats.Length > 1 Then
+                strCats = strCats.Substring(0, strCats.Length - 1)
+                rtIndex.Cells(intRowCounter, 1).Text = strCats.Replace("~", ", ")
             End If
         End If
     End Sub
@@ -295,13 +295,13 @@ Public Class PrintPreview
         Dim rtNU As RenderTable
         Dim recipe As RenderParagraph
         Dim resultsa As RenderParagraph
-        Dim xmlCats As String
+        Dim strField As String
         Dim i As Integer
         Dim strArr1() As String
         Dim strArr2() As String
 
         Try
-            xmlCats = ""
+            strField = ""
             '********************************************************************************************************************
             '*** Print Recipe Name
             '********************************************************************************************************************
@@ -339,12 +339,12 @@ Public Class PrintPreview
             '********************************************************************************************************************
             If frmPrintOptions.chkPicture.Checked = True Then
                 If Not records.Item(13) Is DBNull.Value Then
-                    xmlCats = records.GetString(13)
+                    strField = records.GetString(13)
                     ' Picture names of 4 characters or fewer are ignored. dataPath must end with a
                     ' path separator for this join to work.
-                    If xmlCats.Length > 4 Then
-                        xmlCats = dataPath & "graphics\" & xmlCats
-                        If My.Computer.FileSystem.FileExists(xmlCats) Then
+                    If strField.Length > 4 Then
+                        strField = dataPath & "graphics\" & strField
+                        If My.Computer.FileSystem.FileExists(strField) Then
                             'create table to hold the picture
                             Dim rtPict As New RenderTable(C1PrintDocument1)
                             ' The picture is fitted into a fixed 2-inch height, keeping its aspect
@@ -352,7 +352,7 @@ Public Class PrintPreview
                             rtPict.Height = "2in"
                             Dim img As New RenderImage(C1PrintDocument1)
                             ' Image.FromFile keeps the file open for as long as the image exists.
-                            img.Image = System.Drawing.Image.FromFile(xmlCats.Replace("\", "/"))
+                            img.Image = System.Drawing.Image.FromFile(strField.Replace("\", "/"))
                             rtPict.Cells(0, 0).RenderObject = img
                             rtPict.Style.ImageAlign.KeepAspectRatio = True
                             rtPict.Style.ImageAlign.AlignHorz = ImageAlignHorzEnum.Center
@@ -368,12 +368,12 @@ Public Class PrintPreview
             resultsa = New RenderParagraph()
 
             If Not records.Item(4) Is DBNull.Value Then
-                xmlCats = records.GetString(4)
+                strField = records.GetString(4)
                 ' Same trailing-tilde format as the index categories.
-                If xmlCats.Length > 1 Then
-                    xmlCats = xmlCats.Substring(0, xmlCats.Length - 1)
+                If strField.Length > 1 Then
+                    strField = strField.Substring(0, strField.Length - 1)
                     resultsa.Content.AddText("Categories: " & _
-                                            Replace(xmlCats, "~", ", ") & vbCrLf)
+                                            Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
 
@@ -381,10 +381,10 @@ Public Class PrintPreview
             '*** Print the serving size
             '********************************************************************************************************************
             If Not records.Item(5) Is DBNull.Value Then
-                xmlCats = records.GetString(5)
-                If xmlCats.Length > 0 Then
+                strField = records.GetString(5)
+                If strField.Length > 0 Then
                     resultsa.Content.AddText("Serves: " & _
-                                            Replace(xmlCats, "~", ", ") & vbCrLf)
+                                            Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
 
@@ -392,10 +392,10 @@ Public Class PrintPreview
             '*** Print the rating
             '********************************************************************************************************************
             If Not records.Item(9) Is DBNull.Value Then
-                xmlCats = records.GetString(9)
-                If xmlCats.Length > 0 Then
+                strField = records.GetString(9)
+                If strField.Length > 0 Then
                     resultsa.Content.AddText("Rating: " & _
-                                            Replace(xmlCats, "~", ", ") & vbCrLf)
+                                            Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
 
@@ -403,20 +403,20 @@ Public Class PrintPreview
             '*** Print the source
             '********************************************************************************************************************
             If Not records.Item(10) Is DBNull.Value Then
-                xmlCats = records.GetString(10)
-                If xmlCats.Length > 0 Then
+                strField = records.GetString(10)
+                If strField.Length > 0 Then
                     resultsa.Content.AddText("Source: " & _
-                                            Replace(xmlCats, "~", ", ") & vbCrLf)
+                                            Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
             '********************************************************************************************************************
             '*** Print Prep/Cook Time
             '********************************************************************************************************************
             If Not records.Item(12) Is DBNull.Value Then
-                xmlCats = records.GetString(12)
-                If xmlCats.Length > 0 Then
+                strField = records.GetString(12)
+                If strField.Length > 0 Then
                     resultsa.Content.AddText("Prep Time: " & _
-                                            Replace(xmlCats, "~", ", ") & vbCrLf)
+                                            Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
             '********************************************************************************************************************
@@ -426,15 +426,15 @@ Public Class PrintPreview
             C1PrintDocument1.Body.Children.Add(resultsa)
 
             If Not records.Item(6) Is DBNull.Value Then
-                xmlCats = records.GetString(6)
-                If xmlCats.Length > 1 Then
+                strField = records.GetString(6)
+                If strField.Length > 1 Then
 
                     'create table to store ingredient information
                     rtIG = New RenderTable()
 
                     'the data records are separated by tilde and an array of data to display is setup for 
                     '3 columns in the table
-                    strArr1 = Split(xmlCats, "~", -1, CompareMethod.Text)
+                    strArr1 = Split(strField, "~", -1, CompareMethod.Text)
                     ' Stops one short of UBound because the stored list ends with a tilde, which
                     ' leaves an empty last element. For example, "2|cup|flour~1|tsp|salt~" splits
                     ' into 3 parts and gives table rows 0 and 1.
@@ -465,10 +465,10 @@ Public Class PrintPreview
             '*** Setup and print recipe instructions
             '********************************************************************************************************************
             If Not records.Item(7) Is DBNull.Value Then
-                xmlCats = records.GetString(7)
-                If xmlCats.Length > 0 Then
+                strField = records.GetString(7)
+                If strField.Length > 0 Then
                     Dim resultsb As New RenderParagraph()
-                    resultsb.Content.AddText(vbCrLf & "Instructions:" & vbCrLf & xmlCats & vbCrLf)
+                    resultsb.Content.AddText(vbCrLf & "Instructions:" & vbCrLf & strField & vbCrLf)
                     C1PrintDocument1.Body.Children.Add(resultsb)
                 End If
             End If
@@ -477,8 +477,8 @@ Public Class PrintPreview
             '*** Setup and print Nutrition Data (0 to multiple records)
             '********************************************************************************************************************
             If Not records.Item(8) Is DBNull.Value Then
-                xmlCats = records.GetString(8)
-                If xmlCats.Length > 1 Then
+                strField = records.GetString(8)
+                If strField.Length > 1 Then
 
                     'add a heading for the Nutrition info
                     Dim resultsnh As New RenderParagraph()
@@ -490,7 +490,7 @@ Public Class PrintPreview
 
                     'the data records are separated by tilde and an array of data to display is setup for 
                     '3 columns in the table
-                    strArr1 = Split(xmlCats, "~", -1, CompareMethod.Text)
+                    strArr1 = Split(strField, "~", -1, CompareMethod.Text)
                     For i = 0 To UBound(strArr1) - 1
 
                         'the displayed data is separated by a pipe and needs to be in an array to add it to the table

@@ -294,7 +294,7 @@ Public Class PrintPreview
         Dim rtIG As RenderTable
         Dim rtNU As RenderTable
         Dim recipe As RenderParagraph
-        Dim resultsa As RenderParagraph
+        Dim recipeInfo As RenderParagraph
         Dim strField As String
         Dim i As Integer
         Dim strArr1() As String
@@ -365,14 +365,14 @@ Public Class PrintPreview
             '********************************************************************************************************************
             '*** Print the categories 
             '********************************************************************************************************************
-            resultsa = New RenderParagraph()
+            recipeInfo = New RenderParagraph()
 
             If Not records.Item(4) Is DBNull.Value Then
                 strField = records.GetString(4)
                 ' Same trailing-tilde format as the index categories.
                 If strField.Length > 1 Then
                     strField = strField.Substring(0, strField.Length - 1)
-                    resultsa.Content.AddText("Categories: " & _
+                    recipeInfo.Content.AddText("Categories: " & _
                                             Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
@@ -383,7 +383,7 @@ Public Class PrintPreview
             If Not records.Item(5) Is DBNull.Value Then
                 strField = records.GetString(5)
                 If strField.Length > 0 Then
-                    resultsa.Content.AddText("Serves: " & _
+                    recipeInfo.Content.AddText("Serves: " & _
                                             Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
@@ -394,7 +394,7 @@ Public Class PrintPreview
             If Not records.Item(9) Is DBNull.Value Then
                 strField = records.GetString(9)
                 If strField.Length > 0 Then
-                    resultsa.Content.AddText("Rating: " & _
+                    recipeInfo.Content.AddText("Rating: " & _
                                             Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
@@ -405,7 +405,7 @@ Public Class PrintPreview
             If Not records.Item(10) Is DBNull.Value Then
                 strField = records.GetString(10)
                 If strField.Length > 0 Then
-                    resultsa.Content.AddText("Source: " & _
+                    recipeInfo.Content.AddText("Source: " & _
                                             Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
@@ -415,15 +415,15 @@ Public Class PrintPreview
             If Not records.Item(12) Is DBNull.Value Then
                 strField = records.GetString(12)
                 If strField.Length > 0 Then
-                    resultsa.Content.AddText("Prep Time: " & _
+                    recipeInfo.Content.AddText("Prep Time: " & _
                                             Replace(strField, "~", ", ") & vbCrLf)
                 End If
             End If
             '********************************************************************************************************************
             '*** Setup and print recipe ingredients (this shows in all view formats)
             '********************************************************************************************************************
-            resultsa.Content.AddText(vbCrLf & "Ingredients:" & vbCrLf)
-            C1PrintDocument1.Body.Children.Add(resultsa)
+            recipeInfo.Content.AddText(vbCrLf & "Ingredients:" & vbCrLf)
+            C1PrintDocument1.Body.Children.Add(recipeInfo)
 
             If Not records.Item(6) Is DBNull.Value Then
                 strField = records.GetString(6)
@@ -467,9 +467,9 @@ Public Class PrintPreview
             If Not records.Item(7) Is DBNull.Value Then
                 strField = records.GetString(7)
                 If strField.Length > 0 Then
-                    Dim resultsb As New RenderParagraph()
-                    resultsb.Content.AddText(vbCrLf & "Instructions:" & vbCrLf & strField & vbCrLf)
-                    C1PrintDocument1.Body.Children.Add(resultsb)
+                    Dim instructions As New RenderParagraph()
+                    instructions.Content.AddText(vbCrLf & "Instructions:" & vbCrLf & strField & vbCrLf)
+                    C1PrintDocument1.Body.Children.Add(instructions)
                 End If
             End If
 
@@ -481,9 +481,9 @@ Public Class PrintPreview
                 If strField.Length > 1 Then
 
                     'add a heading for the Nutrition info
-                    Dim resultsnh As New RenderParagraph()
-                    resultsnh.Content.AddText(vbCrLf & "Nutrition:" & vbCrLf)
-                    C1PrintDocument1.Body.Children.Add(resultsnh)
+                    Dim nutritionHeading As New RenderParagraph()
+                    nutritionHeading.Content.AddText(vbCrLf & "Nutrition:" & vbCrLf)
+                    C1PrintDocument1.Body.Children.Add(nutritionHeading)
 
                     'create table to store nutrition information
                     rtNU = New RenderTable()

@@ -31,7 +31,7 @@ Public Class PrintPreview
 
             C1PrintDocument1.Clear()
 
-            strFontSize = CommonMod.ReadINI("Main", "print_fontsize", "10", INIfile)
+            strFontSize = ReadINI("Main", "print_fontsize", "10", INIfile)
             fntSize = 10
             ' Values of 5 or below, or ones that are not numeric, keep the 10-point default.
             If Val(strFontSize) > 5 Then fntSize = CSng(Val(strFontSize))

@@ -88,8 +88,8 @@ Partial Friend Class MainForm
         Dim curStr As String
         Dim result As Integer
         Dim cmd As OleDbCommand
-        Dim result2 As Double
-        Dim str1 As String
+        Dim qty As Double
+        Dim qtyStr As String
         Dim reader As OleDbDataReader
         Dim tStr As String
 
@@ -134,15 +134,15 @@ Partial Friend Class MainForm
                     ' numbers none. For example, 0.5 gives "0.50@", 1.5 gives "1.5@", and 2 gives
                     ' "2@". Text Val cannot read becomes "0.00@".
                     If reader.Item(4) IsNot DBNull.Value And reader.Item(4) IsNot "" Then
-                        str1 = reader.Item(4)
-                        tStr = scaleIngr(str1, 1, False)
-                        result2 = Val(tStr)
-                        If result2 < 1 Then
-                            curStr = curStr & " " & Format(result2, "0.00") & "@"
-                        ElseIf result2 <> Int(result2) Then
-                            curStr = curStr & " " & Format(result2, "0.0") & "@"
+                        qtyStr = reader.Item(4)
+                        tStr = scaleIngr(qtyStr, 1, False)
+                        qty = Val(tStr)
+                        If qty < 1 Then
+                            curStr = curStr & " " & Format(qty, "0.00") & "@"
+                        ElseIf qty <> Int(qty) Then
+                            curStr = curStr & " " & Format(qty, "0.0") & "@"
                         Else
-                            curStr = curStr & " " & Format(result2, "0") & "@"
+                            curStr = curStr & " " & Format(qty, "0") & "@"
                         End If
                     End If
 

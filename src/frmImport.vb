@@ -50,15 +50,15 @@ Friend Class frmImport
             ' Categories are "~"-terminated, so Split yields one empty piece after the last "~",
             ' and UBound above 10 means more than ten categories. Each pass cuts back to the
             ' second-to-last "~", dropping the last category: "a~b~c~" becomes "a~b~".
-            While UBound(Temp) > 10
+            While UBound(Temp) > maxRecipeCat
                 iCategories = iCategories.Substring(0, InStrRev(iCategories, "~", Len(iCategories) - 1))
                 Temp = Split(iCategories, "~", , CompareMethod.Text)
             End While
             If iSource IsNot Nothing Then
-                If iSource.Length > 32 Then iSource = iSource.Substring(0, 32)
+                If iSource.Length > maxSourceLength Then iSource = iSource.Substring(0, maxSourceLength)
             End If
             If iRating IsNot Nothing Then
-                If iRating.Length > 10 Then iRating = iRating.Substring(0, 10)
+                If iRating.Length > maxRatingLength Then iRating = iRating.Substring(0, maxRatingLength)
             End If
             If iServings IsNot Nothing Then
                 If iServings.Length > 8 Then iServings = iServings.Substring(0, 8)
@@ -283,8 +283,8 @@ Friend Class frmImport
             While Not EOF(1)
                 ' The 15999 limit applies only to Palm installs and is checked before each recipe,
                 ' so an import can stop partway.
-                If InstallType = "Palm" AndAlso count_records("PDACookbookRecipes") > 15999 Then
-                    result = MsgBox("You may not have more than " & Str(CShort(15999)) & " recipes.  This is a synchronization limit.", MsgBoxStyle.OkOnly, "Database Limit")
+                If InstallType = "Palm" AndAlso count_records("PDACookbookRecipes") > dbLimit Then
+                    result = MsgBox("You may not have more than " & Str(dbLimit) & " recipes.  This is a synchronization limit.", MsgBoxStyle.OkOnly, "Database Limit")
                     FileClose(1)
                     Exit Sub
                 End If
@@ -678,7 +678,7 @@ Friend Class frmImport
                     iName = Replace(iName, CR, " ")
                     iName = Trim(Replace(iName, "~!~!", CR))
                     iRating = iName
-                    If iRating.Length > 10 Then iRating = iRating.Substring(0, 10)
+                    If iRating.Length > maxRatingLength Then iRating = iRating.Substring(0, maxRatingLength)
                     iName = get_multiple_lines()
                     iName = Replace(iName, CR & CR, "~!~!")
                     iName = Replace(iName, CR, " ")

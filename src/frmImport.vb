@@ -10,7 +10,7 @@ Friend Class frmImport
     ''' Per-recipe values. Line is the current input line shared by the parsers and
     ''' get_multiple_lines; categories and ingredients are "~"-terminated lists.
     ''' </summary>
-    Dim sTitle, kRecipe, Line, iName, iCategories, lTime As String
+    Dim sTitle, kRecipe, Line, iRightColumn, iCategories, lTime As String
     Dim iIngredients, iInstructions, iServings, iSource, iRating, iKeywords, iGraphic As String
     Dim iCount As Integer
 
@@ -29,7 +29,7 @@ Friend Class frmImport
         iIngredients = ""
         iInstructions = ""
         iKeywords = ""
-        iName = ""
+        iRightColumn = ""
         iSource = ""
         iRating = ""
         lTime = ""
@@ -245,8 +245,6 @@ Friend Class frmImport
         Dim iFld As Integer
         Dim ie As Integer
         Dim prepTime As String = ""
-        ' This local shadows the iName field; the MealMaster branch writes Me.iName to reach the
-        ' field.
         Dim iName As String
         Try
             If lblFilename.Text = "No File Selected" Then
@@ -453,7 +451,7 @@ Friend Class frmImport
                     End While
 
                     ' Ingredients come in two columns. Left-column entries go straight into
-                    ' iIngredients; right-column entries wait in Me.iName and are flushed at each
+                    ' iIngredients; right-column entries wait in iRightColumn and are flushed at each
                     ' section header and at the end, so each section lists its left column, then
                     ' its right. The block ends at a blank line not followed by a "-" or "MM"
                     ' line, or at end of file.
@@ -463,8 +461,8 @@ Friend Class frmImport
                             If Not Line.StartsWith("-") And Not Line.StartsWith("MM") Or EOF(1) Then Exit While
                         End If
                         If Line.StartsWith("-") Or Line.StartsWith("MM") Then
-                            iIngredients &= Me.iName
-                            Me.iName = ""
+                            iIngredients &= iRightColumn
+                            iRightColumn = ""
                             ' A section line becomes a "||---NAME---~" entry built from what follows
                             ' its first five characters with dashes removed, e.g.
                             ' "MMMMM-----SAUCE-----" gives "||---SAUCE---~".
@@ -477,7 +475,7 @@ Friend Class frmImport
                         ' 50-51 and 53 onward on the right. Each entry is "amount|unit|name~", the
                         ' form EndAdd splits on "|".
                         iIngredients &= Trim(Mid(Line, 1, 7)) & "|" & Trim(Mid(Line, 9, 2)) & "|" & Trim(Mid(Line, 12, 28)) & "~"
-                        If Trim(Mid(Line, 44)) <> "" Then Me.iName &= Trim(Mid(Line, 42, 7)) & "|" & Trim(Mid(Line, 50, 2)) & "|" & Trim(Mid(Line, 53)) & "~"
+                        If Trim(Mid(Line, 44)) <> "" Then iRightColumn &= Trim(Mid(Line, 42, 7)) & "|" & Trim(Mid(Line, 50, 2)) & "|" & Trim(Mid(Line, 53)) & "~"
                         Line = LineInput(1)
                         ' A line of eleven spaces then "-" continues the previous ingredient: the
                         ' text after those twelve characters is added to that entry.
@@ -486,7 +484,7 @@ Friend Class frmImport
                             Line = LineInput(1)
                         End If
                     End While
-                    iIngredients &= Me.iName
+                    iIngredients &= iRightColumn
                     ' Instructions are reflowed: text lines are joined with spaces and blank lines
                     ' become paragraph breaks. The line that stops the loop stays in Line, so the
                     ' outer loop can recognise a following header without reading past it.

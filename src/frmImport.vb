@@ -46,13 +46,13 @@ Friend Class frmImport
             If sTitle.Length > 60 Then sTitle = sTitle.Substring(0, 60)
             ' The key comes from the truncated title, so it matches the title that is saved.
             kRecipe = CreateKey(sTitle)
-            Dim Temp() As String = Split(iCategories, "~", , CompareMethod.Text)
+            Dim catArr() As String = Split(iCategories, "~", , CompareMethod.Text)
             ' Categories are "~"-terminated, so Split yields one empty piece after the last "~",
             ' and UBound above 10 means more than ten categories. Each pass cuts back to the
             ' second-to-last "~", dropping the last category: "a~b~c~" becomes "a~b~".
-            While UBound(Temp) > maxRecipeCat
+            While UBound(catArr) > maxRecipeCat
                 iCategories = iCategories.Substring(0, InStrRev(iCategories, "~", Len(iCategories) - 1))
-                Temp = Split(iCategories, "~", , CompareMethod.Text)
+                catArr = Split(iCategories, "~", , CompareMethod.Text)
             End While
             If iSource IsNot Nothing Then
                 If iSource.Length > maxSourceLength Then iSource = iSource.Substring(0, maxSourceLength)
@@ -121,7 +121,7 @@ Friend Class frmImport
                     ' activeDB selects the master list save_master writes to, so it must be set
                     ' before each group of calls.
                     activeDB = "category"
-                    For Each part As String In Temp
+                    For Each part As String In catArr
                         save_master("add", 0, CreateKey(part), part, "", "")
                     Next part
                     activeDB = "source"
@@ -508,8 +508,8 @@ Friend Class frmImport
                     If Not chkAddDupe.Checked Then sTitle = CheckForDupe(sTitle, "PDACookbookRecipes")
                     Line = LineInput(1)
                     Line = LineInput(1)
-                    Dim t As String = Trim(Replace(Line, "Recipe By     :", ""))
-                    If t <> "" Then iSource = t
+                    Dim recipeBy As String = Trim(Replace(Line, "Recipe By     :", ""))
+                    If recipeBy <> "" Then iSource = recipeBy
                     Line = LineInput(1)
                     iServings = Trim(Mid(Line, InStr(1, Line, "Serving Size  :", CompareMethod.Text) + 15, 4))
                     If InStr(iServings, " ") > 0 Then iServings = Mid(iServings, 1, InStr(iServings, " "))
@@ -621,7 +621,7 @@ Friend Class frmImport
                     End While
                     lTime = prepTime
                     ' The "Recipe By" text is also appended to the end of the instructions.
-                    iInstructions &= CR & CR & t
+                    iInstructions &= CR & CR & recipeBy
                     While InStr(1, iInstructions, CR & CR & CR) > 0
                         iInstructions = Replace(iInstructions, CR & CR & CR, CR & CR)
                     End While

@@ -18,7 +18,7 @@ Friend Class frmExport
     Dim tmpInstructions2 As String
     Dim ArrayNutr() As String
     Dim NutrString As String
-    Dim strZipcode As String
+    Dim strCategories As String
     Dim liveFilename As String
     Dim strFilename2 As String
     ''' <summary>
@@ -41,13 +41,13 @@ Friend Class frmExport
         Dim strFilename As String
         Dim p As Integer
         Try
-            strZipcode = RS.Item(4)
+            strCategories = RS.Item(4)
             If Not optLive.Checked Then
-                If strZipcode IsNot DBNull.Value And strZipcode IsNot Nothing And strZipcode <> "" Then
+                If strCategories IsNot DBNull.Value And strCategories IsNot Nothing And strCategories <> "" Then
                     ' Categories are stored as "~"-separated text with a trailing "~". For
                     ' example, "Bread~Meat~" becomes "Bread, Meat".
-                    strZipcode = Replace(strZipcode, "~", ", ", , , CompareMethod.Text)
-                    If strZipcode.EndsWith(", ") Then strZipcode = strZipcode.Substring(0, strZipcode.Length - 2)
+                    strCategories = Replace(strCategories, "~", ", ", , , CompareMethod.Text)
+                    If strCategories.EndsWith(", ") Then strCategories = strCategories.Substring(0, strCategories.Length - 2)
                 End If
             End If
 
@@ -89,7 +89,7 @@ Friend Class frmExport
                 PrintLine(lngFilenum, NewLine)
 
                 'Categories
-                NewLine = " Categories: " & strZipcode
+                NewLine = " Categories: " & strCategories
                 PrintLine(lngFilenum, NewLine)
 
                 'Yield
@@ -184,7 +184,7 @@ Friend Class frmExport
                 NewLine = "Serving Size  : " & RS.Item(5)
                 PrintLine(lngFilenum, NewLine)
 
-                NewLine = "Categories    : " & Replace(strZipcode, ", ", "     ") & CR
+                NewLine = "Categories    : " & Replace(strCategories, ", ", "     ") & CR
                 PrintLine(lngFilenum, NewLine)
 
                 NewLine = "  Amount  Measure       Ingredient -- Preparation Method"
@@ -226,17 +226,17 @@ Friend Class frmExport
 
                 ' Category names are renamed for the online service. Each pattern ends in "~",
                 ' which is why the raw "~"-separated value is kept for this format.
-                strZipcode = Replace(strZipcode, "Bread~", "Breads~")
-                strZipcode = Replace(strZipcode, "Cakes/choc.~", "Cakes/Chocolate~")
-                strZipcode = Replace(strZipcode, "Eggs and Cheese~", "Cheese/Eggs~")
-                strZipcode = Replace(strZipcode, "Fish/sea~", "Fish/Seafood~")
-                strZipcode = Replace(strZipcode, "Freezing and Canning~", "Freezing/Canning~")
-                strZipcode = Replace(strZipcode, "India~", "Indian~")
-                strZipcode = Replace(strZipcode, "Main Dish~", "Main Course~")
-                strZipcode = Replace(strZipcode, "Meat~", "Meats~")
-                strZipcode = Replace(strZipcode, "Spices/etc.~", "Spices~")
+                strCategories = Replace(strCategories, "Bread~", "Breads~")
+                strCategories = Replace(strCategories, "Cakes/choc.~", "Cakes/Chocolate~")
+                strCategories = Replace(strCategories, "Eggs and Cheese~", "Cheese/Eggs~")
+                strCategories = Replace(strCategories, "Fish/sea~", "Fish/Seafood~")
+                strCategories = Replace(strCategories, "Freezing and Canning~", "Freezing/Canning~")
+                strCategories = Replace(strCategories, "India~", "Indian~")
+                strCategories = Replace(strCategories, "Main Dish~", "Main Course~")
+                strCategories = Replace(strCategories, "Meat~", "Meats~")
+                strCategories = Replace(strCategories, "Spices/etc.~", "Spices~")
 
-                NewLine &= """" & Replace(strZipcode, """", "") & ""","
+                NewLine &= """" & Replace(strCategories, """", "") & ""","
 
                 ' Ingredients and instructions escape quotes as \" and line breaks as \n, so each
                 ' recipe stays on one CSV row. Other fields just drop their quotes.

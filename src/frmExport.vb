@@ -320,7 +320,7 @@ Friend Class frmExport
 
     Private Sub cmdExport_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles cmdExport.Click
         Try
-            Dim strTemp, c, d As String
+            Dim strTemp As String
 
             ' The designer's default label text is used as the marker for "no file chosen".
             If lblFilename.Text = "No Filename Selected" Then
@@ -342,40 +342,23 @@ Friend Class frmExport
             FileOpen(lngFilenum, lblFilename.Text, OpenMode.Output)
 
             'Save variable to file
-            c = "Main"
-            d = "ExportFile"
-            result = WriteINI(c, d, lblFilename.Text, INIfile)
+            result = WriteINI("Main", "ExportFile", lblFilename.Text, INIfile)
 
             If optMealMaster.Checked Then
-                c = "Main"
-                d = "ExportType"
-                strTemp = "mealmaster"
-                result = WriteINI(c, d, strTemp, INIfile)
+                result = WriteINI("Main", "ExportType", "mealmaster", INIfile)
             ElseIf optMasterCook.Checked Then
-                c = "Main"
-                d = "ExportType"
-                strTemp = "mastercook"
-                result = WriteINI(c, d, strTemp, INIfile)
+                result = WriteINI("Main", "ExportType", "mastercook", INIfile)
             Else
-                c = "Main"
-                d = "ExportType"
-                strTemp = "live"
-                result = WriteINI(c, d, strTemp, INIfile)
+                result = WriteINI("Main", "ExportType", "live", INIfile)
                 ' Removes a four-character extension, so "recipes.txt" gives "recipes-img#.zip".
                 ' The same rule names the first zip below.
                 PrintLine(lngFilenum, "** Exported for PDACookbook LIVE! -- " & lblFilename.Text & " on " & Format(Now, "MMM d, yyyy") & " -- Graphics ZIP Files: " & Mid(lblFilename.Text, 1, lblFilename.Text.Length - 4) & "-img#.zip **")
             End If
 
             If optExportAll.Checked Then
-                c = "Main"
-                d = "ExportRange"
-                strTemp = "all"
-                result = WriteINI(c, d, strTemp, INIfile)
+                result = WriteINI("Main", "ExportRange", "all", INIfile)
             Else
-                c = "Main"
-                d = "ExportRange"
-                strTemp = "selected"
-                result = WriteINI(c, d, strTemp, INIfile)
+                result = WriteINI("Main", "ExportRange", "selected", INIfile)
             End If
 
             lblExported.Visible = True

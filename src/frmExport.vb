@@ -12,11 +12,11 @@ Friend Class frmExport
     Dim RowNum As Integer
     Dim I As Integer
     Dim NewLine As String
-    Dim NutrientsPerServing() As String
+    Dim EntryParts() As String
     Dim c As Integer
     Dim tmpInstructions As String
     Dim tmpInstructions2 As String
-    Dim ArrayNutr() As String
+    Dim ArrayEntries() As String
     Dim NutrString As String
     Dim strCategories As String
     Dim liveFilename As String
@@ -55,15 +55,15 @@ Friend Class frmExport
             Call FillLists()
             If optLive.Checked = False Then
                 NutrString = "Per Serving (excluding unknown items): "
-                ArrayNutr = Split(RS.Item(8), "~", , CompareMethod.Text)
+                ArrayEntries = Split(RS.Item(8), "~", , CompareMethod.Text)
                 ' Stops before the last element, which is the text after the final "~". Entries of
                 ' three characters or fewer are skipped.
-                For X = 0 To UBound(ArrayNutr) - 1
-                    If ArrayNutr(X).Length > 3 Then
-                        NutrientsPerServing = Split(ArrayNutr(X), "|")
-                        NutrString &= NutrientsPerServing(0)
-                        If UBound(NutrientsPerServing) > 0 Then NutrString &= NutrientsPerServing(1)
-                        If UBound(NutrientsPerServing) > 1 Then NutrString &= " " & NutrientsPerServing(2)
+                For X = 0 To UBound(ArrayEntries) - 1
+                    If ArrayEntries(X).Length > 3 Then
+                        EntryParts = Split(ArrayEntries(X), "|")
+                        NutrString &= EntryParts(0)
+                        If UBound(EntryParts) > 0 Then NutrString &= EntryParts(1)
+                        If UBound(EntryParts) > 1 Then NutrString &= " " & EntryParts(2)
                         NutrString &= "; "
                     End If
                 Next
@@ -96,30 +96,30 @@ Friend Class frmExport
                 NewLine = Space(6) & "Yield: " & RS.Item(5) & " servings" & CR
                 PrintLine(lngFilenum, NewLine)
 
-                ArrayNutr = Split(RS.Item(6), "~", , CompareMethod.Text)
-                For X = 0 To UBound(ArrayNutr) - 1
-                    If ArrayNutr(X).Length > 3 Then
+                ArrayEntries = Split(RS.Item(6), "~", , CompareMethod.Text)
+                For X = 0 To UBound(ArrayEntries) - 1
+                    If ArrayEntries(X).Length > 3 Then
                         ' An entry with no separators gets them, so the Split below always yields
                         ' indexes 0 to 2. Other entries must already contain two "|".
-                        If InStr(ArrayNutr(X), "|") = 0 Then
-                            ArrayNutr(X) = "||" & ArrayNutr(X)
+                        If InStr(ArrayEntries(X), "|") = 0 Then
+                            ArrayEntries(X) = "||" & ArrayEntries(X)
                         End If
-                        NutrientsPerServing = Split(ArrayNutr(X), "|")
+                        EntryParts = Split(ArrayEntries(X), "|")
                         ' Meal-Master columns are a right-aligned amount of 7 characters and a
                         ' unit of 2. Long text is cut at its last space within 28 characters and
                         ' continues on a line of 11 spaces, which is 7+1+2+1, and "-".
-                        NutrientsPerServing(0) = NutrientsPerServing(0).PadLeft(7)
-                        NutrientsPerServing(1) = NutrientsPerServing(1).PadRight(2).Substring(0, 2)
-                        If NutrientsPerServing(2).Length > 28 Then
-                            c = InStrRev(NutrientsPerServing(2), " ", 29)
+                        EntryParts(0) = EntryParts(0).PadLeft(7)
+                        EntryParts(1) = EntryParts(1).PadRight(2).Substring(0, 2)
+                        If EntryParts(2).Length > 28 Then
+                            c = InStrRev(EntryParts(2), " ", 29)
                             If c = 0 Then c = 29
-                            NutrientsPerServing(2) = NutrientsPerServing(2).Substring(0, c - 1) & CR & Space(11) & "-" & Trim(Mid(NutrientsPerServing(2), c))
+                            EntryParts(2) = EntryParts(2).Substring(0, c - 1) & CR & Space(11) & "-" & Trim(Mid(EntryParts(2), c))
                         End If
                         ' A section line, "||---NAME---", is written as Meal-Master's "-----NAME-----".
-                        If ArrayNutr(X).StartsWith("||---") Then
-                            PrintLine(lngFilenum, "--" & NutrientsPerServing(2) & "--")
+                        If ArrayEntries(X).StartsWith("||---") Then
+                            PrintLine(lngFilenum, "--" & EntryParts(2) & "--")
                         Else
-                            PrintLine(lngFilenum, NutrientsPerServing(0) & " " & NutrientsPerServing(1) & " " & NutrientsPerServing(2))
+                            PrintLine(lngFilenum, EntryParts(0) & " " & EntryParts(1) & " " & EntryParts(2))
                         End If
                     End If
                 Next
@@ -193,17 +193,17 @@ Friend Class frmExport
                 NewLine = "--------  ------------  --------------------------------"
                 PrintLine(lngFilenum, NewLine)
 
-                ArrayNutr = Split(RS.Item(6), "~", , CompareMethod.Text)
-                For X = 0 To UBound(ArrayNutr) - 1
-                    If Len(ArrayNutr(X)) > 3 Then
-                        If InStr(ArrayNutr(X), "|") = 0 Then
-                            ArrayNutr(X) = "||" & ArrayNutr(X)
+                ArrayEntries = Split(RS.Item(6), "~", , CompareMethod.Text)
+                For X = 0 To UBound(ArrayEntries) - 1
+                    If Len(ArrayEntries(X)) > 3 Then
+                        If InStr(ArrayEntries(X), "|") = 0 Then
+                            ArrayEntries(X) = "||" & ArrayEntries(X)
                         End If
-                        NutrientsPerServing = Split(ArrayNutr(X), "|")
+                        EntryParts = Split(ArrayEntries(X), "|")
                         ' These widths of 8 and 12 match the dashed header columns above.
-                        NutrientsPerServing(0) = NutrientsPerServing(0).PadLeft(8)
-                        NutrientsPerServing(1) = NutrientsPerServing(1).PadRight(12)
-                        PrintLine(lngFilenum, NutrientsPerServing(0) & "  " & NutrientsPerServing(1) & "  " & NutrientsPerServing(2))
+                        EntryParts(0) = EntryParts(0).PadLeft(8)
+                        EntryParts(1) = EntryParts(1).PadRight(12)
+                        PrintLine(lngFilenum, EntryParts(0) & "  " & EntryParts(1) & "  " & EntryParts(2))
                     End If
                 Next
 

@@ -37,7 +37,7 @@ Friend Class frmExport
         Dim g As System.Drawing.Graphics
         Dim newWidth, newHeight As Integer
         Const MaxEntrySize As Integer = 209
-        Dim fn2, key As String
+        Dim fn2, ext As String
         Dim strFilename As String
         Dim p As Integer
         Try
@@ -284,8 +284,8 @@ Friend Class frmExport
                         ' The zip entry name and the CSV column share this name: lowercase, no
                         ' spaces, and a ".jpg" extension for a shrunk photo, which is saved as JPEG.
                         strFilename2 = strFilename2.ToLower.Replace(" ", "")
-                        key = System.IO.Path.GetExtension(strFilename2)
-                        If key <> ".jpg" And ratio < 1 Then strFilename2 = strFilename2.Replace(key, ".jpg")
+                        ext = System.IO.Path.GetExtension(strFilename2)
+                        If ext <> ".jpg" And ratio < 1 Then strFilename2 = strFilename2.Replace(ext, ".jpg")
                         zipFile.Entries.Add(dataPath & "graphics\" & strFilename, strFilename2)
                         If zipFile.Entries.Count > MaxEntrySize Then
                             ' Rolls over to a new zip once one holds 210 entries. It reads the

@@ -45,13 +45,12 @@ Module CommonMod
         Optional ByRef ExecMode As Object = AppWinStyle.MinimizedNoFocus, _
         Optional ByRef TimeOut As Object = -1)
         Dim hProc As Integer
-        Dim lRetVal As Integer
         Dim TaskID As Integer
         TaskID = Shell(JobToDo, CType(ExecMode, AppWinStyle))
         ' &H100000 is SYNCHRONIZE access, the right WaitForSingleObject needs. A TimeOut of -1
         ' waits without limit. Callers pass 1, which is AppWinStyle.NormalFocus.
         hProc = OpenProcess(&H100000, False, TaskID)
-        lRetVal = WaitForSingleObject(hProc, TimeOut)
+        WaitForSingleObject(hProc, TimeOut)
         CloseHandle(hProc)
     End Sub
 
@@ -77,7 +76,6 @@ Module CommonMod
     End Sub
 
     Public Function IsValidEmailAddress(ByVal s As String) As Boolean
-        Dim retVal As Boolean = False
         ' The top-level domain must be 2 to 4 letters, so a 5-letter one is rejected.
         Dim regex As New Regex("^[A-Z0-9._%+-]+@[A-Z0-9.-]+\.[A-Z]{2,4}$", RegexOptions.IgnoreCase)
         Return regex.IsMatch(s)
@@ -103,7 +101,7 @@ Module CommonMod
     ''' [Key] for all others. MainTable goes into the SQL text as given.
     ''' </summary>
     Public Sub delete_record(ByVal tempkey As String, ByVal MainTable As String)
-        Dim rs As New Data.OleDb.OleDbCommand, dt As Data.OleDb.OleDbDataReader, numrecs As Integer, key_field As String
+        Dim rs As New Data.OleDb.OleDbCommand, dt As Data.OleDb.OleDbDataReader, key_field As String
         Try
             key_field = "[Key]"
             If MainTable = "AutoFileVeh" Then
@@ -133,7 +131,7 @@ Module CommonMod
                 ' The reader must be closed before the command runs again on the shared
                 ' connection, or ExecuteNonQuery fails while the reader is open.
                 dt.Close()
-                numrecs = rs.ExecuteNonQuery()
+                rs.ExecuteNonQuery()
             End If
 
         Catch ex As Exception
@@ -144,7 +142,7 @@ Module CommonMod
     End Sub
 
     Public Sub delete_index(ByVal tempkey As String, ByVal IdxTable As String)
-        Dim rs As New Data.OleDb.OleDbCommand, dt As Data.OleDb.OleDbDataReader, numrecs As Integer
+        Dim rs As New Data.OleDb.OleDbCommand, dt As Data.OleDb.OleDbDataReader
         Try
             rs.Connection = con
             rs.CommandText = "SELECT * FROM " & IdxTable & " WHERE [Key]=?"
@@ -158,7 +156,7 @@ Module CommonMod
                     rs.CommandText = "UPDATE " & IdxTable & " SET [REC_STATUS]='2' WHERE [Key]=?"
                 End If
                 dt.Close()
-                numrecs = rs.ExecuteNonQuery()
+                rs.ExecuteNonQuery()
             End If
 
         Catch ex As Exception
@@ -169,7 +167,7 @@ Module CommonMod
     End Sub
 
     Public Sub delete_record_bynum(ByVal rec_id As String, ByVal MainTable As String)
-        Dim rs As New Data.OleDb.OleDbCommand, dt As Data.OleDb.OleDbDataReader, key_field As String, numrecs As Integer
+        Dim rs As New Data.OleDb.OleDbCommand, dt As Data.OleDb.OleDbDataReader, key_field As String
         Try
             key_field = "[REC_ID]"
             rs.Connection = con
@@ -184,7 +182,7 @@ Module CommonMod
                     rs.CommandText = "UPDATE " & MainTable & " SET [REC_STATUS]='2' WHERE " & key_field & "=?"
                 End If
                 dt.Close()
-                numrecs = rs.ExecuteNonQuery()
+                rs.ExecuteNonQuery()
             End If
 
         Catch ex As Exception

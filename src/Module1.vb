@@ -99,7 +99,6 @@ Module Module1
 		Dim dummyCommand As New OleDbCommand()
 		Dim dummyReader As OleDbDataReader
 		Dim dummyResults, tempName As String
-		Dim iResult As Integer
 		dummyCommand.Connection = con
 
 		If tempKey = "" Or tempMaster = "" Then
@@ -154,7 +153,7 @@ Module Module1
 
 				Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
 
-				iResult = sqlCmdInsert.ExecuteNonQuery()
+				sqlCmdInsert.ExecuteNonQuery()
 			End If
 			dummyReader.Close()
 
@@ -167,12 +166,11 @@ Module Module1
 
 			Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
 
-			iResult = sqlCmdInsert.ExecuteNonQuery()
+			sqlCmdInsert.ExecuteNonQuery()
 		End If
 	End Sub
 	Public Sub save_recipe(ByVal tempType As String, ByVal tempID As Integer, ByVal tempStatus As Short, ByVal tempKey As String, ByVal tempName As String, ByVal tempCat As String, ByVal tempServes As String, ByVal tempIngr As String, ByVal tempInstr As String, ByVal tempNtrn As String, ByVal tempRtg As String, ByVal tempSrc As String, ByVal tempPrep As String, ByVal tempPicture As String)
 		Dim dummyResults As String
-		Dim iResult As Integer
 
 		tempKey = Replace(tempKey, "'", "''")
 		tempName = Replace(tempName, "'", "''")
@@ -198,12 +196,11 @@ Module Module1
 		End If
 		Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
 
-		iResult = sqlCmdInsert.ExecuteNonQuery()
+		sqlCmdInsert.ExecuteNonQuery()
 
 	End Sub
 	Public Sub insert_shopping_list(ByVal tempStatus As String, ByVal tempQty As String, ByVal tempUnit As String, ByVal tempItem As String, ByVal tempAisle As String, ByVal tempStore As String, ByVal tempNote As String)
 		Dim dummyResults, dummyKey As String
-		Dim iResult As Integer
 
 		If InstallType = "Win" Then tempStatus = "0"
 
@@ -225,7 +222,7 @@ Module Module1
 		dummyResults = "INSERT INTO PDACookbookShop(REC_ID,REC_STATUS,[Key],[Bought],Qty,Units,Item,Aisle,Store,[Note]) VALUES (0," & tempStatus & ",'" & dummyKey & "',0,'" & tempQty & "','" & tempUnit & "','" & tempItem & "','" & tempAisle & "','" & tempStore & "','" & tempNote & "')"
 		Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
 
-		iResult = sqlCmdInsert.ExecuteNonQuery()
+		sqlCmdInsert.ExecuteNonQuery()
 	End Sub
 	''' <summary>
 	''' Turns pasted ingredient lines into records of the form "qty|unit|item~". Example: "1 1/2

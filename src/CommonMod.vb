@@ -311,13 +311,11 @@ Module CommonMod
             ' Closing the main window raises its closing events, which end the program, so this flag
             ' is already set when they run. (Application.Exit hangs under Mono once they End.)
             justRestored = True
-            Dim rkSubKey As RegistryKey, regValue As String
-            Dim reg_name As String = "sync_mode"
+            Dim rkSubKey As RegistryKey
             If InstallType = "WM" Then
                 result = MsgBox("Database restore complete. The PC software will now be closed." & CR & CR & "You must synchronize your handheld in order to update the handheld data files." & CR & CR & "PLEASE ACTIVESYNC NOW.", MsgBoxStyle.OkOnly, "Restore Complete")
-                regValue = "device_overwrites"
                 rkSubKey = Registry.CurrentUser.CreateSubKey("Software\QuareNo\PDACookbook")
-                rkSubKey.SetValue(reg_name, regValue)
+                rkSubKey.SetValue("sync_mode", "device_overwrites")
             ElseIf InstallType = "BB" Then
                 result = MsgBox("Database restore complete. The PC software will now be closed." & CR & CR & "You must perform a synchronization operation in order to update the handheld data files." & CR & CR & "PLEASE SYNC NOW.", MsgBoxStyle.OkOnly, "Restore Complete")
             ElseIf InstallType = "Palm" Then
@@ -462,8 +460,7 @@ Module CommonMod
                             ' A separate connection is used because dataPath is only set here. The
                             ' shared connection is opened later, by setup_conn.
                             Dim con2 As New Data.OleDb.OleDbConnection, cmd2 As New Data.OleDb.OleDbCommand
-                            Dim touchconnectionstring = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataPath & "PDACookbookPlus.mdb;"
-                            con2.ConnectionString = touchconnectionstring
+                            con2.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataPath & "PDACookbookPlus.mdb;"
                             con2.Open()
                             cmd2.Connection = con2
 
@@ -710,7 +707,6 @@ Module CommonMod
 
     Public Sub sync_wm_now()
         Dim rkSubKey As RegistryKey, txt As String
-        Dim TimeOut As Object, ExecMode As Object
 
         txt = ""
         rkSubKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows CE Services\AutoStartOnConnect")
@@ -728,9 +724,7 @@ Module CommonMod
                 ' sync_now is set before the synchronizer starts, and the wait has no limit.
                 rkSubKey.SetValue("sync_now", "yes")
             End If
-            ExecMode = 1
-            TimeOut = -1
-            ShellAndWait(txt, ExecMode, TimeOut)
+            ShellAndWait(txt, 1, -1)
         Else
             MsgBox("The Windows Mobile synchronizer was not found." & CR & CR & "Please install again or contact support.", MsgBoxStyle.OkOnly, "PDACookbook - Missing File")
         End If
@@ -908,11 +902,10 @@ Module CommonMod
     ''' as its start position.
     ''' </summary>
     Public Function xml_strip(ByRef start As Short, ByRef Tag As String, ByRef xml_text As String) As String
-        Dim tag_start, tag_end As Integer, newtext As String
+        Dim tag_start, tag_end As Integer
         tag_start = InStr(start, xml_text, Tag, vbTextCompare)
         tag_end = InStr(tag_start, xml_text, Replace(Tag, "<", "</"), vbTextCompare)
-        newtext = Replace(Mid(xml_text, tag_start + Len(Tag), tag_end - tag_start - Len(Tag)), "&amp;", "&")
-        xml_strip = newtext
+        xml_strip = Replace(Mid(xml_text, tag_start + Len(Tag), tag_end - tag_start - Len(Tag)), "&amp;", "&")
     End Function
 
     ''' <summary>
@@ -937,8 +930,6 @@ Module CommonMod
     ''' label is printed.
     ''' </summary>
     Public Function rtf_field(ByRef lbl As String, ByRef fld As String) As String
-        Dim s As String
-
         If fld <> "" Then
             ' Backslashes and braces are escaped because they start control words and open and
             ' close groups in RTF.
@@ -946,8 +937,7 @@ Module CommonMod
             fld = Replace(fld, "}", "\}")
             fld = Replace(fld, "{", "\{")
             fld = Replace(fld, CR, "\line\tab ")
-            s = "\b " & lbl & ":\b0\tab " & fld & "\line"
-            Return s
+            Return "\b " & lbl & ":\b0\tab " & fld & "\line"
         Else
             Return ""
         End If

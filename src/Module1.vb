@@ -57,11 +57,7 @@ Module Module1
 	''' AddShopIngr uses the same rule to find an ingredient.
 	''' </summary>
 	Public Function CreateKey(ByRef title As String) As String
-		Dim mykey As String
-
-		mykey = LCase(Replace(Replace(title, "*", "", 1, -1, CompareMethod.Text), "'", "", 1, -1, CompareMethod.Text))
-
-		CreateKey = mykey
+		CreateKey = LCase(Replace(Replace(title, "*", "", 1, -1, CompareMethod.Text), "'", "", 1, -1, CompareMethod.Text))
 	End Function
 	''' <summary>
 	''' Unknown or empty list names fall through to the category table.

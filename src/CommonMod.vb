@@ -575,16 +575,16 @@ Module CommonMod
             rkSubKey.SetValue("Driver", Environment.SystemDirectory & "\odbcjt32.dll")
             rkSubKey.SetValue("FIL", "MS Access;")
             ' Integer values boxed as Object are stored as REG_DWORD, and strings as REG_SZ.
-            rkSubKey.SetValue("DriverId", CType(25, Object))
-            rkSubKey.SetValue("SafeTransactions", CType(0, Object))
+            rkSubKey.SetValue("DriverId", 25)
+            rkSubKey.SetValue("SafeTransactions", 0)
             rkSubKey.SetValue("UID", "")
             rkSubKey.Close()
 
             rkSubKey = Registry.CurrentUser.CreateSubKey("Software\ODBC\ODBC.INI\" & sDSN & "\Engines\Jet")
             rkSubKey.SetValue("ImplicitCommitSync", "")
-            rkSubKey.SetValue("MaxBufferSize", CType(2048, Object))
-            rkSubKey.SetValue("PageTimeout", CType(5, Object))
-            rkSubKey.SetValue("Threads", CType(3, Object))
+            rkSubKey.SetValue("MaxBufferSize", 2048)
+            rkSubKey.SetValue("PageTimeout", 5)
+            rkSubKey.SetValue("Threads", 3)
             rkSubKey.SetValue("UserCommitSync", "Yes")
             rkSubKey.Close()
 

@@ -958,7 +958,7 @@ Module CommonMod
             If sngElapsed < sngStart Then
                 sngFinish = sngStart + sngDelay - 24 * 60 * 60
             End If
-            System.Windows.Forms.Application.DoEvents()
+            Application.DoEvents()
         Loop Until sngElapsed >= sngFinish
     End Sub
 

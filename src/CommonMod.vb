@@ -206,8 +206,8 @@ Module CommonMod
             End If
             If result = MsgBoxResult.No Then
                 MainForm.FolderBrowserDialog.SelectedPath = backupPath
-                Dim dop As DialogResult = MainForm.FolderBrowserDialog.ShowDialog
-                If dop = Windows.Forms.DialogResult.Cancel Then
+                Dim d As DialogResult = MainForm.FolderBrowserDialog.ShowDialog
+                If d = Windows.Forms.DialogResult.Cancel Then
                     result = MsgBox("No backup file selected, backup cancelled.", MsgBoxStyle.OkOnly, "Backup Incomplete")
                     Exit Sub
                 End If

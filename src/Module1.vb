@@ -928,7 +928,7 @@ Module Module1
 	''' 3".
 	''' </summary>
 	Public Function scaleIngr(ByRef tempQty As String, ByRef multX As Double, ByRef f As Boolean) As String
-		Dim fwhole, ffrac, fdec As Double
+		Dim fdenom, ffrac, fdec As Double
 		Dim pos1, pos2 As Integer
 
 		tempQty = Trim(tempQty)
@@ -975,8 +975,8 @@ Module Module1
 					End If
 				Else
 					ffrac = Val(Mid(tempQty, 1, pos1 - 1))
-					fwhole = Val(Mid(tempQty, pos1 + 1, Len(tempQty) - pos1))
-					ffrac = ffrac / fwhole * multX
+					fdenom = Val(Mid(tempQty, pos1 + 1, Len(tempQty) - pos1))
+					ffrac = ffrac / fdenom * multX
 					fdec = 0
 					If f = True Then
 						scaleIngr = convertFrac(fdec, ffrac)
@@ -991,8 +991,8 @@ Module Module1
 				' Mid starting at the space yields " 1" for "1 1/2"; Val ignores the leading
 				' blank.
 				ffrac = Val(Mid(tempQty, pos1, pos2 - pos1))
-				fwhole = Val(Mid(tempQty, pos2 + 1, Len(tempQty) - pos2))
-				ffrac = ffrac / fwhole * multX
+				fdenom = Val(Mid(tempQty, pos2 + 1, Len(tempQty) - pos2))
+				ffrac = ffrac / fdenom * multX
 				If f = True Then
 					scaleIngr = convertFrac(fdec, ffrac)
 				Else

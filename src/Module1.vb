@@ -160,9 +160,9 @@ Module Module1
 				dummyResults = "UPDATE " & lookup_table_name(activeDB) & " SET REC_STATUS='" & tempStatus & "', [" & tempName & "]='" & tempMaster & "' WHERE [Key]='" & tempKey & "'"
 			End If
 
-			Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
+			Dim sqlCmdUpdate As New OleDbCommand(dummyResults, con)
 
-			sqlCmdInsert.ExecuteNonQuery()
+			sqlCmdUpdate.ExecuteNonQuery()
 		End If
 	End Sub
 	Public Sub save_recipe(ByVal tempType As String, ByVal tempID As Integer, ByVal tempStatus As Short, ByVal tempKey As String, ByVal tempName As String, ByVal tempCat As String, ByVal tempServes As String, ByVal tempIngr As String, ByVal tempInstr As String, ByVal tempNtrn As String, ByVal tempRtg As String, ByVal tempSrc As String, ByVal tempPrep As String, ByVal tempPicture As String)
@@ -190,9 +190,9 @@ Module Module1
 			' changes a recipe's key.
 			dummyResults = "UPDATE PDACookbookRecipes SET REC_STATUS='" & tempStatus & "', [Key]='" & tempKey & "', [Name]='" & tempName & "', Category='" & tempCat & "', Serves='" & tempServes & "', Ingredients='" & tempIngr & "', Instructions='" & tempInstr & "', Nutrition='" & tempNtrn & "', Rating='" & tempRtg & "', Source='" & tempSrc & "', PrepTime='" & tempPrep & "', Picture='" & tempPicture & "' WHERE [Key]='" & tempKey & "'"
 		End If
-		Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
+		Dim sqlCmd As New OleDbCommand(dummyResults, con)
 
-		sqlCmdInsert.ExecuteNonQuery()
+		sqlCmd.ExecuteNonQuery()
 
 	End Sub
 	Public Sub insert_shopping_list(ByVal tempStatus As String, ByVal tempQty As String, ByVal tempUnit As String, ByVal tempItem As String, ByVal tempAisle As String, ByVal tempStore As String, ByVal tempNote As String)

@@ -92,10 +92,10 @@ Module Module1
 	''' straight into the SQL text.
 	''' </summary>
 	Public Sub save_master(ByVal tempType As String, ByVal tempStatus As Short, ByVal tempKey As String, ByVal tempMaster As String, ByVal tempAisle As String, ByVal tempStore As String)
-		Dim dummyCommand As New OleDbCommand()
-		Dim dummyReader As OleDbDataReader
-		Dim dummyResults, tempName As String
-		dummyCommand.Connection = con
+		Dim sqlCmdSelect As New OleDbCommand()
+		Dim keyReader As OleDbDataReader
+		Dim strSQL, tempName As String
+		sqlCmdSelect.Connection = con
 
 		If tempKey = "" Or tempMaster = "" Then
 			Exit Sub
@@ -133,40 +133,40 @@ Module Module1
 		End Select
 
 		If tempType = "add" Then
-			dummyCommand.CommandText = "SELECT [Key] FROM " & lookup_table_name(activeDB) & " WHERE [Key]='" & tempKey & "'"
-			dummyReader = dummyCommand.ExecuteReader()
+			sqlCmdSelect.CommandText = "SELECT [Key] FROM " & lookup_table_name(activeDB) & " WHERE [Key]='" & tempKey & "'"
+			keyReader = sqlCmdSelect.ExecuteReader()
 			' An existing key is left as it is, so adding a duplicate changes nothing, and
 			' tempStatus is not used on add.
-			If Not dummyReader.HasRows Then
+			If Not keyReader.HasRows Then
 				Dim recStatus As String = "0"
 				If InstallType <> "Win" Then recStatus = "8" 'this is not a Win record
 				' Only the ingredient list carries Aisle and Store.
 				If activeDB = "ingr" Then
-					dummyResults = "INSERT INTO " & lookup_table_name(activeDB) & " (REC_ID,REC_STATUS,[Key],[" & tempName & "],Aisle,Store) VALUES (0," & recStatus & ",'" & tempKey & "','" & tempMaster & "','" & tempAisle & "','" & tempStore & "')"
+					strSQL = "INSERT INTO " & lookup_table_name(activeDB) & " (REC_ID,REC_STATUS,[Key],[" & tempName & "],Aisle,Store) VALUES (0," & recStatus & ",'" & tempKey & "','" & tempMaster & "','" & tempAisle & "','" & tempStore & "')"
 				Else
-					dummyResults = "INSERT INTO " & lookup_table_name(activeDB) & " (REC_ID,REC_STATUS,[Key],[" & tempName & "]) VALUES (0," & recStatus & ",'" & tempKey & "','" & tempMaster & "')"
+					strSQL = "INSERT INTO " & lookup_table_name(activeDB) & " (REC_ID,REC_STATUS,[Key],[" & tempName & "]) VALUES (0," & recStatus & ",'" & tempKey & "','" & tempMaster & "')"
 				End If
 
-				Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
+				Dim sqlCmdInsert As New OleDbCommand(strSQL, con)
 
 				sqlCmdInsert.ExecuteNonQuery()
 			End If
-			dummyReader.Close()
+			keyReader.Close()
 
 		Else 'for update only
 			If activeDB = "ingr" Then
-				dummyResults = "UPDATE " & lookup_table_name(activeDB) & " SET REC_STATUS='" & tempStatus & "', [" & tempName & "]='" & tempMaster & "', [Aisle]='" & tempAisle & "', [Store]='" & tempStore & "' WHERE [Key]='" & tempKey & "'"
+				strSQL = "UPDATE " & lookup_table_name(activeDB) & " SET REC_STATUS='" & tempStatus & "', [" & tempName & "]='" & tempMaster & "', [Aisle]='" & tempAisle & "', [Store]='" & tempStore & "' WHERE [Key]='" & tempKey & "'"
 			Else
-				dummyResults = "UPDATE " & lookup_table_name(activeDB) & " SET REC_STATUS='" & tempStatus & "', [" & tempName & "]='" & tempMaster & "' WHERE [Key]='" & tempKey & "'"
+				strSQL = "UPDATE " & lookup_table_name(activeDB) & " SET REC_STATUS='" & tempStatus & "', [" & tempName & "]='" & tempMaster & "' WHERE [Key]='" & tempKey & "'"
 			End If
 
-			Dim sqlCmdUpdate As New OleDbCommand(dummyResults, con)
+			Dim sqlCmdUpdate As New OleDbCommand(strSQL, con)
 
 			sqlCmdUpdate.ExecuteNonQuery()
 		End If
 	End Sub
 	Public Sub save_recipe(ByVal tempType As String, ByVal tempID As Integer, ByVal tempStatus As Short, ByVal tempKey As String, ByVal tempName As String, ByVal tempCat As String, ByVal tempServes As String, ByVal tempIngr As String, ByVal tempInstr As String, ByVal tempNtrn As String, ByVal tempRtg As String, ByVal tempSrc As String, ByVal tempPrep As String, ByVal tempPicture As String)
-		Dim dummyResults As String
+		Dim strSQL As String
 
 		tempKey = Replace(tempKey, "'", "''")
 		tempName = Replace(tempName, "'", "''")
@@ -184,28 +184,28 @@ Module Module1
 		If InstallType = "Win" Then tempStatus = 0
 
 		If tempType = "add" Then
-			dummyResults = "INSERT INTO PDACookbookRecipes (REC_ID,REC_STATUS,[Key],[Name],Category,Serves,Ingredients,Instructions,Nutrition,Rating,Source,PrepTime,Picture) VALUES (" & tempID & "," & tempStatus & ",'" & tempKey & "','" & tempName & "','" & tempCat & "','" & tempServes & "','" & tempIngr & "','" & tempInstr & "','" & tempNtrn & "','" & tempRtg & "','" & tempSrc & "','" & tempPrep & "','" & tempPicture & "')"
+			strSQL = "INSERT INTO PDACookbookRecipes (REC_ID,REC_STATUS,[Key],[Name],Category,Serves,Ingredients,Instructions,Nutrition,Rating,Source,PrepTime,Picture) VALUES (" & tempID & "," & tempStatus & ",'" & tempKey & "','" & tempName & "','" & tempCat & "','" & tempServes & "','" & tempIngr & "','" & tempInstr & "','" & tempNtrn & "','" & tempRtg & "','" & tempSrc & "','" & tempPrep & "','" & tempPicture & "')"
 		Else
 			' The row is matched by tempKey and Key is set to that same value, so an update never
 			' changes a recipe's key.
-			dummyResults = "UPDATE PDACookbookRecipes SET REC_STATUS='" & tempStatus & "', [Key]='" & tempKey & "', [Name]='" & tempName & "', Category='" & tempCat & "', Serves='" & tempServes & "', Ingredients='" & tempIngr & "', Instructions='" & tempInstr & "', Nutrition='" & tempNtrn & "', Rating='" & tempRtg & "', Source='" & tempSrc & "', PrepTime='" & tempPrep & "', Picture='" & tempPicture & "' WHERE [Key]='" & tempKey & "'"
+			strSQL = "UPDATE PDACookbookRecipes SET REC_STATUS='" & tempStatus & "', [Key]='" & tempKey & "', [Name]='" & tempName & "', Category='" & tempCat & "', Serves='" & tempServes & "', Ingredients='" & tempIngr & "', Instructions='" & tempInstr & "', Nutrition='" & tempNtrn & "', Rating='" & tempRtg & "', Source='" & tempSrc & "', PrepTime='" & tempPrep & "', Picture='" & tempPicture & "' WHERE [Key]='" & tempKey & "'"
 		End If
-		Dim sqlCmd As New OleDbCommand(dummyResults, con)
+		Dim sqlCmd As New OleDbCommand(strSQL, con)
 
 		sqlCmd.ExecuteNonQuery()
 
 	End Sub
 	Public Sub insert_shopping_list(ByVal tempStatus As String, ByVal tempQty As String, ByVal tempUnit As String, ByVal tempItem As String, ByVal tempAisle As String, ByVal tempStore As String, ByVal tempNote As String)
-		Dim dummyResults, dummyKey As String
+		Dim strSQL, shopKey As String
 
 		If InstallType = "Win" Then tempStatus = "0"
 
 		' The key is the store~aisle~item key plus the hour, the minute and four random digits,
 		' e.g. "shop~dairy~milk~1405" followed by the digits at 14:05. This suffix lets the same
 		' item be listed more than once.
-		dummyKey = CreateKey(tempStore & "~" & tempAisle & "~" & tempItem) & "~" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(CInt(9999 * Rnd()), "0000")
+		shopKey = CreateKey(tempStore & "~" & tempAisle & "~" & tempItem) & "~" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(CInt(9999 * Rnd()), "0000")
 
-		dummyKey = Replace(dummyKey, "'", "''")
+		shopKey = Replace(shopKey, "'", "''")
 		tempAisle = Replace(tempAisle, "'", "''")
 		tempStore = Replace(tempStore, "'", "''")
 		tempQty = Replace(tempQty, "'", "''")
@@ -215,8 +215,8 @@ Module Module1
 		' Val turns a non-numeric status into 0, so the unquoted value in the SQL stays a number.
 		tempStatus = CStr(Val(tempStatus))
 
-		dummyResults = "INSERT INTO PDACookbookShop(REC_ID,REC_STATUS,[Key],[Bought],Qty,Units,Item,Aisle,Store,[Note]) VALUES (0," & tempStatus & ",'" & dummyKey & "',0,'" & tempQty & "','" & tempUnit & "','" & tempItem & "','" & tempAisle & "','" & tempStore & "','" & tempNote & "')"
-		Dim sqlCmdInsert As New OleDbCommand(dummyResults, con)
+		strSQL = "INSERT INTO PDACookbookShop(REC_ID,REC_STATUS,[Key],[Bought],Qty,Units,Item,Aisle,Store,[Note]) VALUES (0," & tempStatus & ",'" & shopKey & "',0,'" & tempQty & "','" & tempUnit & "','" & tempItem & "','" & tempAisle & "','" & tempStore & "','" & tempNote & "')"
+		Dim sqlCmdInsert As New OleDbCommand(strSQL, con)
 
 		sqlCmdInsert.ExecuteNonQuery()
 	End Sub
@@ -1097,27 +1097,27 @@ Module Module1
 	''' entry is found, both stay blank. The recipe name goes into Note.
 	''' </summary>
 	Public Sub AddShopIngr(ByVal tempQty As String, ByVal tempUnit As String, ByVal tempItem As String, ByVal tempRecipe As String)
-		Dim dummyAisle As String
-		Dim dummyStore As String
-		Dim dummyReader As OleDbDataReader
+		Dim ingrAisle As String
+		Dim ingrStore As String
+		Dim ingrReader As OleDbDataReader
 
-		dummyAisle = ""
-		dummyStore = ""
+		ingrAisle = ""
+		ingrStore = ""
 		' Rows with REC_STATUS 2 are skipped.
 		cmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 AND [Key]='" & Replace(CreateKey(tempItem), "'", "''") & "'"
-		dummyReader = cmd.ExecuteReader()
+		ingrReader = cmd.ExecuteReader()
 
-		If dummyReader.HasRows Then
-			dummyReader.Read()
+		If ingrReader.HasRows Then
+			ingrReader.Read()
 			' Ordinals 4 and 5 are read as Aisle and Store. This relies on the table's column
 			' order matching the insert in save_master: REC_ID, REC_STATUS, Key, Ingredient,
 			' Aisle, Store.
-			If Not dummyReader(4) Is System.DBNull.Value Then dummyAisle = CStr(dummyReader(4))
-			If Not dummyReader(5) Is System.DBNull.Value Then dummyStore = CStr(dummyReader(5))
+			If Not ingrReader(4) Is System.DBNull.Value Then ingrAisle = CStr(ingrReader(4))
+			If Not ingrReader(5) Is System.DBNull.Value Then ingrStore = CStr(ingrReader(5))
 		End If
-		dummyReader.Close()
+		ingrReader.Close()
 
 		' For the Win install, insert_shopping_list turns status 8 into 0.
-		insert_shopping_list("8", tempQty, tempUnit, tempItem, dummyAisle, dummyStore, tempRecipe)
+		insert_shopping_list("8", tempQty, tempUnit, tempItem, ingrAisle, ingrStore, tempRecipe)
 	End Sub
 End Module

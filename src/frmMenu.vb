@@ -26,30 +26,30 @@ Friend Class frmMenu
     ''' </summary>
     Sub insert_shopping_all(ByVal ingr_list As String, ByVal recipe As String)
         'insert whole ingredient list
-        Dim temp_list2(), temp2() As String
+        Dim ingr_entries(), ingr_fields() As String
         Dim cnt As Integer
         Dim dr As OleDb.OleDbDataReader
-        Dim otype As String = ""
-        Dim oser As String = ""
+        Dim aisle As String = ""
+        Dim store As String = ""
         Dim cmd As New OleDb.OleDbCommand
         cmd.Connection = Global.PDACookbookPlus.CommonMod.con
-        temp_list2 = Split(ingr_list, "~", -1, CompareMethod.Text)
+        ingr_entries = Split(ingr_list, "~", -1, CompareMethod.Text)
         ' The loop stops one short of UBound because the piece after the final "~" is empty.
-        For cnt = 0 To UBound(temp_list2) - 1
-            temp2 = Split(temp_list2(cnt) & "||", "|", -1, CompareMethod.Text)
-            cmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 AND [Key]='" & VB.Replace(temp2(2), "'", "''") & "'"
+        For cnt = 0 To UBound(ingr_entries) - 1
+            ingr_fields = Split(ingr_entries(cnt) & "||", "|", -1, CompareMethod.Text)
+            cmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 AND [Key]='" & VB.Replace(ingr_fields(2), "'", "''") & "'"
             dr = cmd.ExecuteReader
             If dr.HasRows Then
                 dr.Read()
-                If Not dr.GetValue(4) Is System.DBNull.Value Then otype = dr(4) Else otype = ""
-                If Not dr.GetValue(5) Is System.DBNull.Value Then oser = dr(5) Else oser = ""
+                If Not dr.GetValue(4) Is System.DBNull.Value Then aisle = dr(4) Else aisle = ""
+                If Not dr.GetValue(5) Is System.DBNull.Value Then store = dr(5) Else store = ""
             Else
-                otype = ""
-                oser = ""
+                aisle = ""
+                store = ""
             End If
             ' The reader must be closed before the next ExecuteReader on the same connection.
             dr.Close()
-            Global.PDACookbookPlus.Module1.insert_shopping_list("8", temp2(0), temp2(1), temp2(2), otype, oser, recipe)
+            Global.PDACookbookPlus.Module1.insert_shopping_list("8", ingr_fields(0), ingr_fields(1), ingr_fields(2), aisle, store, recipe)
         Next
     End Sub
     Private Sub LoadMeals()

@@ -32,7 +32,7 @@ Friend Class frmMenu
         Dim aisle As String = ""
         Dim store As String = ""
         Dim cmd As New OleDb.OleDbCommand
-        cmd.Connection = Global.PDACookbookPlus.CommonMod.con
+        cmd.Connection = con
         ingr_entries = Split(ingr_list, "~", -1, CompareMethod.Text)
         ' The loop stops one short of UBound because the piece after the final "~" is empty.
         For cnt = 0 To UBound(ingr_entries) - 1
@@ -49,7 +49,7 @@ Friend Class frmMenu
             End If
             ' The reader must be closed before the next ExecuteReader on the same connection.
             dr.Close()
-            Global.PDACookbookPlus.Module1.insert_shopping_list("8", ingr_fields(0), ingr_fields(1), ingr_fields(2), aisle, store, recipe)
+            insert_shopping_list("8", ingr_fields(0), ingr_fields(1), ingr_fields(2), aisle, store, recipe)
         Next
     End Sub
     Private Sub LoadMeals()

@@ -108,7 +108,7 @@ Friend Class frmMenu
 
         Dim key As String
         Dim nRows As Integer
-        Dim sd1, meal, item, olditem, oldstatus As String
+        Dim sd1, meal, item, rowstatus, oldstatus As String
         Dim ex As Exception
         Const pname = "cmdAddUpdate_Click"
         Try
@@ -140,7 +140,7 @@ Friend Class frmMenu
             If key = lblKey.Text Or cmdAddUpdate.Text = "&Add" Then
                 If oldstatus <> "8" Then oldstatus = "4"
             Else
-                olditem = gridMenu.GetData(gridMenu.RowSel, 4)
+                rowstatus = gridMenu.GetData(gridMenu.RowSel, 4)
                 ' This must run before the insert, while lblKey still holds the old key.
                 delete_menu(lblKey.Text, oldstatus)
                 cmdAddUpdate.Text = "&Add"

@@ -125,8 +125,7 @@ Friend Class frmMenu
             astr(3) = cboMeal.Text
             astr(4) = "~"
             astr(5) = txtItem.Text
-            Dim ststr As String = String.Concat(astr)
-            key = CreateKey(ststr) 'get control key based on list item name (part 1)
+            key = CreateKey(String.Concat(astr)) 'get control key based on list item name (part 1)
             meal = cboMeal.Text
             item = txtItem.Text
             sd1 = Format(dtMenu.Value.Year, "0000") & Format(dtMenu.Value.Month, "00") & Format(dtMenu.Value.Day, "00")

@@ -114,7 +114,6 @@ Friend Class frmMenu
         Try
             If txtItem.Text = "" Then Exit Sub
             'meal control key for now
-            'meal control key for now
             oldstatus = lblStatus.Text
             ' The key is built from date, meal and item, e.g. "20070903" & "Dinner" & "~" &
             ' "Pasta" before CreateKey. Changing any of these gives a different key.
@@ -125,7 +124,7 @@ Friend Class frmMenu
             astr(3) = cboMeal.Text
             astr(4) = "~"
             astr(5) = txtItem.Text
-            key = CreateKey(String.Concat(astr)) 'get control key based on list item name (part 1)
+            key = CreateKey(String.Concat(astr)) 'get control key based on list item name
             meal = cboMeal.Text
             item = txtItem.Text
             sd1 = Format(dtMenu.Value.Year, "0000") & Format(dtMenu.Value.Month, "00") & Format(dtMenu.Value.Day, "00")

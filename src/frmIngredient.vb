@@ -135,8 +135,8 @@ Friend Class frmIngredient
             If cboIngr.Text = "" Then Exit Sub
             ' The 40-row cap is checked only in Add mode, because Update overwrites an existing
             ' row and never grows the grid.
-            If cmdAdd.Text = "&Add" AndAlso gridIngredients.Rows.Count - 1 >= 40 Then
-                result = MsgBox("The maximum number of ingredients is " & VB6.Format(40) & ".", vbOKOnly, "Maximum Ingredients")
+            If cmdAdd.Text = "&Add" AndAlso gridIngredients.Rows.Count - 1 >= maxIngr Then
+                result = MsgBox("The maximum number of ingredients is " & VB6.Format(maxIngr) & ".", vbOKOnly, "Maximum Ingredients")
                 Exit Sub
             End If
 
@@ -308,9 +308,9 @@ Friend Class frmIngredient
             ' frmIngr_loaded stays 1 while this form is open and is reset to 0 in FormClosed.
             frmIngr_loaded = 1
 
-            Me.cboUnit.MaxLength = 12
-            Me.cboIngr.MaxLength = 80
-            Me.cboQty.MaxLength = 12
+            Me.cboUnit.MaxLength = maxUnitLength
+            Me.cboIngr.MaxLength = maxIngrLength
+            Me.cboQty.MaxLength = maxQtyLength
 
             'Init grid headers
             gridIngredients.SetData(0, 0, "Qty")

@@ -149,8 +149,8 @@ Friend Class frmMenu
             If InstallType = "Win" Then oldstatus = "0"
             If cmdAddUpdate.Text = "&Add" Then
                 ' The count includes the header row.
-                If gridMenu.Rows.Count > 10000 Then
-                    result = MsgBox("The maximum number of items in the menu is " & Format(10000, "") & ".", MsgBoxStyle.OkOnly, "Maximum Number Items")
+                If gridMenu.Rows.Count > maxMenu Then
+                    result = MsgBox("The maximum number of items in the menu is " & Format(maxMenu, "") & ".", MsgBoxStyle.OkOnly, "Maximum Number Items")
                     Exit Sub
                 End If
                 If InstallType <> "Win" Then oldstatus = "8"

@@ -246,8 +246,8 @@ Friend Class frmShopList
             If cmdAddUpdate.Text = "Add" Then
                 ' Rows.Count includes the header row. At 10000 rows (9999 items) one more add is
                 ' allowed, which makes 10000 items. At 10001 rows the add is refused.
-                If gridShop.Rows.Count > 10000 Then
-                    result = MsgBox("The maximum number of items in the shopping list is " & Format(10000) & ".", MsgBoxStyle.OkOnly, "Maximum Number Items")
+                If gridShop.Rows.Count > maxShop Then
+                    result = MsgBox("The maximum number of items in the shopping list is " & Format(maxShop) & ".", MsgBoxStyle.OkOnly, "Maximum Number Items")
                     Exit Sub
                 Else
                     insert_shopping_list(orig_status, qty, units, item, aisle, store, "")

@@ -275,20 +275,20 @@ Friend Class frmMenu
     End Sub
 
     Private Sub cmdView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuView.Click
-        Dim tg As Integer = 0
+        Dim foundrow As Integer = 0
         Const pname = "cmdView_Click"
 
         Try
             If gridMenu.Rows.Count = 1 Then Exit Sub
             ' FindRow searches column 0 of the main recipe grid from row 1, case-insensitive, for
             ' the recipe text. A result below 1 means no match.
-            tg = MainForm.gridRecipes.FindRow(gridMenu.GetData(gridMenu.Row, 2), 1, 0, False)
-            If tg < 1 Then
+            foundrow = MainForm.gridRecipes.FindRow(gridMenu.GetData(gridMenu.Row, 2), 1, 0, False)
+            If foundrow < 1 Then
                 result = MsgBox("The recipe was not found in the current list." & CR & "Close the Menu Planner, click List All to list all recipes, then try again.", vbOKOnly, "Recipe Not Found")
                 Exit Sub
             End If
-            MainForm.gridRecipes.Row = tg
-            MainForm.gridRecipes.RowSel = tg
+            MainForm.gridRecipes.Row = foundrow
+            MainForm.gridRecipes.RowSel = foundrow
             Me.Close()
         Catch ex As Exception
             ShowError(ex, pname)
@@ -326,11 +326,11 @@ Friend Class frmMenu
                 ' The main grid's row is saved here and restored afterward, so its selection is
                 ' the same as before.
                 Dim gridr As Integer = MainForm.gridRecipes.Row
-                Dim tg As Integer = 0
+                Dim foundrow As Integer = 0
                 'look for recipe in list
-                tg = MainForm.gridRecipes.FindRow(CStr(gridMenu.GetData(gridMenu.Row, 2)), 1, 0, False)
-                If tg > 0 Then
-                    MainForm.gridRecipes.Row = tg
+                foundrow = MainForm.gridRecipes.FindRow(CStr(gridMenu.GetData(gridMenu.Row, 2)), 1, 0, False)
+                If foundrow > 0 Then
+                    MainForm.gridRecipes.Row = foundrow
                     ' The ingredient and name fields are read only after the main grid's row has
                     ' moved to the found recipe.
                     insert_shopping_all(MainForm.txtIngredients.Text, MainForm.txtName.Text)
@@ -346,7 +346,7 @@ Friend Class frmMenu
 
     Private Sub menuAddShopAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuAddShopAll.Click
 
-        Dim tg, g, i As Integer
+        Dim foundrow, gridr, i As Integer
         Dim ex As Exception
         Const pname = "menuAddShopAll_Click"
         If gridMenu.Rows.Count < 2 Then Exit Sub
@@ -354,20 +354,20 @@ Friend Class frmMenu
 
         Try
             If MsgBox("Do you want to add all menu recipe's ingredients to the shopping list?", vbYesNo, "Add Ingredients") = vbYes Then
-                g = MainForm.gridRecipes.Row
-                tg = 0
+                gridr = MainForm.gridRecipes.Row
+                foundrow = 0
                 ' Recipes missing from the main list are skipped without a message.
                 For i = 1 To gridMenu.Rows.Count - 1
                     'look for recipe in list
-                    tg = MainForm.gridRecipes.FindRow(CStr(gridMenu.GetData(i, 2)), 1, 0, False)
-                    If tg > 0 Then
-                        MainForm.gridRecipes.Row = tg
+                    foundrow = MainForm.gridRecipes.FindRow(CStr(gridMenu.GetData(i, 2)), 1, 0, False)
+                    If foundrow > 0 Then
+                        MainForm.gridRecipes.Row = foundrow
                         insert_shopping_all(MainForm.txtIngredients.Text, MainForm.txtName.Text)
                     End If
 
                 Next
-                MainForm.gridRecipes.Row = g
-                MainForm.gridRecipes.RowSel = g
+                MainForm.gridRecipes.Row = gridr
+                MainForm.gridRecipes.RowSel = gridr
             End If
         Catch ex
             ShowError(ex, pname)

@@ -36,15 +36,15 @@ Friend Class frmShopList
     ''' filled.
     ''' </summary>
     Public Sub LoadAisle()
-        Dim substance As OleDb.OleDbCommand
+        Dim sqlCmd As OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
         Try
             ' --- AISLE
             cboAisle.Items.Clear()
-            substance = New OleDb.OleDbCommand
-            substance.Connection = con
-            substance.CommandText = "SELECT * FROM PDACookbookAisle WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
-            reader = substance.ExecuteReader
+            sqlCmd = New OleDb.OleDbCommand
+            sqlCmd.Connection = con
+            sqlCmd.CommandText = "SELECT * FROM PDACookbookAisle WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
+            reader = sqlCmd.ExecuteReader
             If reader.HasRows = True Then
                 Do While reader.Read
                     cboAisle.Items.Add(reader(3)) ' Aisle
@@ -58,15 +58,15 @@ Friend Class frmShopList
     End Sub
 
     Public Sub LoadStore()
-        Dim substance As OleDb.OleDbCommand
+        Dim sqlCmd As OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
         Try
             ' --- STORE
             cboStore.Items.Clear()
-            substance = New OleDb.OleDbCommand
-            substance.Connection = con
-            substance.CommandText = "SELECT * FROM PDACookbookStore WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
-            reader = substance.ExecuteReader
+            sqlCmd = New OleDb.OleDbCommand
+            sqlCmd.Connection = con
+            sqlCmd.CommandText = "SELECT * FROM PDACookbookStore WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
+            reader = sqlCmd.ExecuteReader
             If reader.HasRows = True Then
                 Do While reader.Read
                     cboStore.Items.Add(reader(3)) ' Store
@@ -79,15 +79,15 @@ Friend Class frmShopList
         End Try
     End Sub
     Public Sub LoadQty()
-        Dim substance As OleDb.OleDbCommand
+        Dim sqlCmd As OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
         Try
             ' --- QTY
             cboQty.Items.Clear()
-            substance = New OleDb.OleDbCommand
-            substance.Connection = con
-            substance.CommandText = "SELECT * FROM PDACookbookQty WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
-            reader = substance.ExecuteReader
+            sqlCmd = New OleDb.OleDbCommand
+            sqlCmd.Connection = con
+            sqlCmd.CommandText = "SELECT * FROM PDACookbookQty WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
+            reader = sqlCmd.ExecuteReader
             If reader.HasRows = True Then
                 Do While reader.Read
                     cboQty.Items.Add(reader(3)) ' Qty
@@ -100,15 +100,15 @@ Friend Class frmShopList
         End Try
     End Sub
     Public Sub LoadUnits()
-        Dim substance As OleDb.OleDbCommand
+        Dim sqlCmd As OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
         Try
             ' --- UNITS
             cboUnit.Items.Clear()
-            substance = New OleDb.OleDbCommand
-            substance.Connection = con
-            substance.CommandText = "SELECT * FROM PDACookbookUnits WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
-            reader = substance.ExecuteReader
+            sqlCmd = New OleDb.OleDbCommand
+            sqlCmd.Connection = con
+            sqlCmd.CommandText = "SELECT * FROM PDACookbookUnits WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
+            reader = sqlCmd.ExecuteReader
             If reader.HasRows = True Then
                 Do While reader.Read
                     cboUnit.Items.Add(reader(3)) ' Unit
@@ -121,15 +121,15 @@ Friend Class frmShopList
         End Try
     End Sub
     Public Sub LoadIngr()
-        Dim substance As OleDb.OleDbCommand
+        Dim sqlCmd As OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
         Try
             ' --- INGR
             cboItem.Items.Clear()
-            substance = New OleDb.OleDbCommand
-            substance.Connection = con
-            substance.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
-            reader = substance.ExecuteReader
+            sqlCmd = New OleDb.OleDbCommand
+            sqlCmd.Connection = con
+            sqlCmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 ORDER BY [Key] ASC"
+            reader = sqlCmd.ExecuteReader
             If reader.HasRows = True Then
                 Do While reader.Read
                     cboItem.Items.Add(reader(3)) ' Ingr
@@ -651,16 +651,16 @@ Friend Class frmShopList
 
     Private Sub cboItem_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboItem.SelectedIndexChanged
         Dim reader As OleDb.OleDbDataReader
-        Dim substance As OleDb.OleDbCommand
+        Dim sqlCmd As OleDb.OleDbCommand
         Try
-            substance = New OleDb.OleDbCommand
-            substance.Connection = con
+            sqlCmd = New OleDb.OleDbCommand
+            sqlCmd.Connection = con
 
             ' OLE DB binds "?" by position, so the parameter name is not used in matching. If
             ' several rows match, the last one read sets the aisle and store.
-            substance.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 AND Ingredient=? ORDER BY [Key] ASC"
-            substance.Parameters.AddWithValue("@Ingredient", cboItem.Text)
-            reader = substance.ExecuteReader
+            sqlCmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 AND Ingredient=? ORDER BY [Key] ASC"
+            sqlCmd.Parameters.AddWithValue("@Ingredient", cboItem.Text)
+            reader = sqlCmd.ExecuteReader
             If reader.HasRows = True Then
                 Do While reader.Read
                     cboAisle.Text = reader(4).ToString

@@ -212,31 +212,31 @@ Friend Class frmShopList
             ' if the ingredient has never been assigned to an aisle, give it to the current one...
             If aisle <> "" And store <> "" Then
                 cmd.CommandText = "SELECT * FROM PDACookbookIngr WHERE [REC_STATUS]<>2 AND [Key]='" & Replace(CreateKey(item), "'", "''") & "'"
-                Dim foundingr, foundaisle As Boolean
-                Dim CFingrkey As String = "0"
+                Dim aisle_blank, store_blank As Boolean
+                Dim ingr_status As String = "0"
                 Dim reader As OleDb.OleDbDataReader
                 reader = cmd.ExecuteReader
-                foundingr = False
-                foundaisle = False
+                aisle_blank = False
+                store_blank = False
                 If reader.HasRows = True Then
                     reader.Read()
                     If InstallType = "Win" Then
-                        CFingrkey = reader(1)
+                        ingr_status = reader(1)
                     End If
                     If reader(4) IsNot DBNull.Value Then
                         If reader.GetString(4) = "" Then
-                            foundingr = True
+                            aisle_blank = True
                         End If
                     End If
                     If reader(5) IsNot DBNull.Value Then
                         If reader.GetString(5) = "" Then
-                            foundaisle = True
+                            store_blank = True
                         End If
                     End If
                 End If
                 reader.Close()
-                If foundingr = True And foundaisle = True Then
-                    cmd.CommandText = "UPDATE PDACookbookIngr SET [REC_STATUS]='" & CFingrkey & "', [Aisle]='" & Replace(aisle, "'", "''") & _
+                If aisle_blank = True And store_blank = True Then
+                    cmd.CommandText = "UPDATE PDACookbookIngr SET [REC_STATUS]='" & ingr_status & "', [Aisle]='" & Replace(aisle, "'", "''") & _
                     "', [Store]='" & Replace(store, "'", "''") & _
                     "' WHERE [Key]='" & Replace(CreateKey(item), "'", "''") & "'"
                     a = cmd.ExecuteNonQuery()

@@ -146,7 +146,6 @@ Friend Class frmShopList
         Dim rowcount, foundrow As Integer
         Dim rowStatus, oldKey As String
         Dim aisle, store, qty, units, item As String
-        Dim a, b As Integer
         Dim orig_status As String
         Try
             ' An entry with no item is ignored, and in combine mode this also leaves the checked
@@ -162,12 +161,12 @@ Friend Class frmShopList
                 cmdAddUpdate.Tag = ""
                 If InstallType <> "Win" Then
                     cmd.CommandText = "DELETE FROM PDACookbookShop WHERE [REC_STATUS]=8 AND [Bought]<>0"
-                    a = cmd.ExecuteNonQuery()
+                    cmd.ExecuteNonQuery()
                     cmd.CommandText = "UPDATE PDACookbookShop SET [REC_STATUS]=2 WHERE [REC_STATUS]<>2 AND [Bought]<>0"
-                    a = cmd.ExecuteNonQuery()
+                    cmd.ExecuteNonQuery()
                 Else
                     cmd.CommandText = "DELETE FROM PDACookbookShop WHERE [Bought]<>0"
-                    b = cmd.ExecuteNonQuery()
+                    cmd.ExecuteNonQuery()
                 End If
             End If
             ' lblStatus and lblKey hold the status and key of the row loaded by menuEdit_Click.
@@ -239,7 +238,7 @@ Friend Class frmShopList
                     cmd.CommandText = "UPDATE PDACookbookIngr SET [REC_STATUS]='" & ingr_status & "', [Aisle]='" & Replace(aisle, "'", "''") & _
                     "', [Store]='" & Replace(store, "'", "''") & _
                     "' WHERE [Key]='" & Replace(CreateKey(item), "'", "''") & "'"
-                    a = cmd.ExecuteNonQuery()
+                    cmd.ExecuteNonQuery()
                 End If
             End If
 

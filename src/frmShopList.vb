@@ -440,20 +440,20 @@ Friend Class frmShopList
         End If
     End Sub
     Private Sub gridShop_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles gridShop.Click
-        Dim checked2, rowcount As Integer
+        Dim bought, rowcount As Integer
         Dim entrykey, status As String
         Try
             ' Only a click in the check column toggles Bought, and the change is written to the
             ' table at once, not on OK.
             If gridShop.ColSel = 0 Then ' gridShop checked - select or unselect item
-                checked2 = gridShop.GetData(gridShop.RowSel, 0)
-                If checked2 <> 0 Then
-                    checked2 = 0
+                bought = gridShop.GetData(gridShop.RowSel, 0)
+                If bought <> 0 Then
+                    bought = 0
                 Else
-                    checked2 = 1
+                    bought = 1
                 End If
 
-                gridShop.SetData(gridShop.RowSel, 0, checked2)
+                gridShop.SetData(gridShop.RowSel, 0, bought)
                 entrykey = gridShop.GetData(gridShop.RowSel, 6)
                 status = gridShop.GetData(gridShop.RowSel, 7)
 
@@ -463,8 +463,8 @@ Friend Class frmShopList
                     ' Status=8 for new items, 4 after sent to desktop
                     status = "4" ' Updated
                 End If
-                ' Format(checked2, "0") writes Bought as 0 or 1.
-                cmd.CommandText = "UPDATE PDACookbookShop SET [REC_STATUS]='" & status & "', [Bought]=" & Format(checked2, "0") & " WHERE [Key]='" & Replace(entrykey, "'", "''") & "'"
+                ' Format(bought, "0") writes Bought as 0 or 1.
+                cmd.CommandText = "UPDATE PDACookbookShop SET [REC_STATUS]='" & status & "', [Bought]=" & Format(bought, "0") & " WHERE [Key]='" & Replace(entrykey, "'", "''") & "'"
                 rowcount = cmd.ExecuteNonQuery()
             End If
             Exit Sub

@@ -681,18 +681,18 @@ Friend Class frmShopList
         Dim checked As Integer
         Dim checkedcount As Integer
         Dim aisle, store, item, qty, units As String
-        Dim reply As Integer
+        Dim i As Integer
         Dim keep_unit As Boolean
         Dim total As Double
         Try
             If gridShop.Rows.Count = 1 Then Exit Sub
             checkedcount = 0
-            For reply = 1 To gridShop.Rows.Count - 1
-                checked = gridShop.GetData(reply, 0) ' Current Item checked
+            For i = 1 To gridShop.Rows.Count - 1
+                checked = gridShop.GetData(i, 0) ' Current Item checked
                 If checked <> 0 Then
                     checkedcount = checkedcount + 1
                 End If
-            Next reply
+            Next i
             ' Only a count of zero is refused here. A single checked row still goes through
             ' combine.
             If checkedcount = 0 Then
@@ -707,39 +707,39 @@ Friend Class frmShopList
             total = 0
             keep_unit = True
             checkedcount = 0
-            For reply = 1 To gridShop.Rows.Count - 1
-                checked = gridShop.GetData(reply, 0) ' Current Item checked
+            For i = 1 To gridShop.Rows.Count - 1
+                checked = gridShop.GetData(i, 0) ' Current Item checked
                 If checked <> 0 Then
                     ' The first checked row with a non-empty item, aisle or store supplies each of
                     ' those fields.
                     If item = "" Then
-                        item = gridShop.GetData(reply, 3)
+                        item = gridShop.GetData(i, 3)
                     End If
                     If aisle = "" Then
-                        aisle = gridShop.GetData(reply, 4)
+                        aisle = gridShop.GetData(i, 4)
                     End If
                     If store = "" Then
-                        store = gridShop.GetData(reply, 5)
+                        store = gridShop.GetData(i, 5)
                     End If
                     ' The unit of the first checked row is the reference. Any different unit
                     ' switches off the total, and the Qty and Unit fields are then left as they
                     ' were. For example, 2 cups plus 1 cups shows 3 cups, but 2 cups plus 1 tbsp
                     ' sets neither field.
                     If checkedcount = 0 Then
-                        units = gridShop.GetData(reply, 2)
+                        units = gridShop.GetData(i, 2)
                     Else
-                        If units <> gridShop.GetData(reply, 2) Then
+                        If units <> gridShop.GetData(i, 2) Then
                             keep_unit = False
                         End If
                     End If
-                    qty = gridShop.GetData(reply, 1)
+                    qty = gridShop.GetData(i, 1)
                     qty = scaleIngr(qty, 1, False)
                     ' Val reads only the leading number of the text returned by scaleIngr, and an
                     ' empty string adds 0.
                     total = total + Val(qty)
                     checkedcount = checkedcount + 1
                 End If
-            Next reply
+            Next i
             cboAisle.Text = aisle
             cboStore.Text = store
             cboItem.Text = item

@@ -399,8 +399,7 @@ Friend Class frmShopList
     ''' entry.
     ''' </summary>
     Private Sub cboQty_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboQty.KeyDown
-        Dim KeyCode As Integer = eventArgs.KeyCode
-        If KeyCode = System.Windows.Forms.Keys.Enter Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.Enter Then
             cboUnit.Focus()
             eventArgs.Handled = True
         End If
@@ -408,32 +407,28 @@ Friend Class frmShopList
 
 
     Private Sub cboUnit_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboUnit.KeyDown
-        Dim KeyCode As Integer = eventArgs.KeyCode
-        If KeyCode = System.Windows.Forms.Keys.Enter Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.Enter Then
             cboItem.Focus()
             eventArgs.Handled = True
         End If
     End Sub
 
     Private Sub cboItem_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboItem.KeyDown
-        Dim KeyCode As Integer = eventArgs.KeyCode
-        If KeyCode = System.Windows.Forms.Keys.Enter Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.Enter Then
             cboAisle.Focus()
             eventArgs.Handled = True
         End If
     End Sub
 
     Private Sub cboAisle_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboAisle.KeyDown
-        Dim KeyCode As Integer = eventArgs.KeyCode
-        If KeyCode = System.Windows.Forms.Keys.Enter Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.Enter Then
             cboStore.Focus()
             eventArgs.Handled = True
         End If
     End Sub
 
     Private Sub cboStore_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboStore.KeyDown
-        Dim KeyCode As Integer = eventArgs.KeyCode
-        If KeyCode = System.Windows.Forms.Keys.Enter Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.Enter Then
             ' Enter here acts like clicking Add/Update. If Item is empty, nothing happens.
             cmdAddUpdate_Click(eventSender, eventArgs)
             eventArgs.Handled = True

@@ -126,7 +126,7 @@ Friend Class frmNutrition
 		Try
 			Dim currenttext As String
 			activeDB = "ntrn"
-			VB6.ShowForm(frmMasterCat, 1, Me)
+			VB6.ShowForm(frmMasterCat, VB6.FormShowConstants.Modal, Me)
 			' reload the box
 			currenttext = cboNtrn.Text
 			' LoadNtrn clears the combo items, so the typed text is kept beforehand and put back

@@ -609,27 +609,27 @@ Friend Class frmShopList
         ' activeDB tells frmMasterCat which list to edit. The combo is reloaded after ShowForm
         ' returns so it shows that list as it then stands.
         activeDB = "aisle"
-        ShowForm(frmMasterCat, 1, Me)
+        ShowForm(frmMasterCat, FormShowConstants.Modal, Me)
         Call LoadAisle()
     End Sub
     Private Sub menuStoreList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menuStoreList.Click
         activeDB = "store"
-        ShowForm(frmMasterCat, 1, Me)
+        ShowForm(frmMasterCat, FormShowConstants.Modal, Me)
         Call LoadStore()
     End Sub
     Private Sub menuIngrList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menuIngrList.Click
         activeDB = "ingr"
-        ShowForm(frmMasterCat, 1, Me)
+        ShowForm(frmMasterCat, FormShowConstants.Modal, Me)
         Call LoadIngr()
     End Sub
     Private Sub menuQtyList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menuQtyList.Click
         activeDB = "qty"
-        ShowForm(frmMasterCat, 1, Me)
+        ShowForm(frmMasterCat, FormShowConstants.Modal, Me)
         Call LoadQty()
     End Sub
     Private Sub menuUnitList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menuUnitList.Click
         activeDB = "units"
-        ShowForm(frmMasterCat, 1, Me)
+        ShowForm(frmMasterCat, FormShowConstants.Modal, Me)
         Call LoadUnits()
     End Sub
     Private Sub cmdReset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReset.Click

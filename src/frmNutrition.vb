@@ -140,9 +140,9 @@ Friend Class frmNutrition
 	End Sub
 	Private Sub NtrnMove(ByVal Movement As Short)
 		Try
-			Dim q1 As String
-			Dim q2 As String
-			Dim q3 As String
+			Dim qty As String
+			Dim unit As String
+			Dim item As String
 			' index of row to move
 			Dim i As Integer
 			i = gridNutrition.RowSel
@@ -156,17 +156,17 @@ Friend Class frmNutrition
 				If i < 2 Then Exit Sub
 			End If
 			' Make temporary copy  of the row to move (i)
-			q1 = gridNutrition.GetData(i, 0)
-			q2 = gridNutrition.GetData(i, 1)
-			q3 = gridNutrition.GetData(i, 2)
+			qty = gridNutrition.GetData(i, 0)
+			unit = gridNutrition.GetData(i, 1)
+			item = gridNutrition.GetData(i, 2)
 			' replace this row with its neighbour (passed Movement)
 			gridNutrition.SetData(i, 0, gridNutrition.GetData(i + Movement, 0))
 			gridNutrition.SetData(i, 1, gridNutrition.GetData(i + Movement, 1))
 			gridNutrition.SetData(i, 2, gridNutrition.GetData(i + Movement, 2))
 			' then replace that neighbouring row with the original
-			gridNutrition.SetData(i + Movement, 0, q1)
-			gridNutrition.SetData(i + Movement, 1, q2)
-			gridNutrition.SetData(i + Movement, 2, q3)
+			gridNutrition.SetData(i + Movement, 0, qty)
+			gridNutrition.SetData(i + Movement, 1, unit)
+			gridNutrition.SetData(i + Movement, 2, item)
 			
 			' hiLite the moved row at its new location
 			gridnutrition.RowSel = -1

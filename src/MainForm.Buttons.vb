@@ -401,16 +401,16 @@ Partial Friend Class MainForm
       Dim dupeCount As Integer = 0  'counts number of duplicate keys
       Dim bookmark As Integer
       Dim status As Short
-      Dim ivar1 As String  'Key        
-      Dim ivar3 As String  'Category    
-      Dim ivar4 As String  'Instructions
-      Dim ivar5 As String  'Ingredients
-      Dim ivar6 As String  'Servings     
-      Dim ivar7 As String  'Rating    
-      Dim ivar8 As String  'Source    
-      Dim ivar9 As String  'Nutrition
-      Dim ivar10 As String 'prepTime
-      Dim ivar11 As String  'picture file
+      Dim recipeKey As String
+      Dim category As String
+      Dim instructions As String
+      Dim ingredients As String
+      Dim serves As String
+      Dim rating As String
+      Dim source As String
+      Dim nutrition As String
+      Dim prepTime As String
+      Dim picFile As String
 
       Dim RecipeName As String
       Dim j As Integer
@@ -424,22 +424,21 @@ Partial Friend Class MainForm
          'GET RECIPE NAME AND CREATE KEY FOR IT
          RecipeName = txtName.Text
          ' The existing key is reused unless the name was changed.
-         ivar1 = oldKey  'hold current key
+         recipeKey = oldKey  'hold current key
          'MAKE NEW KEY UNLESS RECIPE NAME IS ORIGINAL NAME
          If oldName <> RecipeName Then
             'NAME CHANGED, NEED TO CHANGE KEY
-            'IVAR1=key
-            ivar1 = CreateKey(RecipeName)
+            recipeKey = CreateKey(RecipeName)
          End If
-         ivar5 = txtIngredients.Text 'FILL WITH VALUES
-         ivar4 = txtInstructions.Text
-         ivar9 = txtNutrition.Text 'FILL WITH VALUES
-         ivar6 = txtServes.Text
-         ivar3 = txtCategory.Text
-         ivar7 = cboRating.Text
-         ivar8 = cboSource.Text
-         ivar10 = txtPrepTime.Text
-         ivar11 = lblPicFile.Text
+         ingredients = txtIngredients.Text 'FILL WITH VALUES
+         instructions = txtInstructions.Text
+         nutrition = txtNutrition.Text 'FILL WITH VALUES
+         serves = txtServes.Text
+         category = txtCategory.Text
+         rating = cboRating.Text
+         source = cboSource.Text
+         prepTime = txtPrepTime.Text
+         picFile = lblPicFile.Text
 
          'VALIDATE RECIPE NAME
          If RecipeName = "" Then
@@ -458,21 +457,21 @@ Partial Friend Class MainForm
             'Check for duplicate keys
             cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
             cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@Key", ivar1)
+            cmd.Parameters.AddWithValue("@Key", recipeKey)
             Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
             Do While reader.HasRows
                If dupeCount = 0 Then
                   ' The first clash adds a two-digit number. Later clashes replace those two
                   ' digits, so "Soup" becomes "Soup00", then "Soup01", and so on.
-                  ivar1 = ivar1 & Format(dupeCount, "00")
+                  recipeKey = recipeKey & Format(dupeCount, "00")
                Else
-                  ivar1 = ivar1.Substring(0, ivar1.Length - 2) & Format(dupeCount, "00")
+                  recipeKey = recipeKey.Substring(0, recipeKey.Length - 2) & Format(dupeCount, "00")
                End If
                dupeCount += 1
                reader.Close()
                cmd.CommandText = "SELECT * FROM PDACookbookRecipes WHERE [Key]=?"
                cmd.Parameters.Clear()
-               cmd.Parameters.AddWithValue("@Key", ivar1)
+               cmd.Parameters.AddWithValue("@Key", recipeKey)
                reader = cmd.ExecuteReader()
             Loop
             reader.Close()
@@ -483,44 +482,44 @@ Partial Friend Class MainForm
          If Not Mode = "Add" And Not status = 8 And Not status = 2 Then status = 4
 
          'CHECK PICTURE FILE PATH
-         If ivar11 <> "" Then
+         If picFile <> "" Then
             'IF FILE IS *NOT* IN THE DATABASE GRAPHICS FOLDER, COPY IT
             'save image in dB / recipe version
             Dim pos As Integer
-            pos = ivar11.LastIndexOfAny("\/".ToCharArray())
+            pos = picFile.LastIndexOfAny("\/".ToCharArray())
             ' Only a full path containing "\" or "/" is copied into the graphics folder. After that, only
             ' the file name is stored.
             If pos > 0 Then
                'Archive path/file
                Dim FileName As String
-               FileName = ivar11
+               FileName = picFile
                If Not My.Computer.FileSystem.DirectoryExists(dataPath & "graphics") Then
                   My.Computer.FileSystem.CreateDirectory(dataPath & "graphics")
                End If
-               ivar11 = FileName.Substring(pos + 1, FileName.Length - pos - 1)
+               picFile = FileName.Substring(pos + 1, FileName.Length - pos - 1)
                ' No copy is made when the file is already the one in the graphics folder.
-               If FileName.Replace("\", "/") <> (dataPath & "graphics\" & ivar11).Replace("\", "/") Then
+               If FileName.Replace("\", "/") <> (dataPath & "graphics\" & picFile).Replace("\", "/") Then
                   If My.Computer.FileSystem.FileExists(FileName) Then
-                     My.Computer.FileSystem.CopyFile(FileName, dataPath & "graphics\" & ivar11, True)
+                     My.Computer.FileSystem.CopyFile(FileName, dataPath & "graphics\" & picFile, True)
                   End If
                End If
                'MAKE SURE FILE IS IN FOLDER, OTHERWUISE WON'T SHOW
-               If Not My.Computer.FileSystem.FileExists(dataPath & "graphics\" & ivar11) Then
+               If Not My.Computer.FileSystem.FileExists(dataPath & "graphics\" & picFile) Then
                   ' If the file is not in the graphics folder, the name is cleared so that no
                   ' broken link is saved.
-                  ivar11 = ""
+                  picFile = ""
                End If
             End If
          End If
-         lblPicFile.Text = ivar11
+         lblPicFile.Text = picFile
          'SAVE RECIPE RECORD
 
          If Mode = "Add" Then
             'SAVE_RECIPE
-            save_recipe("add", bookmark, status, ivar1, RecipeName, ivar3, ivar6, ivar5, ivar4, ivar9, ivar7, ivar8, ivar10, ivar11)
+            save_recipe("add", bookmark, status, recipeKey, RecipeName, category, serves, ingredients, instructions, nutrition, rating, source, prepTime, picFile)
          Else
             'SAVE_RECIPE
-            save_recipe("update", bookmark, status, ivar1, RecipeName, ivar3, ivar6, ivar5, ivar4, ivar9, ivar7, ivar8, ivar10, ivar11)
+            save_recipe("update", bookmark, status, recipeKey, RecipeName, category, serves, ingredients, instructions, nutrition, rating, source, prepTime, picFile)
          End If
 
          'SAVE OTHER DATABASES IF NEEDED
@@ -528,10 +527,10 @@ Partial Friend Class MainForm
          'JUST SETS THEM TO "ADD"
 
          '*SAVE CATEGORY
-         If ivar3.Length > 1 Then 'something in the field
+         If category.Length > 1 Then 'something in the field
             ' activeDB selects which lookup list save_master writes to.
             activeDB = "category"
-            mainGrid = Split(ivar3, "~", -1, CompareMethod.Text)
+            mainGrid = Split(category, "~", -1, CompareMethod.Text)
             ' Categories are split by "~". For Each also visits the piece after the last "~".
             For Each stemp As String In mainGrid
                save_master("add", 0, CreateKey(stemp), stemp, "", "")
@@ -540,22 +539,20 @@ Partial Friend Class MainForm
 
          '*SAVE SOURCE 
          activeDB = "source"
-         If ivar8.Length > 0 Then
-            save_master("add", 0, CreateKey(ivar8), ivar8, "", "")
+         If source.Length > 0 Then
+            save_master("add", 0, CreateKey(source), source, "", "")
          End If
 
          '*SAVE RATING 
          activeDB = "rating"
-         If ivar7.Length > 0 Then
-            save_master("add", 0, CreateKey(ivar7), ivar7, "", "")
+         If rating.Length > 0 Then
+            save_master("add", 0, CreateKey(rating), rating, "", "")
          End If
 
-         'ivar5 holds all ingredients
-
          '*SAVE INGREDIENTS 
-         If ivar5.Length > 1 Then 'save action only of field not blank
+         If ingredients.Length > 1 Then 'save action only of field not blank
             activeDB = "ingr"
-            mainGrid = Split(ivar5, "~", -1, CompareMethod.Text)
+            mainGrid = Split(ingredients, "~", -1, CompareMethod.Text)
             For j = 0 To UBound(mainGrid) - 1
                Dim ingrPart() As String
                ' Field 2 of each ingredient record is the name recorded in the lookup list.
@@ -571,7 +568,7 @@ Partial Friend Class MainForm
          If Mode = "Add" Or Not oldName = RecipeName Then
             'LIST RECIPES
             ShowRecipes()
-            ShowFields(ivar1)
+            ShowFields(recipeKey)
             ChangeMode("Clear")
             'SELECT CURRENT ROW
             For j = 1 To gridRecipes.Rows.Count - 1

@@ -399,7 +399,7 @@ Partial Friend Class MainForm
       'SAVES ALL RECORD INFORMATION TO THE DATABASE
       'IF RECIPE KEY (FILE NAME) HAS CHANGED, DELETE THE OLD FILE 
       Dim dupeCount As Integer = 0  'counts number of duplicate keys
-      Dim bookmark As Integer
+      Dim recipeID As Integer
       Dim status As Short
       Dim recipeKey As String
       Dim category As String
@@ -414,12 +414,12 @@ Partial Friend Class MainForm
 
       Dim RecipeName As String
       Dim j As Integer
-      Dim mainGrid() As String
+      Dim entries() As String
 
       Try
          '''''SAVES CHANGES IF IN EDIT MODE
          'GET DATA FROM FORM
-         bookmark = txtID.Text
+         recipeID = txtID.Text
          status = txtStatus.Text
          'GET RECIPE NAME AND CREATE KEY FOR IT
          RecipeName = txtName.Text
@@ -516,10 +516,10 @@ Partial Friend Class MainForm
 
          If Mode = "Add" Then
             'SAVE_RECIPE
-            save_recipe("add", bookmark, status, recipeKey, RecipeName, category, serves, ingredients, instructions, nutrition, rating, source, prepTime, picFile)
+            save_recipe("add", recipeID, status, recipeKey, RecipeName, category, serves, ingredients, instructions, nutrition, rating, source, prepTime, picFile)
          Else
             'SAVE_RECIPE
-            save_recipe("update", bookmark, status, recipeKey, RecipeName, category, serves, ingredients, instructions, nutrition, rating, source, prepTime, picFile)
+            save_recipe("update", recipeID, status, recipeKey, RecipeName, category, serves, ingredients, instructions, nutrition, rating, source, prepTime, picFile)
          End If
 
          'SAVE OTHER DATABASES IF NEEDED
@@ -530,9 +530,9 @@ Partial Friend Class MainForm
          If category.Length > 1 Then 'something in the field
             ' activeDB selects which lookup list save_master writes to.
             activeDB = "category"
-            mainGrid = Split(category, "~", -1, CompareMethod.Text)
+            entries = Split(category, "~", -1, CompareMethod.Text)
             ' Categories are split by "~". For Each also visits the piece after the last "~".
-            For Each stemp As String In mainGrid
+            For Each stemp As String In entries
                save_master("add", 0, CreateKey(stemp), stemp, "", "")
             Next
          End If
@@ -552,12 +552,12 @@ Partial Friend Class MainForm
          '*SAVE INGREDIENTS 
          If ingredients.Length > 1 Then 'save action only of field not blank
             activeDB = "ingr"
-            mainGrid = Split(ingredients, "~", -1, CompareMethod.Text)
-            For j = 0 To UBound(mainGrid) - 1
+            entries = Split(ingredients, "~", -1, CompareMethod.Text)
+            For j = 0 To UBound(entries) - 1
                Dim ingrPart() As String
                ' Field 2 of each ingredient record is the name recorded in the lookup list.
                ' Appending "||" gives an entry of only an amount a blank name, which save_master skips.
-               ingrPart = Split(mainGrid(j) & "||", "|", -1)
+               ingrPart = Split(entries(j) & "||", "|", -1)
                save_master("add", 0, CreateKey(ingrPart(2)), ingrPart(2), "", "")
             Next
          End If

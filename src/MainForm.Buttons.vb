@@ -7,14 +7,14 @@ Partial Friend Class MainForm
 
    Private Sub cmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
       Dim num_selected, num_rows, bookmark As Integer
-      Dim css As Integer
+      Dim num_deleted As Integer
       Dim str_key As String
       Dim i As Integer
       Try
 
          num_selected = gridRecipes.Rows.Selected.Count 'how many rows are selected
          num_rows = gridRecipes.Rows.Count - 1  'how many recipes total
-         css = 0
+         num_deleted = 0
          If num_rows = 0 Then Exit Sub  'no recipes to delete
 
          If num_selected > 1 Then   'more than one recipe selected
@@ -39,13 +39,13 @@ Partial Friend Class MainForm
                ' Rows are removed from the grid only in the second pass, so the row indexes stay
                ' valid while the keys are read.
                delete_record(str_key, "PDACookbookRecipes")
-               css = css + 1
-               If css = num_selected Then   'all selected deleted
+               num_deleted = num_deleted + 1
+               If num_deleted = num_selected Then   'all selected deleted
                   Exit For
                End If
             End If
          Next i
-         css = 0
+         num_deleted = 0
          'REMOVES ROWS
          For i = 1 To gridRecipes.Rows.Count - 1  'goes thru grid
             If gridRecipes.Rows(i).Selected Then 'only handles rows that are selected
@@ -53,8 +53,8 @@ Partial Friend Class MainForm
                ' RemoveItem moves the following rows up by one, so the index steps back to check
                ' the row that now sits at i.
                i = i - 1
-               css = css + 1
-               If css = num_selected Then   'all selected deleted
+               num_deleted = num_deleted + 1
+               If num_deleted = num_selected Then   'all selected deleted
                   Exit For
                End If
             End If

@@ -239,7 +239,7 @@ Partial Friend Class MainForm
             'GET NEW SCALED INGREDIENTS
             For GridRow = 1 To grdIngredients.Rows.Count - 1
                cm = grdIngredients.GetData(GridRow, 0)
-               s = scaleIngr(cm, CDbl(mult), userPref)
+               s = scaleIngr(cm, mult, userPref)
                'drops a trailing .0 from decimal results
                If Not userPref Then
                   ' scaleIngr gives the fixed-width form ("0004.5000"); an amount is shown short

@@ -116,7 +116,6 @@ Partial Friend Class MainForm
    Private Sub cmdEnlarge_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEnlarge.Click
       Dim sImagePath As String
       'See if the file really exists
-      Dim instance As Integer
       If lblPicFile.Text <> "" Then
          ' The picture is looked up by its name inside the graphics folder under dataPath. Nothing
          ' happens when no picture is set.
@@ -125,8 +124,7 @@ Partial Friend Class MainForm
          If lblPicFile.Text.IndexOfAny("\/".ToCharArray()) >= 0 Then sImagePath = lblPicFile.Text
 
          If My.Computer.FileSystem.FileExists(sImagePath) Then
-            instance = Me.Handle.ToInt32()
-            OpenWebSite(instance, sImagePath)
+            OpenWebSite(Me.Handle.ToInt32(), sImagePath)
          Else
             MsgBox("Picture not found: " & vbCrLf & vbCrLf & sImagePath, vbOKOnly, "File Not Found")
          End If

@@ -147,8 +147,8 @@ Partial Friend Class MainForm
             ' The "|" separators become TB so that each field goes into its own column.
             frm.gridIngredients.AddItem(Replace(r(i), "|", TB, 1, -1, CompareMethod.Text))
          Next
-         ' The style value 1 opens the editor as a modal window owned by this form.
-         VB6.ShowForm(frm, 1, Me)
+         ' The editor opens as a modal window owned by this form.
+         VB6.ShowForm(frm, VB6.FormShowConstants.Modal, Me)
          frm.Dispose()
       Catch ex As Exception
          ShowError(ex, "cmdIngrEdit_Click")
@@ -181,7 +181,7 @@ Partial Friend Class MainForm
       'OPEN CALENDAR FOR ADDING RECIPE TO A MENU
       Try
          If gridRecipes.Rows.Count <= 1 Then Return
-         VB6.ShowForm(frmCalendar, 1, Me)
+         VB6.ShowForm(frmCalendar, VB6.FormShowConstants.Modal, Me)
       Catch ex As Exception
          ShowError(ex, "cmdMenuAdd_Click")
       End Try
@@ -280,8 +280,8 @@ Partial Friend Class MainForm
       Try
 
          'CHECK DB LENGTH
-         If InstallType = "Palm" AndAlso count_records("PDACookbookRecipes") > 15999 Then
-            result = MsgBox("You may not have more than " & Str(CShort(15999)) & " recipes.  This is a synchronization limit.", MsgBoxStyle.OkOnly, "Database Limit")
+         If InstallType = "Palm" AndAlso count_records("PDACookbookRecipes") > dbLimit Then
+            result = MsgBox("You may not have more than " & Str(dbLimit) & " recipes.  This is a synchronization limit.", MsgBoxStyle.OkOnly, "Database Limit")
          Else
             'GET READY TO ADD NEW
             Me.txtID.Text = ("0")  'new recipes always have id of zero
@@ -604,7 +604,7 @@ Partial Friend Class MainForm
          For i = 0 To UBound(r) - 1
             frm.gridNutrition.AddItem(Replace(r(i), "|", TB, 1, -1, CompareMethod.Text))
          Next
-         VB6.ShowForm(frm, 1, Me)
+         VB6.ShowForm(frm, VB6.FormShowConstants.Modal, Me)
          frm.Dispose()
       Catch ex As Exception
          ShowError(ex, "cmdNtrnEdit_Click")

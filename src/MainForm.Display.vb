@@ -130,10 +130,10 @@ Partial Friend Class MainForm
             ans = get_pref("PDACookbookPrefs", "abbrev_ingr")
 
             If Val(ans) <> 0 Then
-                ' 6 is the value of MsgBoxResult.Yes, so when the abbrev_ingr preference is set
-                ' (the preferences dialog stores a ticked box as "-1") the prompt is skipped and the units are converted as if the user had answered
-                ' Yes.
-                result = 6
+                ' When the abbrev_ingr preference is set (the preferences dialog stores a ticked
+                ' box as "-1") the prompt is skipped and the units are converted as if the user had
+                ' answered Yes.
+                result = MsgBoxResult.Yes
             Else
                 result = MsgBox("Would you like to convert the units for this recipe to shorter, standard units?", MsgBoxStyle.YesNo, "Convert Units?")
             End If

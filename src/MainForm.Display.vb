@@ -75,14 +75,14 @@ Partial Friend Class MainForm
         'Assign variables
         Dim tot_width As Integer = (gridRecipes.Cols(1).Width + gridRecipes.Cols(2).Width + gridRecipes.Cols(0).Width + gridRecipes.Cols(3).Width)
 
-        Dim prct_ID As Double = gridRecipes.Cols(0).Width / tot_width
-        Dim prct_Key As Double = gridRecipes.Cols(1).Width / tot_width
-        Dim prct_Recp As Double = gridRecipes.Cols(2).Width / tot_width
+        Dim prct_Recp As Double = gridRecipes.Cols(0).Width / tot_width
+        Dim prct_Source As Double = gridRecipes.Cols(1).Width / tot_width
+        Dim prct_Rating As Double = gridRecipes.Cols(2).Width / tot_width
         Dim prct_Categs As Double = gridRecipes.Cols(3).Width / tot_width
 
-        gridRecipes.Cols(0).Width = prct_ID * gridRecipes.Width
-        gridRecipes.Cols(1).Width = prct_Key * gridRecipes.Width
-        gridRecipes.Cols(2).Width = prct_Recp * gridRecipes.Width
+        gridRecipes.Cols(0).Width = prct_Recp * gridRecipes.Width
+        gridRecipes.Cols(1).Width = prct_Source * gridRecipes.Width
+        gridRecipes.Cols(2).Width = prct_Rating * gridRecipes.Width
         gridRecipes.Cols(3).Width = prct_Categs * gridRecipes.Width
 
         'Resize Ingredients Grid to match

@@ -523,13 +523,13 @@ Partial Friend Class MainForm
                 'read the DB results into the table.
                 Do While rst.Read()
 
-                    'ID
+                    'Name
                     gridRecipes.AddItem(CStr(rst(3)))
 
-                    'Key
+                    'Source
                     gridRecipes.SetData(gridRecipes.Rows.Count - 1, 1, rst(10), True)
 
-                    ' recipe
+                    'Rating
                     gridRecipes.SetData(gridRecipes.Rows.Count - 1, 2, rst(9), True)
 
                     ' get rid of trailing tilde so table column is properly formatted for e.g. no trailing comma
